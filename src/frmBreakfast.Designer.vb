@@ -1,0 +1,1425 @@
+Partial Class frmBreakfast
+    Inherits System.Windows.Forms.Form
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmBreakfast))
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox
+        Me.picBoxHELP = New System.Windows.Forms.PictureBox
+        Me.lblWeddingDate = New System.Windows.Forms.Label
+        Me.lblBrideGroom = New System.Windows.Forms.Label
+        Me.btnMainMenu2 = New System.Windows.Forms.Button
+        Me.btnPrint = New System.Windows.Forms.Button
+        Me.btnBack = New System.Windows.Forms.Button
+        Me.btnMainMenu4 = New System.Windows.Forms.Button
+        Me.txtNotes = New System.Windows.Forms.TextBox
+        Me.btnSaveNotes = New System.Windows.Forms.Button
+        Me.btnBack3 = New System.Windows.Forms.Button
+        Me.btnPrintNotes = New System.Windows.Forms.Button
+        Me.btnMainMenu5 = New System.Windows.Forms.Button
+        Me.btnBack4 = New System.Windows.Forms.Button
+        Me.txtDocDes = New System.Windows.Forms.TextBox
+        Me.txtFilePath = New System.Windows.Forms.TextBox
+        Me.btnSaveDoc = New System.Windows.Forms.Button
+        Me.btnDeleteDoc = New System.Windows.Forms.Button
+        Me.btnViewDoc = New System.Windows.Forms.Button
+        Me.btnMainMenu = New System.Windows.Forms.Button
+        Me.btnReports = New System.Windows.Forms.Button
+        Me.btnAttFil = New System.Windows.Forms.Button
+        Me.btnSuppliers = New System.Windows.Forms.Button
+        Me.btnCosts = New System.Windows.Forms.Button
+        Me.btnNot = New System.Windows.Forms.Button
+        Me.cboSupplier = New System.Windows.Forms.ComboBox
+        Me.pnlReports = New System.Windows.Forms.Panel
+        Me.rad3 = New System.Windows.Forms.RadioButton
+        Me.Label23 = New System.Windows.Forms.Label
+        Me.rad1 = New System.Windows.Forms.RadioButton
+        Me.rad2 = New System.Windows.Forms.RadioButton
+        Me.Label8 = New System.Windows.Forms.Label
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.pnlNotes = New System.Windows.Forms.Panel
+        Me.lblSupNam = New System.Windows.Forms.Label
+        Me.Label29 = New System.Windows.Forms.Label
+        Me.Label30 = New System.Windows.Forms.Label
+        Me.pnlAttach = New System.Windows.Forms.Panel
+        Me.btnSelectFile = New System.Windows.Forms.Button
+        Me.Label20 = New System.Windows.Forms.Label
+        Me.Label21 = New System.Windows.Forms.Label
+        Me.grdDocs = New System.Windows.Forms.DataGridView
+        Me.lblSupNam2 = New System.Windows.Forms.Label
+        Me.Label22 = New System.Windows.Forms.Label
+        Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
+        Me.HelpProvider1 = New System.Windows.Forms.HelpProvider
+        Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.pnlToDoItem = New System.Windows.Forms.Panel
+        Me.txtCCovDes = New System.Windows.Forms.TextBox
+        Me.txtCCovNum = New System.Windows.Forms.TextBox
+        Me.Label36 = New System.Windows.Forms.Label
+        Me.txtCovDes = New System.Windows.Forms.TextBox
+        Me.txtCovNum = New System.Windows.Forms.TextBox
+        Me.Label37 = New System.Windows.Forms.Label
+        Me.txtNapDes = New System.Windows.Forms.TextBox
+        Me.txtNapNum = New System.Windows.Forms.TextBox
+        Me.Label39 = New System.Windows.Forms.Label
+        Me.txtCenDes = New System.Windows.Forms.TextBox
+        Me.txtCenNum = New System.Windows.Forms.TextBox
+        Me.Label40 = New System.Windows.Forms.Label
+        Me.txtCanDes = New System.Windows.Forms.TextBox
+        Me.txtCanNum = New System.Windows.Forms.TextBox
+        Me.Label41 = New System.Windows.Forms.Label
+        Me.txtTabDes = New System.Windows.Forms.TextBox
+        Me.txtTabNum = New System.Windows.Forms.TextBox
+        Me.Label34 = New System.Windows.Forms.Label
+        Me.txtBalDes = New System.Windows.Forms.TextBox
+        Me.txtBalNum = New System.Windows.Forms.TextBox
+        Me.Label35 = New System.Windows.Forms.Label
+        Me.txtCardDes = New System.Windows.Forms.TextBox
+        Me.txtCardNum = New System.Windows.Forms.TextBox
+        Me.Label32 = New System.Windows.Forms.Label
+        Me.txtConDes = New System.Windows.Forms.TextBox
+        Me.txtConNum = New System.Windows.Forms.TextBox
+        Me.Label33 = New System.Windows.Forms.Label
+        Me.Label27 = New System.Windows.Forms.Label
+        Me.Label28 = New System.Windows.Forms.Label
+        Me.txtCamDes = New System.Windows.Forms.TextBox
+        Me.txtCamNum = New System.Windows.Forms.TextBox
+        Me.Label31 = New System.Windows.Forms.Label
+        Me.Label26 = New System.Windows.Forms.Label
+        Me.Label18 = New System.Windows.Forms.Label
+        Me.txtFavDes = New System.Windows.Forms.TextBox
+        Me.txtFavNum = New System.Windows.Forms.TextBox
+        Me.Label16 = New System.Windows.Forms.Label
+        Me.txtItem = New System.Windows.Forms.TextBox
+        Me.Label15 = New System.Windows.Forms.Label
+        Me.chkToast = New System.Windows.Forms.CheckBox
+        Me.txtSpeech = New System.Windows.Forms.TextBox
+        Me.Label13 = New System.Windows.Forms.Label
+        Me.Label14 = New System.Windows.Forms.Label
+        Me.txtBrekTime = New System.Windows.Forms.TextBox
+        Me.txtBrekLoc = New System.Windows.Forms.TextBox
+        Me.Label9 = New System.Windows.Forms.Label
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.datConf = New System.Windows.Forms.DateTimePicker
+        Me.chkConf = New System.Windows.Forms.CheckBox
+        Me.Label12 = New System.Windows.Forms.Label
+        Me.datProv = New System.Windows.Forms.DateTimePicker
+        Me.chkProv = New System.Windows.Forms.CheckBox
+        Me.Label11 = New System.Windows.Forms.Label
+        Me.datCons = New System.Windows.Forms.DateTimePicker
+        Me.chkCons = New System.Windows.Forms.CheckBox
+        Me.Label17 = New System.Windows.Forms.Label
+        Me.Label10 = New System.Windows.Forms.Label
+        Me.Label19 = New System.Windows.Forms.Label
+        Me.btnSave = New System.Windows.Forms.Button
+        Me.btnCancel = New System.Windows.Forms.Button
+        Me.btnUpdate = New System.Windows.Forms.Button
+        Me.btnDelete = New System.Windows.Forms.Button
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.Panel1.SuspendLayout()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.picBoxHELP, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pnlReports.SuspendLayout()
+        Me.pnlNotes.SuspendLayout()
+        Me.pnlAttach.SuspendLayout()
+        CType(Me.grdDocs, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pnlToDoItem.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'Panel1
+        '
+        Me.Panel1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel1.Controls.Add(Me.PictureBox1)
+        Me.Panel1.Controls.Add(Me.picBoxHELP)
+        Me.Panel1.Controls.Add(Me.lblWeddingDate)
+        Me.Panel1.Controls.Add(Me.lblBrideGroom)
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(984, 80)
+        Me.Panel1.TabIndex = 26
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.Image = My.Resources.Resources.logo_with_words
+        Me.PictureBox1.Location = New System.Drawing.Point(3, 1)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(249, 70)
+        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.PictureBox1.TabIndex = 25
+        Me.PictureBox1.TabStop = False
+        '
+        'picBoxHELP
+        '
+        Me.picBoxHELP.Image = My.Resources.Resources.helpicon
+        Me.picBoxHELP.Location = New System.Drawing.Point(926, 11)
+        Me.picBoxHELP.Name = "picBoxHELP"
+        Me.picBoxHELP.Size = New System.Drawing.Size(57, 60)
+        Me.picBoxHELP.TabIndex = 0
+        Me.picBoxHELP.TabStop = False
+        Me.ToolTip1.SetToolTip(Me.picBoxHELP, "Click here for help")
+        '
+        'lblWeddingDate
+        '
+        Me.lblWeddingDate.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblWeddingDate.Location = New System.Drawing.Point(9, 40)
+        Me.lblWeddingDate.Name = "lblWeddingDate"
+        Me.lblWeddingDate.Size = New System.Drawing.Size(979, 35)
+        Me.lblWeddingDate.TabIndex = 29
+        Me.lblWeddingDate.Text = "lblWeddingDate"
+        Me.lblWeddingDate.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        '
+        'lblBrideGroom
+        '
+        Me.lblBrideGroom.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblBrideGroom.Location = New System.Drawing.Point(10, 4)
+        Me.lblBrideGroom.Name = "lblBrideGroom"
+        Me.lblBrideGroom.Size = New System.Drawing.Size(979, 35)
+        Me.lblBrideGroom.TabIndex = 28
+        Me.lblBrideGroom.Text = "lblBrideGroom"
+        Me.lblBrideGroom.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        '
+        'btnMainMenu2
+        '
+        Me.btnMainMenu2.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnMainMenu2.Location = New System.Drawing.Point(3, 3)
+        Me.btnMainMenu2.Name = "btnMainMenu2"
+        Me.btnMainMenu2.Size = New System.Drawing.Size(200, 25)
+        Me.btnMainMenu2.TabIndex = 47
+        Me.btnMainMenu2.TabStop = False
+        Me.btnMainMenu2.Text = "Return to To List"
+        Me.btnMainMenu2.UseVisualStyleBackColor = True
+        '
+        'btnPrint
+        '
+        Me.btnPrint.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnPrint.Location = New System.Drawing.Point(667, 500)
+        Me.btnPrint.Name = "btnPrint"
+        Me.btnPrint.Size = New System.Drawing.Size(150, 50)
+        Me.btnPrint.TabIndex = 48
+        Me.btnPrint.TabStop = False
+        Me.btnPrint.Text = "Print"
+        Me.btnPrint.UseVisualStyleBackColor = True
+        '
+        'btnBack
+        '
+        Me.btnBack.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnBack.Location = New System.Drawing.Point(823, 500)
+        Me.btnBack.Name = "btnBack"
+        Me.btnBack.Size = New System.Drawing.Size(150, 50)
+        Me.btnBack.TabIndex = 49
+        Me.btnBack.TabStop = False
+        Me.btnBack.Text = "Back"
+        Me.btnBack.UseVisualStyleBackColor = True
+        '
+        'btnMainMenu4
+        '
+        Me.btnMainMenu4.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnMainMenu4.Location = New System.Drawing.Point(3, 3)
+        Me.btnMainMenu4.Name = "btnMainMenu4"
+        Me.btnMainMenu4.Size = New System.Drawing.Size(200, 25)
+        Me.btnMainMenu4.TabIndex = 87
+        Me.btnMainMenu4.TabStop = False
+        Me.btnMainMenu4.Text = "Return to To Do List"
+        Me.btnMainMenu4.UseVisualStyleBackColor = True
+        '
+        'txtNotes
+        '
+        Me.txtNotes.Font = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtNotes.Location = New System.Drawing.Point(137, 128)
+        Me.txtNotes.MaxLength = 65000
+        Me.txtNotes.Multiline = True
+        Me.txtNotes.Name = "txtNotes"
+        Me.txtNotes.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.txtNotes.Size = New System.Drawing.Size(705, 326)
+        Me.txtNotes.TabIndex = 79
+        '
+        'btnSaveNotes
+        '
+        Me.btnSaveNotes.Font = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnSaveNotes.ForeColor = System.Drawing.Color.Purple
+        Me.btnSaveNotes.Image = My.Resources.Resources._1save
+        Me.btnSaveNotes.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.btnSaveNotes.Location = New System.Drawing.Point(667, 500)
+        Me.btnSaveNotes.Name = "btnSaveNotes"
+        Me.btnSaveNotes.Size = New System.Drawing.Size(150, 45)
+        Me.btnSaveNotes.TabIndex = 57
+        Me.btnSaveNotes.TabStop = False
+        Me.btnSaveNotes.Text = "Save"
+        Me.btnSaveNotes.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.btnSaveNotes.UseVisualStyleBackColor = True
+        '
+        'btnBack3
+        '
+        Me.btnBack3.Font = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnBack3.Location = New System.Drawing.Point(823, 500)
+        Me.btnBack3.Name = "btnBack3"
+        Me.btnBack3.Size = New System.Drawing.Size(150, 45)
+        Me.btnBack3.TabIndex = 53
+        Me.btnBack3.TabStop = False
+        Me.btnBack3.Text = "Back"
+        Me.btnBack3.UseVisualStyleBackColor = True
+        '
+        'btnPrintNotes
+        '
+        Me.btnPrintNotes.Font = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnPrintNotes.Location = New System.Drawing.Point(511, 500)
+        Me.btnPrintNotes.Name = "btnPrintNotes"
+        Me.btnPrintNotes.Size = New System.Drawing.Size(150, 45)
+        Me.btnPrintNotes.TabIndex = 88
+        Me.btnPrintNotes.TabStop = False
+        Me.btnPrintNotes.Text = "Print"
+        Me.btnPrintNotes.UseVisualStyleBackColor = True
+        '
+        'btnMainMenu5
+        '
+        Me.btnMainMenu5.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnMainMenu5.Location = New System.Drawing.Point(3, 3)
+        Me.btnMainMenu5.Name = "btnMainMenu5"
+        Me.btnMainMenu5.Size = New System.Drawing.Size(200, 25)
+        Me.btnMainMenu5.TabIndex = 87
+        Me.btnMainMenu5.TabStop = False
+        Me.btnMainMenu5.Text = "Return to To Do List"
+        Me.btnMainMenu5.UseVisualStyleBackColor = True
+        '
+        'btnBack4
+        '
+        Me.btnBack4.Font = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnBack4.Location = New System.Drawing.Point(823, 500)
+        Me.btnBack4.Name = "btnBack4"
+        Me.btnBack4.Size = New System.Drawing.Size(150, 50)
+        Me.btnBack4.TabIndex = 53
+        Me.btnBack4.TabStop = False
+        Me.btnBack4.Text = "Back"
+        Me.btnBack4.UseVisualStyleBackColor = True
+        '
+        'txtDocDes
+        '
+        Me.txtDocDes.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtDocDes.Location = New System.Drawing.Point(136, 163)
+        Me.txtDocDes.MaxLength = 255
+        Me.txtDocDes.Multiline = True
+        Me.txtDocDes.Name = "txtDocDes"
+        Me.txtDocDes.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.txtDocDes.Size = New System.Drawing.Size(785, 55)
+        Me.txtDocDes.TabIndex = 94
+        '
+        'txtFilePath
+        '
+        Me.txtFilePath.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtFilePath.Location = New System.Drawing.Point(136, 125)
+        Me.txtFilePath.MaxLength = 100
+        Me.txtFilePath.Name = "txtFilePath"
+        Me.txtFilePath.Size = New System.Drawing.Size(785, 29)
+        Me.txtFilePath.TabIndex = 93
+        '
+        'btnSaveDoc
+        '
+        Me.btnSaveDoc.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnSaveDoc.Location = New System.Drawing.Point(137, 223)
+        Me.btnSaveDoc.Name = "btnSaveDoc"
+        Me.btnSaveDoc.Size = New System.Drawing.Size(150, 25)
+        Me.btnSaveDoc.TabIndex = 96
+        Me.btnSaveDoc.TabStop = False
+        Me.btnSaveDoc.Text = "Save Document"
+        Me.btnSaveDoc.UseVisualStyleBackColor = True
+        '
+        'btnDeleteDoc
+        '
+        Me.btnDeleteDoc.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnDeleteDoc.Location = New System.Drawing.Point(454, 226)
+        Me.btnDeleteDoc.Name = "btnDeleteDoc"
+        Me.btnDeleteDoc.Size = New System.Drawing.Size(150, 25)
+        Me.btnDeleteDoc.TabIndex = 97
+        Me.btnDeleteDoc.TabStop = False
+        Me.btnDeleteDoc.Text = "Delete Document"
+        Me.btnDeleteDoc.UseVisualStyleBackColor = True
+        '
+        'btnViewDoc
+        '
+        Me.btnViewDoc.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnViewDoc.Location = New System.Drawing.Point(771, 226)
+        Me.btnViewDoc.Name = "btnViewDoc"
+        Me.btnViewDoc.Size = New System.Drawing.Size(150, 25)
+        Me.btnViewDoc.TabIndex = 98
+        Me.btnViewDoc.TabStop = False
+        Me.btnViewDoc.Text = "View Document"
+        Me.btnViewDoc.UseVisualStyleBackColor = True
+        '
+        'btnMainMenu
+        '
+        Me.btnMainMenu.BackColor = System.Drawing.Color.LavenderBlush
+        Me.btnMainMenu.FlatAppearance.BorderColor = System.Drawing.Color.Fuchsia
+        Me.btnMainMenu.FlatAppearance.BorderSize = 0
+        Me.btnMainMenu.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnMainMenu.Location = New System.Drawing.Point(3, 3)
+        Me.btnMainMenu.Name = "btnMainMenu"
+        Me.btnMainMenu.Size = New System.Drawing.Size(200, 25)
+        Me.btnMainMenu.TabIndex = 54
+        Me.btnMainMenu.TabStop = False
+        Me.btnMainMenu.Text = "Return to To Do List"
+        Me.btnMainMenu.UseVisualStyleBackColor = True
+        '
+        'btnReports
+        '
+        Me.btnReports.BackColor = System.Drawing.Color.LavenderBlush
+        Me.btnReports.FlatAppearance.BorderColor = System.Drawing.Color.Fuchsia
+        Me.btnReports.FlatAppearance.BorderSize = 0
+        Me.btnReports.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnReports.Location = New System.Drawing.Point(3, 30)
+        Me.btnReports.Name = "btnReports"
+        Me.btnReports.Size = New System.Drawing.Size(200, 25)
+        Me.btnReports.TabIndex = 55
+        Me.btnReports.TabStop = False
+        Me.btnReports.Text = "Reports"
+        Me.btnReports.UseVisualStyleBackColor = True
+        '
+        'btnAttFil
+        '
+        Me.btnAttFil.BackColor = System.Drawing.Color.LavenderBlush
+        Me.btnAttFil.FlatAppearance.BorderColor = System.Drawing.Color.Fuchsia
+        Me.btnAttFil.FlatAppearance.BorderSize = 0
+        Me.btnAttFil.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnAttFil.Location = New System.Drawing.Point(3, 57)
+        Me.btnAttFil.Name = "btnAttFil"
+        Me.btnAttFil.Size = New System.Drawing.Size(200, 25)
+        Me.btnAttFil.TabIndex = 60
+        Me.btnAttFil.TabStop = False
+        Me.btnAttFil.Text = "Attached Files"
+        Me.btnAttFil.UseVisualStyleBackColor = True
+        '
+        'btnSuppliers
+        '
+        Me.btnSuppliers.BackColor = System.Drawing.Color.LavenderBlush
+        Me.btnSuppliers.FlatAppearance.BorderColor = System.Drawing.Color.Fuchsia
+        Me.btnSuppliers.FlatAppearance.BorderSize = 0
+        Me.btnSuppliers.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnSuppliers.Location = New System.Drawing.Point(773, 3)
+        Me.btnSuppliers.Name = "btnSuppliers"
+        Me.btnSuppliers.Size = New System.Drawing.Size(200, 25)
+        Me.btnSuppliers.TabIndex = 61
+        Me.btnSuppliers.TabStop = False
+        Me.btnSuppliers.Text = "Suppliers"
+        Me.btnSuppliers.UseVisualStyleBackColor = True
+        '
+        'btnCosts
+        '
+        Me.btnCosts.BackColor = System.Drawing.Color.LavenderBlush
+        Me.btnCosts.FlatAppearance.BorderColor = System.Drawing.Color.Fuchsia
+        Me.btnCosts.FlatAppearance.BorderSize = 0
+        Me.btnCosts.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnCosts.Location = New System.Drawing.Point(773, 30)
+        Me.btnCosts.Name = "btnCosts"
+        Me.btnCosts.Size = New System.Drawing.Size(200, 25)
+        Me.btnCosts.TabIndex = 62
+        Me.btnCosts.TabStop = False
+        Me.btnCosts.Text = "Costs"
+        Me.btnCosts.UseVisualStyleBackColor = True
+        '
+        'btnNot
+        '
+        Me.btnNot.BackColor = System.Drawing.Color.LavenderBlush
+        Me.btnNot.FlatAppearance.BorderColor = System.Drawing.Color.Fuchsia
+        Me.btnNot.FlatAppearance.BorderSize = 0
+        Me.btnNot.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnNot.Location = New System.Drawing.Point(773, 57)
+        Me.btnNot.Name = "btnNot"
+        Me.btnNot.Size = New System.Drawing.Size(200, 25)
+        Me.btnNot.TabIndex = 64
+        Me.btnNot.TabStop = False
+        Me.btnNot.Text = "Notes"
+        Me.btnNot.UseVisualStyleBackColor = True
+        '
+        'cboSupplier
+        '
+        Me.cboSupplier.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboSupplier.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboSupplier.FormattingEnabled = True
+        Me.cboSupplier.Location = New System.Drawing.Point(408, 94)
+        Me.cboSupplier.Name = "cboSupplier"
+        Me.cboSupplier.Size = New System.Drawing.Size(440, 26)
+        Me.cboSupplier.TabIndex = 1
+        '
+        'pnlReports
+        '
+        Me.pnlReports.AutoSize = True
+        Me.pnlReports.Controls.Add(Me.rad3)
+        Me.pnlReports.Controls.Add(Me.Label23)
+        Me.pnlReports.Controls.Add(Me.rad1)
+        Me.pnlReports.Controls.Add(Me.rad2)
+        Me.pnlReports.Controls.Add(Me.Label8)
+        Me.pnlReports.Controls.Add(Me.Label5)
+        Me.pnlReports.Controls.Add(Me.btnBack)
+        Me.pnlReports.Controls.Add(Me.btnPrint)
+        Me.pnlReports.Controls.Add(Me.btnMainMenu2)
+        Me.pnlReports.Controls.Add(Me.Label3)
+        Me.pnlReports.Location = New System.Drawing.Point(5, 90)
+        Me.pnlReports.Name = "pnlReports"
+        Me.pnlReports.Size = New System.Drawing.Size(979, 581)
+        Me.pnlReports.TabIndex = 50
+        Me.pnlReports.Visible = False
+        '
+        'rad3
+        '
+        Me.rad3.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.rad3.Location = New System.Drawing.Point(635, 191)
+        Me.rad3.Name = "rad3"
+        Me.rad3.Size = New System.Drawing.Size(20, 20)
+        Me.rad3.TabIndex = 75
+        Me.rad3.UseVisualStyleBackColor = True
+        '
+        'Label23
+        '
+        Me.Label23.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label23.Location = New System.Drawing.Point(314, 188)
+        Me.Label23.Name = "Label23"
+        Me.Label23.Size = New System.Drawing.Size(306, 27)
+        Me.Label23.TabIndex = 74
+        Me.Label23.Text = "Information, costs and notes"
+        Me.Label23.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'rad1
+        '
+        Me.rad1.Checked = True
+        Me.rad1.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.rad1.Location = New System.Drawing.Point(635, 125)
+        Me.rad1.Name = "rad1"
+        Me.rad1.Size = New System.Drawing.Size(20, 20)
+        Me.rad1.TabIndex = 73
+        Me.rad1.TabStop = True
+        Me.rad1.UseVisualStyleBackColor = True
+        '
+        'rad2
+        '
+        Me.rad2.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.rad2.Location = New System.Drawing.Point(635, 158)
+        Me.rad2.Name = "rad2"
+        Me.rad2.Size = New System.Drawing.Size(20, 20)
+        Me.rad2.TabIndex = 72
+        Me.rad2.UseVisualStyleBackColor = True
+        '
+        'Label8
+        '
+        Me.Label8.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label8.Location = New System.Drawing.Point(314, 155)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(306, 27)
+        Me.Label8.TabIndex = 71
+        Me.Label8.Text = "Information, supplier info and notes"
+        Me.Label8.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Label5
+        '
+        Me.Label5.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label5.Location = New System.Drawing.Point(314, 122)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(306, 27)
+        Me.Label5.TabIndex = 70
+        Me.Label5.Text = "Information and notes"
+        Me.Label5.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Label3
+        '
+        Me.Label3.Font = New System.Drawing.Font("Arial", 26.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label3.ForeColor = System.Drawing.Color.Black
+        Me.Label3.Location = New System.Drawing.Point(166, 14)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(646, 73)
+        Me.Label3.TabIndex = 50
+        Me.Label3.Text = "Wedding Breakfast Reports"
+        Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'pnlNotes
+        '
+        Me.pnlNotes.AutoSize = True
+        Me.pnlNotes.Controls.Add(Me.lblSupNam)
+        Me.pnlNotes.Controls.Add(Me.btnPrintNotes)
+        Me.pnlNotes.Controls.Add(Me.btnMainMenu4)
+        Me.pnlNotes.Controls.Add(Me.txtNotes)
+        Me.pnlNotes.Controls.Add(Me.Label29)
+        Me.pnlNotes.Controls.Add(Me.btnSaveNotes)
+        Me.pnlNotes.Controls.Add(Me.btnBack3)
+        Me.pnlNotes.Controls.Add(Me.Label30)
+        Me.pnlNotes.Location = New System.Drawing.Point(5, 90)
+        Me.pnlNotes.Name = "pnlNotes"
+        Me.pnlNotes.Size = New System.Drawing.Size(979, 581)
+        Me.pnlNotes.TabIndex = 53
+        '
+        'lblSupNam
+        '
+        Me.lblSupNam.Font = New System.Drawing.Font("Arial", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblSupNam.ForeColor = System.Drawing.Color.Black
+        Me.lblSupNam.Location = New System.Drawing.Point(131, 79)
+        Me.lblSupNam.Name = "lblSupNam"
+        Me.lblSupNam.Size = New System.Drawing.Size(717, 43)
+        Me.lblSupNam.TabIndex = 89
+        Me.lblSupNam.Text = "Wedding Breakfast"
+        Me.lblSupNam.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'Label29
+        '
+        Me.Label29.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label29.Location = New System.Drawing.Point(19, 513)
+        Me.Label29.Name = "Label29"
+        Me.Label29.Size = New System.Drawing.Size(486, 25)
+        Me.Label29.TabIndex = 58
+        Me.Label29.Text = "Enter your Notes, and then click on Save"
+        Me.Label29.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'Label30
+        '
+        Me.Label30.Font = New System.Drawing.Font("Arial", 26.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label30.ForeColor = System.Drawing.Color.Black
+        Me.Label30.Location = New System.Drawing.Point(131, 12)
+        Me.Label30.Name = "Label30"
+        Me.Label30.Size = New System.Drawing.Size(717, 73)
+        Me.Label30.TabIndex = 50
+        Me.Label30.Text = "To Do List Notes"
+        Me.Label30.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'pnlAttach
+        '
+        Me.pnlAttach.AutoSize = True
+        Me.pnlAttach.Controls.Add(Me.btnViewDoc)
+        Me.pnlAttach.Controls.Add(Me.btnDeleteDoc)
+        Me.pnlAttach.Controls.Add(Me.btnSaveDoc)
+        Me.pnlAttach.Controls.Add(Me.btnSelectFile)
+        Me.pnlAttach.Controls.Add(Me.Label20)
+        Me.pnlAttach.Controls.Add(Me.txtDocDes)
+        Me.pnlAttach.Controls.Add(Me.Label21)
+        Me.pnlAttach.Controls.Add(Me.txtFilePath)
+        Me.pnlAttach.Controls.Add(Me.grdDocs)
+        Me.pnlAttach.Controls.Add(Me.lblSupNam2)
+        Me.pnlAttach.Controls.Add(Me.btnMainMenu5)
+        Me.pnlAttach.Controls.Add(Me.btnBack4)
+        Me.pnlAttach.Controls.Add(Me.Label22)
+        Me.pnlAttach.Location = New System.Drawing.Point(5, 90)
+        Me.pnlAttach.Name = "pnlAttach"
+        Me.pnlAttach.Size = New System.Drawing.Size(979, 578)
+        Me.pnlAttach.TabIndex = 54
+        '
+        'btnSelectFile
+        '
+        Me.btnSelectFile.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnSelectFile.Location = New System.Drawing.Point(927, 124)
+        Me.btnSelectFile.Name = "btnSelectFile"
+        Me.btnSelectFile.Size = New System.Drawing.Size(32, 32)
+        Me.btnSelectFile.TabIndex = 95
+        Me.btnSelectFile.TabStop = False
+        Me.btnSelectFile.Text = "..."
+        Me.btnSelectFile.UseVisualStyleBackColor = True
+        '
+        'Label20
+        '
+        Me.Label20.AutoSize = True
+        Me.Label20.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label20.Location = New System.Drawing.Point(18, 166)
+        Me.Label20.Name = "Label20"
+        Me.Label20.Size = New System.Drawing.Size(106, 22)
+        Me.Label20.TabIndex = 92
+        Me.Label20.Text = "Description"
+        '
+        'Label21
+        '
+        Me.Label21.AutoSize = True
+        Me.Label21.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label21.Location = New System.Drawing.Point(18, 128)
+        Me.Label21.Name = "Label21"
+        Me.Label21.Size = New System.Drawing.Size(93, 22)
+        Me.Label21.TabIndex = 91
+        Me.Label21.Text = "File name"
+        '
+        'grdDocs
+        '
+        Me.grdDocs.AllowUserToAddRows = False
+        Me.grdDocs.AllowUserToDeleteRows = False
+        Me.grdDocs.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.grdDocs.AutoSizeRowsMode = System.Windows.Forms.DataGridViewAutoSizeRowsMode.AllCells
+        Me.grdDocs.ColumnHeadersHeight = 26
+        Me.grdDocs.Location = New System.Drawing.Point(19, 273)
+        Me.grdDocs.MultiSelect = False
+        Me.grdDocs.Name = "grdDocs"
+        Me.grdDocs.ReadOnly = True
+        Me.grdDocs.Size = New System.Drawing.Size(940, 217)
+        Me.grdDocs.TabIndex = 90
+        '
+        'lblSupNam2
+        '
+        Me.lblSupNam2.Font = New System.Drawing.Font("Arial", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblSupNam2.ForeColor = System.Drawing.Color.Black
+        Me.lblSupNam2.Location = New System.Drawing.Point(131, 80)
+        Me.lblSupNam2.Name = "lblSupNam2"
+        Me.lblSupNam2.Size = New System.Drawing.Size(717, 43)
+        Me.lblSupNam2.TabIndex = 89
+        Me.lblSupNam2.Text = "Wedding Breakfast"
+        Me.lblSupNam2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'Label22
+        '
+        Me.Label22.Font = New System.Drawing.Font("Arial", 26.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label22.ForeColor = System.Drawing.Color.Black
+        Me.Label22.Location = New System.Drawing.Point(131, 12)
+        Me.Label22.Name = "Label22"
+        Me.Label22.Size = New System.Drawing.Size(717, 73)
+        Me.Label22.TabIndex = 50
+        Me.Label22.Text = "Attached Files"
+        Me.Label22.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'OpenFileDialog1
+        '
+        Me.OpenFileDialog1.FileName = "OpenFileDialog1"
+        '
+        'Label1
+        '
+        Me.Label1.Font = New System.Drawing.Font("Arial", 26.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.Color.Black
+        Me.Label1.Location = New System.Drawing.Point(217, 6)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(545, 73)
+        Me.Label1.TabIndex = 50
+        Me.Label1.Text = "Wedding Breakfast"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'pnlToDoItem
+        '
+        Me.pnlToDoItem.AutoSize = True
+        Me.pnlToDoItem.Controls.Add(Me.txtCCovDes)
+        Me.pnlToDoItem.Controls.Add(Me.txtCCovNum)
+        Me.pnlToDoItem.Controls.Add(Me.Label36)
+        Me.pnlToDoItem.Controls.Add(Me.txtCovDes)
+        Me.pnlToDoItem.Controls.Add(Me.txtCovNum)
+        Me.pnlToDoItem.Controls.Add(Me.Label37)
+        Me.pnlToDoItem.Controls.Add(Me.txtNapDes)
+        Me.pnlToDoItem.Controls.Add(Me.txtNapNum)
+        Me.pnlToDoItem.Controls.Add(Me.Label39)
+        Me.pnlToDoItem.Controls.Add(Me.txtCenDes)
+        Me.pnlToDoItem.Controls.Add(Me.txtCenNum)
+        Me.pnlToDoItem.Controls.Add(Me.Label40)
+        Me.pnlToDoItem.Controls.Add(Me.txtCanDes)
+        Me.pnlToDoItem.Controls.Add(Me.txtCanNum)
+        Me.pnlToDoItem.Controls.Add(Me.Label41)
+        Me.pnlToDoItem.Controls.Add(Me.txtTabDes)
+        Me.pnlToDoItem.Controls.Add(Me.txtTabNum)
+        Me.pnlToDoItem.Controls.Add(Me.Label34)
+        Me.pnlToDoItem.Controls.Add(Me.txtBalDes)
+        Me.pnlToDoItem.Controls.Add(Me.txtBalNum)
+        Me.pnlToDoItem.Controls.Add(Me.Label35)
+        Me.pnlToDoItem.Controls.Add(Me.txtCardDes)
+        Me.pnlToDoItem.Controls.Add(Me.txtCardNum)
+        Me.pnlToDoItem.Controls.Add(Me.Label32)
+        Me.pnlToDoItem.Controls.Add(Me.txtConDes)
+        Me.pnlToDoItem.Controls.Add(Me.txtConNum)
+        Me.pnlToDoItem.Controls.Add(Me.Label33)
+        Me.pnlToDoItem.Controls.Add(Me.Label27)
+        Me.pnlToDoItem.Controls.Add(Me.Label28)
+        Me.pnlToDoItem.Controls.Add(Me.txtCamDes)
+        Me.pnlToDoItem.Controls.Add(Me.txtCamNum)
+        Me.pnlToDoItem.Controls.Add(Me.Label31)
+        Me.pnlToDoItem.Controls.Add(Me.Label26)
+        Me.pnlToDoItem.Controls.Add(Me.Label18)
+        Me.pnlToDoItem.Controls.Add(Me.txtFavDes)
+        Me.pnlToDoItem.Controls.Add(Me.txtFavNum)
+        Me.pnlToDoItem.Controls.Add(Me.Label16)
+        Me.pnlToDoItem.Controls.Add(Me.txtItem)
+        Me.pnlToDoItem.Controls.Add(Me.Label15)
+        Me.pnlToDoItem.Controls.Add(Me.chkToast)
+        Me.pnlToDoItem.Controls.Add(Me.txtSpeech)
+        Me.pnlToDoItem.Controls.Add(Me.Label13)
+        Me.pnlToDoItem.Controls.Add(Me.Label14)
+        Me.pnlToDoItem.Controls.Add(Me.txtBrekTime)
+        Me.pnlToDoItem.Controls.Add(Me.txtBrekLoc)
+        Me.pnlToDoItem.Controls.Add(Me.Label9)
+        Me.pnlToDoItem.Controls.Add(Me.Label6)
+        Me.pnlToDoItem.Controls.Add(Me.datConf)
+        Me.pnlToDoItem.Controls.Add(Me.chkConf)
+        Me.pnlToDoItem.Controls.Add(Me.Label12)
+        Me.pnlToDoItem.Controls.Add(Me.datProv)
+        Me.pnlToDoItem.Controls.Add(Me.chkProv)
+        Me.pnlToDoItem.Controls.Add(Me.Label11)
+        Me.pnlToDoItem.Controls.Add(Me.datCons)
+        Me.pnlToDoItem.Controls.Add(Me.chkCons)
+        Me.pnlToDoItem.Controls.Add(Me.Label17)
+        Me.pnlToDoItem.Controls.Add(Me.Label10)
+        Me.pnlToDoItem.Controls.Add(Me.Label19)
+        Me.pnlToDoItem.Controls.Add(Me.cboSupplier)
+        Me.pnlToDoItem.Controls.Add(Me.btnNot)
+        Me.pnlToDoItem.Controls.Add(Me.btnCosts)
+        Me.pnlToDoItem.Controls.Add(Me.btnSuppliers)
+        Me.pnlToDoItem.Controls.Add(Me.btnAttFil)
+        Me.pnlToDoItem.Controls.Add(Me.btnReports)
+        Me.pnlToDoItem.Controls.Add(Me.btnMainMenu)
+        Me.pnlToDoItem.Controls.Add(Me.Label1)
+        Me.pnlToDoItem.Controls.Add(Me.btnSave)
+        Me.pnlToDoItem.Controls.Add(Me.btnCancel)
+        Me.pnlToDoItem.Controls.Add(Me.btnUpdate)
+        Me.pnlToDoItem.Controls.Add(Me.btnDelete)
+        Me.pnlToDoItem.Location = New System.Drawing.Point(5, 90)
+        Me.pnlToDoItem.Name = "pnlToDoItem"
+        Me.pnlToDoItem.Size = New System.Drawing.Size(979, 581)
+        Me.pnlToDoItem.TabIndex = 51
+        Me.pnlToDoItem.Visible = False
+        '
+        'txtCCovDes
+        '
+        Me.txtCCovDes.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCCovDes.Location = New System.Drawing.Point(697, 377)
+        Me.txtCCovDes.MaxLength = 50
+        Me.txtCCovDes.Name = "txtCCovDes"
+        Me.txtCCovDes.Size = New System.Drawing.Size(268, 26)
+        Me.txtCCovDes.TabIndex = 29
+        '
+        'txtCCovNum
+        '
+        Me.txtCCovNum.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCCovNum.Location = New System.Drawing.Point(625, 377)
+        Me.txtCCovNum.MaxLength = 3
+        Me.txtCCovNum.Name = "txtCCovNum"
+        Me.txtCCovNum.Size = New System.Drawing.Size(53, 26)
+        Me.txtCCovNum.TabIndex = 28
+        '
+        'Label36
+        '
+        Me.Label36.AutoSize = True
+        Me.Label36.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label36.Location = New System.Drawing.Point(442, 380)
+        Me.Label36.Name = "Label36"
+        Me.Label36.Size = New System.Drawing.Size(96, 18)
+        Me.Label36.TabIndex = 155
+        Me.Label36.Text = "Chair covers"
+        '
+        'txtCovDes
+        '
+        Me.txtCovDes.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCovDes.Location = New System.Drawing.Point(163, 404)
+        Me.txtCovDes.MaxLength = 50
+        Me.txtCovDes.Name = "txtCovDes"
+        Me.txtCovDes.Size = New System.Drawing.Size(268, 26)
+        Me.txtCovDes.TabIndex = 17
+        '
+        'txtCovNum
+        '
+        Me.txtCovNum.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCovNum.Location = New System.Drawing.Point(105, 404)
+        Me.txtCovNum.MaxLength = 3
+        Me.txtCovNum.Name = "txtCovNum"
+        Me.txtCovNum.Size = New System.Drawing.Size(53, 26)
+        Me.txtCovNum.TabIndex = 16
+        '
+        'Label37
+        '
+        Me.Label37.AutoSize = True
+        Me.Label37.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label37.Location = New System.Drawing.Point(8, 407)
+        Me.Label37.Name = "Label37"
+        Me.Label37.Size = New System.Drawing.Size(97, 18)
+        Me.Label37.TabIndex = 152
+        Me.Label37.Text = "Table covers"
+        '
+        'txtNapDes
+        '
+        Me.txtNapDes.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtNapDes.Location = New System.Drawing.Point(163, 377)
+        Me.txtNapDes.MaxLength = 50
+        Me.txtNapDes.Name = "txtNapDes"
+        Me.txtNapDes.Size = New System.Drawing.Size(268, 26)
+        Me.txtNapDes.TabIndex = 15
+        '
+        'txtNapNum
+        '
+        Me.txtNapNum.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtNapNum.Location = New System.Drawing.Point(105, 377)
+        Me.txtNapNum.MaxLength = 3
+        Me.txtNapNum.Name = "txtNapNum"
+        Me.txtNapNum.Size = New System.Drawing.Size(53, 26)
+        Me.txtNapNum.TabIndex = 14
+        '
+        'Label39
+        '
+        Me.Label39.AutoSize = True
+        Me.Label39.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label39.Location = New System.Drawing.Point(8, 380)
+        Me.Label39.Name = "Label39"
+        Me.Label39.Size = New System.Drawing.Size(65, 18)
+        Me.Label39.TabIndex = 146
+        Me.Label39.Text = "Napkins"
+        '
+        'txtCenDes
+        '
+        Me.txtCenDes.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCenDes.Location = New System.Drawing.Point(697, 350)
+        Me.txtCenDes.MaxLength = 50
+        Me.txtCenDes.Name = "txtCenDes"
+        Me.txtCenDes.Size = New System.Drawing.Size(268, 26)
+        Me.txtCenDes.TabIndex = 25
+        '
+        'txtCenNum
+        '
+        Me.txtCenNum.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCenNum.Location = New System.Drawing.Point(625, 350)
+        Me.txtCenNum.MaxLength = 3
+        Me.txtCenNum.Name = "txtCenNum"
+        Me.txtCenNum.Size = New System.Drawing.Size(53, 26)
+        Me.txtCenNum.TabIndex = 24
+        '
+        'Label40
+        '
+        Me.Label40.AutoSize = True
+        Me.Label40.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label40.Location = New System.Drawing.Point(442, 353)
+        Me.Label40.Name = "Label40"
+        Me.Label40.Size = New System.Drawing.Size(178, 18)
+        Me.Label40.TabIndex = 143
+        Me.Label40.Text = "Centerpiece (non flower)"
+        '
+        'txtCanDes
+        '
+        Me.txtCanDes.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCanDes.Location = New System.Drawing.Point(163, 350)
+        Me.txtCanDes.MaxLength = 50
+        Me.txtCanDes.Name = "txtCanDes"
+        Me.txtCanDes.Size = New System.Drawing.Size(268, 26)
+        Me.txtCanDes.TabIndex = 13
+        '
+        'txtCanNum
+        '
+        Me.txtCanNum.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCanNum.Location = New System.Drawing.Point(105, 350)
+        Me.txtCanNum.MaxLength = 3
+        Me.txtCanNum.Name = "txtCanNum"
+        Me.txtCanNum.Size = New System.Drawing.Size(53, 26)
+        Me.txtCanNum.TabIndex = 12
+        '
+        'Label41
+        '
+        Me.Label41.AutoSize = True
+        Me.Label41.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label41.Location = New System.Drawing.Point(8, 353)
+        Me.Label41.Name = "Label41"
+        Me.Label41.Size = New System.Drawing.Size(66, 18)
+        Me.Label41.TabIndex = 140
+        Me.Label41.Text = "Candles"
+        '
+        'txtTabDes
+        '
+        Me.txtTabDes.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtTabDes.Location = New System.Drawing.Point(697, 322)
+        Me.txtTabDes.MaxLength = 50
+        Me.txtTabDes.Name = "txtTabDes"
+        Me.txtTabDes.Size = New System.Drawing.Size(268, 26)
+        Me.txtTabDes.TabIndex = 23
+        '
+        'txtTabNum
+        '
+        Me.txtTabNum.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtTabNum.Location = New System.Drawing.Point(625, 322)
+        Me.txtTabNum.MaxLength = 3
+        Me.txtTabNum.Name = "txtTabNum"
+        Me.txtTabNum.Size = New System.Drawing.Size(53, 26)
+        Me.txtTabNum.TabIndex = 22
+        '
+        'Label34
+        '
+        Me.Label34.AutoSize = True
+        Me.Label34.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label34.Location = New System.Drawing.Point(442, 325)
+        Me.Label34.Name = "Label34"
+        Me.Label34.Size = New System.Drawing.Size(145, 18)
+        Me.Label34.TabIndex = 137
+        Me.Label34.Text = "Table entertainment"
+        '
+        'txtBalDes
+        '
+        Me.txtBalDes.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtBalDes.Location = New System.Drawing.Point(163, 322)
+        Me.txtBalDes.MaxLength = 50
+        Me.txtBalDes.Name = "txtBalDes"
+        Me.txtBalDes.Size = New System.Drawing.Size(268, 26)
+        Me.txtBalDes.TabIndex = 11
+        '
+        'txtBalNum
+        '
+        Me.txtBalNum.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtBalNum.Location = New System.Drawing.Point(105, 322)
+        Me.txtBalNum.MaxLength = 3
+        Me.txtBalNum.Name = "txtBalNum"
+        Me.txtBalNum.Size = New System.Drawing.Size(53, 26)
+        Me.txtBalNum.TabIndex = 10
+        '
+        'Label35
+        '
+        Me.Label35.AutoSize = True
+        Me.Label35.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label35.Location = New System.Drawing.Point(8, 325)
+        Me.Label35.Name = "Label35"
+        Me.Label35.Size = New System.Drawing.Size(68, 18)
+        Me.Label35.TabIndex = 134
+        Me.Label35.Text = "Balloons"
+        '
+        'txtCardDes
+        '
+        Me.txtCardDes.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCardDes.Location = New System.Drawing.Point(697, 295)
+        Me.txtCardDes.MaxLength = 50
+        Me.txtCardDes.Name = "txtCardDes"
+        Me.txtCardDes.Size = New System.Drawing.Size(268, 26)
+        Me.txtCardDes.TabIndex = 21
+        '
+        'txtCardNum
+        '
+        Me.txtCardNum.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCardNum.Location = New System.Drawing.Point(625, 295)
+        Me.txtCardNum.MaxLength = 3
+        Me.txtCardNum.Name = "txtCardNum"
+        Me.txtCardNum.Size = New System.Drawing.Size(53, 26)
+        Me.txtCardNum.TabIndex = 20
+        '
+        'Label32
+        '
+        Me.Label32.AutoSize = True
+        Me.Label32.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label32.Location = New System.Drawing.Point(442, 298)
+        Me.Label32.Name = "Label32"
+        Me.Label32.Size = New System.Drawing.Size(98, 18)
+        Me.Label32.TabIndex = 131
+        Me.Label32.Text = "Card holders"
+        '
+        'txtConDes
+        '
+        Me.txtConDes.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtConDes.Location = New System.Drawing.Point(163, 295)
+        Me.txtConDes.MaxLength = 50
+        Me.txtConDes.Name = "txtConDes"
+        Me.txtConDes.Size = New System.Drawing.Size(268, 26)
+        Me.txtConDes.TabIndex = 9
+        '
+        'txtConNum
+        '
+        Me.txtConNum.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtConNum.Location = New System.Drawing.Point(105, 295)
+        Me.txtConNum.MaxLength = 3
+        Me.txtConNum.Name = "txtConNum"
+        Me.txtConNum.Size = New System.Drawing.Size(53, 26)
+        Me.txtConNum.TabIndex = 8
+        '
+        'Label33
+        '
+        Me.Label33.AutoSize = True
+        Me.Label33.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label33.Location = New System.Drawing.Point(8, 298)
+        Me.Label33.Name = "Label33"
+        Me.Label33.Size = New System.Drawing.Size(62, 18)
+        Me.Label33.TabIndex = 128
+        Me.Label33.Text = "Confetti"
+        '
+        'Label27
+        '
+        Me.Label27.AutoSize = True
+        Me.Label27.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label27.Location = New System.Drawing.Point(787, 243)
+        Me.Label27.Name = "Label27"
+        Me.Label27.Size = New System.Drawing.Size(88, 18)
+        Me.Label27.TabIndex = 127
+        Me.Label27.Text = "Description"
+        Me.Label27.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'Label28
+        '
+        Me.Label28.AutoSize = True
+        Me.Label28.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label28.Location = New System.Drawing.Point(620, 243)
+        Me.Label28.Name = "Label28"
+        Me.Label28.Size = New System.Drawing.Size(63, 18)
+        Me.Label28.TabIndex = 126
+        Me.Label28.Text = "Number"
+        Me.Label28.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'txtCamDes
+        '
+        Me.txtCamDes.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCamDes.Location = New System.Drawing.Point(697, 268)
+        Me.txtCamDes.MaxLength = 50
+        Me.txtCamDes.Name = "txtCamDes"
+        Me.txtCamDes.Size = New System.Drawing.Size(268, 26)
+        Me.txtCamDes.TabIndex = 19
+        '
+        'txtCamNum
+        '
+        Me.txtCamNum.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtCamNum.Location = New System.Drawing.Point(625, 268)
+        Me.txtCamNum.MaxLength = 3
+        Me.txtCamNum.Name = "txtCamNum"
+        Me.txtCamNum.Size = New System.Drawing.Size(53, 26)
+        Me.txtCamNum.TabIndex = 18
+        '
+        'Label31
+        '
+        Me.Label31.AutoSize = True
+        Me.Label31.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label31.Location = New System.Drawing.Point(442, 271)
+        Me.Label31.Name = "Label31"
+        Me.Label31.Size = New System.Drawing.Size(73, 18)
+        Me.Label31.TabIndex = 123
+        Me.Label31.Text = "Cameras"
+        '
+        'Label26
+        '
+        Me.Label26.AutoSize = True
+        Me.Label26.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label26.Location = New System.Drawing.Point(253, 243)
+        Me.Label26.Name = "Label26"
+        Me.Label26.Size = New System.Drawing.Size(88, 18)
+        Me.Label26.TabIndex = 122
+        Me.Label26.Text = "Description"
+        Me.Label26.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'Label18
+        '
+        Me.Label18.AutoSize = True
+        Me.Label18.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label18.Location = New System.Drawing.Point(100, 243)
+        Me.Label18.Name = "Label18"
+        Me.Label18.Size = New System.Drawing.Size(63, 18)
+        Me.Label18.TabIndex = 121
+        Me.Label18.Text = "Number"
+        Me.Label18.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'txtFavDes
+        '
+        Me.txtFavDes.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtFavDes.Location = New System.Drawing.Point(163, 268)
+        Me.txtFavDes.MaxLength = 50
+        Me.txtFavDes.Name = "txtFavDes"
+        Me.txtFavDes.Size = New System.Drawing.Size(268, 26)
+        Me.txtFavDes.TabIndex = 7
+        '
+        'txtFavNum
+        '
+        Me.txtFavNum.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtFavNum.Location = New System.Drawing.Point(105, 268)
+        Me.txtFavNum.MaxLength = 3
+        Me.txtFavNum.Name = "txtFavNum"
+        Me.txtFavNum.Size = New System.Drawing.Size(53, 26)
+        Me.txtFavNum.TabIndex = 6
+        '
+        'Label16
+        '
+        Me.Label16.AutoSize = True
+        Me.Label16.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label16.Location = New System.Drawing.Point(8, 271)
+        Me.Label16.Name = "Label16"
+        Me.Label16.Size = New System.Drawing.Size(64, 18)
+        Me.Label16.TabIndex = 118
+        Me.Label16.Text = "Favours"
+        '
+        'txtItem
+        '
+        Me.txtItem.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtItem.Location = New System.Drawing.Point(697, 404)
+        Me.txtItem.MaxLength = 255
+        Me.txtItem.Name = "txtItem"
+        Me.txtItem.Size = New System.Drawing.Size(268, 26)
+        Me.txtItem.TabIndex = 30
+        '
+        'Label15
+        '
+        Me.Label15.AutoSize = True
+        Me.Label15.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label15.Location = New System.Drawing.Point(442, 407)
+        Me.Label15.Name = "Label15"
+        Me.Label15.Size = New System.Drawing.Size(211, 18)
+        Me.Label15.TabIndex = 116
+        Me.Label15.Text = "Cutlery, crockery and glasses"
+        '
+        'chkToast
+        '
+        Me.chkToast.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkToast.Location = New System.Drawing.Point(816, 149)
+        Me.chkToast.Name = "chkToast"
+        Me.chkToast.Size = New System.Drawing.Size(32, 20)
+        Me.chkToast.TabIndex = 4
+        Me.chkToast.UseVisualStyleBackColor = True
+        '
+        'txtSpeech
+        '
+        Me.txtSpeech.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtSpeech.Location = New System.Drawing.Point(408, 172)
+        Me.txtSpeech.MaxLength = 255
+        Me.txtSpeech.Name = "txtSpeech"
+        Me.txtSpeech.Size = New System.Drawing.Size(440, 26)
+        Me.txtSpeech.TabIndex = 5
+        '
+        'Label13
+        '
+        Me.Label13.AutoSize = True
+        Me.Label13.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label13.Location = New System.Drawing.Point(400, 216)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(178, 22)
+        Me.Label13.TabIndex = 111
+        Me.Label13.Text = "Table decorations"
+        '
+        'Label14
+        '
+        Me.Label14.AutoSize = True
+        Me.Label14.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label14.Location = New System.Drawing.Point(130, 176)
+        Me.Label14.Name = "Label14"
+        Me.Label14.Size = New System.Drawing.Size(137, 18)
+        Me.Label14.TabIndex = 109
+        Me.Label14.Text = "Order of speeches"
+        '
+        'txtBrekTime
+        '
+        Me.txtBrekTime.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtBrekTime.Location = New System.Drawing.Point(408, 146)
+        Me.txtBrekTime.MaxLength = 5
+        Me.txtBrekTime.Name = "txtBrekTime"
+        Me.txtBrekTime.Size = New System.Drawing.Size(146, 26)
+        Me.txtBrekTime.TabIndex = 3
+        '
+        'txtBrekLoc
+        '
+        Me.txtBrekLoc.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtBrekLoc.Location = New System.Drawing.Point(408, 120)
+        Me.txtBrekLoc.MaxLength = 255
+        Me.txtBrekLoc.Name = "txtBrekLoc"
+        Me.txtBrekLoc.Size = New System.Drawing.Size(440, 26)
+        Me.txtBrekLoc.TabIndex = 2
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label9.Location = New System.Drawing.Point(664, 150)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(104, 18)
+        Me.Label9.TabIndex = 95
+        Me.Label9.Text = "Toastmaster?"
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label6.Location = New System.Drawing.Point(130, 150)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(43, 18)
+        Me.Label6.TabIndex = 93
+        Me.Label6.Text = "Time"
+        '
+        'datConf
+        '
+        Me.datConf.CalendarFont = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.datConf.CustomFormat = "dd/mm/yyyy"
+        Me.datConf.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.datConf.Location = New System.Drawing.Point(407, 517)
+        Me.datConf.Name = "datConf"
+        Me.datConf.Size = New System.Drawing.Size(250, 26)
+        Me.datConf.TabIndex = 36
+        Me.datConf.Visible = False
+        '
+        'chkConf
+        '
+        Me.chkConf.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkConf.Location = New System.Drawing.Point(381, 520)
+        Me.chkConf.Name = "chkConf"
+        Me.chkConf.Size = New System.Drawing.Size(32, 20)
+        Me.chkConf.TabIndex = 35
+        Me.chkConf.UseVisualStyleBackColor = True
+        '
+        'Label12
+        '
+        Me.Label12.AutoSize = True
+        Me.Label12.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label12.Location = New System.Drawing.Point(130, 521)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(175, 18)
+        Me.Label12.TabIndex = 106
+        Me.Label12.Text = "Date booking confirmed"
+        '
+        'datProv
+        '
+        Me.datProv.CalendarFont = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.datProv.CustomFormat = "dd/mm/yyyy"
+        Me.datProv.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.datProv.Location = New System.Drawing.Point(407, 489)
+        Me.datProv.Name = "datProv"
+        Me.datProv.Size = New System.Drawing.Size(250, 26)
+        Me.datProv.TabIndex = 34
+        Me.datProv.Visible = False
+        '
+        'chkProv
+        '
+        Me.chkProv.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkProv.Location = New System.Drawing.Point(381, 492)
+        Me.chkProv.Name = "chkProv"
+        Me.chkProv.Size = New System.Drawing.Size(32, 20)
+        Me.chkProv.TabIndex = 33
+        Me.chkProv.UseVisualStyleBackColor = True
+        '
+        'Label11
+        '
+        Me.Label11.AutoSize = True
+        Me.Label11.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label11.Location = New System.Drawing.Point(130, 493)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(188, 18)
+        Me.Label11.TabIndex = 103
+        Me.Label11.Text = "Date provisionally booked"
+        '
+        'datCons
+        '
+        Me.datCons.CalendarFont = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.datCons.CustomFormat = "dd/mm/yyyy"
+        Me.datCons.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.datCons.Location = New System.Drawing.Point(407, 461)
+        Me.datCons.Name = "datCons"
+        Me.datCons.Size = New System.Drawing.Size(250, 26)
+        Me.datCons.TabIndex = 32
+        Me.datCons.Visible = False
+        '
+        'chkCons
+        '
+        Me.chkCons.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkCons.Location = New System.Drawing.Point(381, 464)
+        Me.chkCons.Name = "chkCons"
+        Me.chkCons.Size = New System.Drawing.Size(32, 20)
+        Me.chkCons.TabIndex = 31
+        Me.chkCons.UseVisualStyleBackColor = True
+        '
+        'Label17
+        '
+        Me.Label17.AutoSize = True
+        Me.Label17.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label17.Location = New System.Drawing.Point(130, 465)
+        Me.Label17.Name = "Label17"
+        Me.Label17.Size = New System.Drawing.Size(145, 18)
+        Me.Label17.TabIndex = 100
+        Me.Label17.Text = "Date of consultation"
+        '
+        'Label10
+        '
+        Me.Label10.AutoSize = True
+        Me.Label10.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label10.Location = New System.Drawing.Point(130, 124)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(68, 18)
+        Me.Label10.TabIndex = 91
+        Me.Label10.Text = "Location"
+        '
+        'Label19
+        '
+        Me.Label19.AutoSize = True
+        Me.Label19.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label19.Location = New System.Drawing.Point(130, 98)
+        Me.Label19.Name = "Label19"
+        Me.Label19.Size = New System.Drawing.Size(109, 18)
+        Me.Label19.TabIndex = 80
+        Me.Label19.Text = "Supplier name"
+        '
+        'btnSave
+        '
+        Me.btnSave.BackColor = System.Drawing.Color.Silver
+        Me.btnSave.Font = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnSave.ForeColor = System.Drawing.Color.Purple
+        Me.btnSave.Image = My.Resources.Resources._1save
+        Me.btnSave.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.btnSave.Location = New System.Drawing.Point(823, 461)
+        Me.btnSave.Name = "btnSave"
+        Me.btnSave.Size = New System.Drawing.Size(150, 45)
+        Me.btnSave.TabIndex = 67
+        Me.btnSave.TabStop = False
+        Me.btnSave.Text = "Save"
+        Me.btnSave.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.btnSave.UseVisualStyleBackColor = True
+        Me.btnSave.Visible = False
+        '
+        'btnCancel
+        '
+        Me.btnCancel.BackColor = System.Drawing.Color.LavenderBlush
+        Me.btnCancel.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnCancel.FlatAppearance.BorderColor = System.Drawing.Color.White
+        Me.btnCancel.Font = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnCancel.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.btnCancel.Image = My.Resources.Resources._1cancel
+        Me.btnCancel.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.btnCancel.Location = New System.Drawing.Point(823, 513)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(150, 45)
+        Me.btnCancel.TabIndex = 157
+        Me.btnCancel.TabStop = False
+        Me.btnCancel.Text = "Cancel"
+        Me.btnCancel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.btnCancel.UseVisualStyleBackColor = True
+        Me.btnCancel.Visible = False
+        '
+        'btnUpdate
+        '
+        Me.btnUpdate.BackColor = System.Drawing.Color.LavenderBlush
+        Me.btnUpdate.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btnUpdate.Font = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnUpdate.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.btnUpdate.Image = My.Resources.Resources._1update
+        Me.btnUpdate.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.btnUpdate.Location = New System.Drawing.Point(823, 461)
+        Me.btnUpdate.Name = "btnUpdate"
+        Me.btnUpdate.Size = New System.Drawing.Size(150, 45)
+        Me.btnUpdate.TabIndex = 156
+        Me.btnUpdate.TabStop = False
+        Me.btnUpdate.Text = "Update"
+        Me.btnUpdate.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.btnUpdate.UseVisualStyleBackColor = True
+        '
+        'btnDelete
+        '
+        Me.btnDelete.BackColor = System.Drawing.Color.LavenderBlush
+        Me.btnDelete.Font = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnDelete.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.btnDelete.Image = My.Resources.Resources._1delete
+        Me.btnDelete.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.btnDelete.Location = New System.Drawing.Point(823, 513)
+        Me.btnDelete.Name = "btnDelete"
+        Me.btnDelete.Size = New System.Drawing.Size(150, 45)
+        Me.btnDelete.TabIndex = 158
+        Me.btnDelete.TabStop = False
+        Me.btnDelete.Text = "Delete"
+        Me.btnDelete.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.btnDelete.UseVisualStyleBackColor = True
+        '
+        'frmBreakfast
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScroll = True
+        Me.BackColor = System.Drawing.Color.LavenderBlush
+        Me.ClientSize = New System.Drawing.Size(1007, 687)
+        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.pnlNotes)
+        Me.Controls.Add(Me.pnlReports)
+        Me.Controls.Add(Me.pnlToDoItem)
+        Me.Controls.Add(Me.pnlAttach)
+        Me.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MaximizeBox = False
+        Me.Name = "frmBreakfast"
+        Me.Text = "PrireVel Wedding Planner - Wedding Breakfast"
+        Me.Panel1.ResumeLayout(False)
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.picBoxHELP, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pnlReports.ResumeLayout(False)
+        Me.pnlNotes.ResumeLayout(False)
+        Me.pnlNotes.PerformLayout()
+        Me.pnlAttach.ResumeLayout(False)
+        Me.pnlAttach.PerformLayout()
+        CType(Me.grdDocs, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pnlToDoItem.ResumeLayout(False)
+        Me.pnlToDoItem.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+End Class
