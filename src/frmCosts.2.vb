@@ -116,4 +116,6 @@ Partial Public Class frmCosts
             System.Windows.Forms.Help.ShowHelp(Me, HelpProvider1.HelpNamespace, System.Windows.Forms.HelpNavigator.Topic, "topic files\addpay.htm")
         End If
     End Sub
+    Private Sub DisplayData()
+    End Sub
 End Class

@@ -389,4 +389,6 @@ Partial Public Class frmGuests
             cboHead.SelectedIndex = -1
         End If
     End Sub
+    Private Sub DisplayData()
+    End Sub
 End Class

@@ -1,0 +1,3 @@
+Public Class frmDayPlanner
+    Inherits System.Windows.Forms.Form
+End Class

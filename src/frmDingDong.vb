@@ -1,0 +1,3 @@
+Public Class frmDingDong
+    Inherits System.Windows.Forms.Form
+End Class

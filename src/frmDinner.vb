@@ -1,0 +1,3 @@
+Public Class frmDinner
+    Inherits System.Windows.Forms.Form
+End Class

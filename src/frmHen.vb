@@ -1,0 +1,3 @@
+Public Class frmHen
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmInsurance
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmLicense
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmWeddingNightAccommodation
+    Inherits System.Windows.Forms.Form
+End Class
