@@ -1,3 +1,7 @@
 Public Class frmDinner
-    Inherits System.Windows.Forms.Form
+    Inherits frmToDoScreen
+
+    Public Sub New()
+        MyBase.New("Dinner", 26, "Rehearsal Dinner", "dinner")
+    End Sub
 End Class

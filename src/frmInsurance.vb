@@ -1,3 +1,7 @@
 Public Class frmInsurance
-    Inherits System.Windows.Forms.Form
+    Inherits frmToDoScreen
+
+    Public Sub New()
+        MyBase.New("Insurance", 21, "Wedding Insurance", "insurance")
+    End Sub
 End Class

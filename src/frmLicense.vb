@@ -1,3 +1,7 @@
 Public Class frmLicense
-    Inherits System.Windows.Forms.Form
+    Inherits frmToDoScreen
+
+    Public Sub New()
+        MyBase.New("License", 20, "Marriage License", "license")
+    End Sub
 End Class

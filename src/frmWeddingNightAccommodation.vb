@@ -1,3 +1,7 @@
 Public Class frmWeddingNightAccommodation
-    Inherits System.Windows.Forms.Form
+    Inherits frmToDoScreen
+
+    Public Sub New()
+        MyBase.New("Accom", 7, "Wedding Night Accommodation", "wednight")
+    End Sub
 End Class
