@@ -83,8 +83,8 @@ CREATE TABLE ToDoFiles (
     DocDes TEXT NOT NULL DEFAULT ''
 );
 
--- Columns 1-3 are value, paid and balance, as frmCosts' grid uses them. Dates are TEXT
--- ('' = none); *Paid holds the date paid ('' = unpaid); *BG is 'Y' when the bride and groom pay.
+-- frmCosts and frmBudgetPlanner read these by name. Dates are TEXT ('' = none); *Paid holds the
+-- date paid ('' = unpaid); *BG is 'Y' when the bride and groom pay.
 CREATE TABLE Costs (
     CostID INTEGER PRIMARY KEY AUTOINCREMENT,
     TotCos DOUBLE NOT NULL DEFAULT 0,
