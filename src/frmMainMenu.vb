@@ -184,6 +184,9 @@ Public Class frmMainMenu
                 gsWeddingDate = ""
                 glDaysLeft = -1
 
+                pnlMain.Visible = True
+                pnlActivation.Visible = False
+                pnlCongrats.Visible = False
 
             ElseIf ThisRow.Item("WedDat") = "01/01/1980" Then
                 gsWeddingDate = ""
@@ -346,9 +349,9 @@ Public Class frmMainMenu
             ThisRow = data_table2.Rows(0)
             txtBride.Text = ThisRow.Item("Bride")
             txtGroom.Text = ThisRow.Item("Groom")
-            ' A WedDat of 01/01/1980 means no date, so the picker is left unchecked, with today's
-            ' date behind it.
-            If ThisRow.Item("WedDat") = "01/01/1980" Then
+            ' An empty WedDat or one of 01/01/1980 means no date, so the picker is left unchecked,
+            ' with today's date behind it.
+            If ThisRow.Item("WedDat").ToString = "" OrElse ThisRow.Item("WedDat") = "01/01/1980" Then
                 datWedding.Value = Today()
                 datWedding.Checked = False
             Else
@@ -720,6 +723,9 @@ Public Class frmMainMenu
                 gsWeddingDate = ""
                 glDaysLeft = -1
 
+                pnlMain.Visible = True
+                pnlCongrats.Visible = False
+                pnlActivation.Visible = False
 
             ElseIf ThisRow.Item("WedDat") = "01/01/1980" Then
                 gsWeddingDate = ""
@@ -873,6 +879,9 @@ Public Class frmMainMenu
                 gsWeddingDate = ""
                 glDaysLeft = -1
 
+                pnlMain.Visible = True
+                pnlActivation.Visible = False
+                pnlCongrats.Visible = False
 
             ElseIf ThisRow.Item("WedDat") = "01/01/1980" Then
                 gsWeddingDate = ""
