@@ -88,4 +88,39 @@ Public Class MainMenuTests
                    Assert.Equal(Today.AddDays(30), menu.datWedding.Value.Date)
                End Sub)
     End Sub
+    ''' <summary>
+    ''' The window system's activation of a form (under Xvfb with no window manager, none comes).
+    ''' </summary>
+    Private Shared Sub Activate(ByVal f As Form)
+        UI.Act(Sub() f.GetType().GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty}))
+    End Sub
+
+    <Fact>
+    Public Sub EachDueReminderPopsUpOnceAndCanBeStopped()
+        UI.Run(Sub()
+                   Dim menu = UI.Start()
+                   Dim due = Today.AddDays(-1).ToString("yyyy-MM-dd") & " 00:00:00"
+                   UI.Query("INSERT INTO Remind (Dat, Txt, Start) VALUES ('" & due & "', 'Book the cake', 'Y')")
+                   UI.Query("INSERT INTO Remind (Dat, Txt, Start) VALUES ('" & due & "', 'Post invitations', 'Y')")
+                   UI.Query("INSERT INTO Remind (Dat, Txt, Start) VALUES ('2999-01-01 00:00:00', 'Not yet', 'Y')")
+                   Dim shown As New List(Of String)
+                   UI.Answer(New Action(Of Form)(Sub(f)
+                                                     Dim d = DirectCast(f, frmDingDong)
+                                                     shown.Add(d.txtReminder.Text)
+                                                     d.btnOK.PerformClick()
+                                                 End Sub),
+                             New Action(Of Form)(Sub(f)
+                                                     Dim d = DirectCast(f, frmDingDong)
+                                                     shown.Add(d.txtReminder.Text)
+                                                     Assert.Equal("Due on " & Today.AddDays(-1), d.lblDueDate.Text)
+                                                     d.chkDontShow.Checked = True
+                                                     d.btnOK.PerformClick()
+                                                 End Sub))
+                   Activate(menu)
+                   Assert.Equal({"Book the cake", "Post invitations"}, shown)
+                   Assert.Equal({"Y", "N", "Y"}, UI.Query("SELECT Start FROM Remind ORDER BY ID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+                   Activate(menu)
+                   Assert.Equal(2, shown.Count)
+               End Sub)
+    End Sub
 End Class
