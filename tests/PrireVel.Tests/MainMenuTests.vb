@@ -123,4 +123,48 @@ Public Class MainMenuTests
                    Assert.Equal(2, shown.Count)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub RemindersAddEditDeleteAndReport()
+        UI.Run(Sub()
+                   Dim menu = UI.Start()
+                   UI.Click(menu.lblRemind)
+                   Dim rems = MyProject.Forms.frmReminders
+                   UI.Click(rems.btnAdd)
+                   rems.txtReminder.Text = "Book the cake"
+                   rems.datReminder.Value = New Date(2030, 5, 1)
+                   UI.Answer("OK")
+                   UI.Click(rems.btnSave)
+                   Assert.Equal(1, rems.DataGridView1.RowCount)
+
+                   UI.Click(rems.btnEdi)
+                   Assert.Equal("Book the cake", rems.txtReminder.Text)
+                   rems.txtReminder.Text = "Taste the cake"
+                   rems.chkDontShow.Checked = True
+                   UI.Answer("OK")
+                   UI.Click(rems.btnSave)
+                   Dim row = UI.Query("SELECT Dat, Txt, Start FROM Remind").Rows(0)
+                   Assert.Equal(New Date(2030, 5, 1), CDate(row(0)).Date)
+                   Assert.Equal("Taste the cake", row(1))
+                   Assert.Equal("N", row(2))
+
+                   UI.Act(Sub() GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                              .Invoke(rems.DataGridView1, {New DataGridViewCellEventArgs(2, 0)}))
+                   Assert.True(rems.pnlRemMnt.Visible)
+                   Assert.True(rems.chkDontShow.Checked)
+                   UI.Click(rems.btnBack2)
+
+                   UI.Click(rems.btnReports)
+                   rems.radAll.Checked = True
+                   UI.Click(rems.btnPrint)
+                   Assert.Equal("reminders.rpt", gsReportFile)
+                   UI.Click(rems.btnBack)
+
+                   UI.Answer("Yes")
+                   UI.Click(rems.btnDel)
+                   Assert.Equal(0, UI.Query("SELECT * FROM Remind").Rows.Count)
+                   UI.Click(rems.btnMainMenu)
+                   Assert.True(menu.Visible)
+               End Sub)
+    End Sub
 End Class
