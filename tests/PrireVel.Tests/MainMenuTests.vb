@@ -167,4 +167,21 @@ Public Class MainMenuTests
                    Assert.True(menu.Visible)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub DayPlannerListsTheStoredTimesInOrder()
+        UI.Run(Sub()
+                   UI.Query("INSERT INTO Reception (RecTim, RecLoc) VALUES ('19:00', 'Hall')")
+                   UI.Query("INSERT INTO Hair (AppTime, AppLoc) VALUES ('9:30', 'Salon')")
+                   UI.Query("INSERT INTO Ceremony (CerTim, CerLoc) VALUES ('14:00', 'Church')")
+                   Dim menu = UI.Start()
+                   UI.Click(menu.lblDay)
+                   Dim plan = MyProject.Forms.frmDayPlanner
+                   Assert.Equal({"9:30 Hair Salon", "14:00 Ceremony Church", "19:00 Reception Hall"},
+                                plan.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & " " & r.Cells(1).Value & " " & r.Cells(2).Value))
+                   Assert.Equal("Wedding of Anna and Ben", plan.lblBrideGroom.Text)
+                   UI.Click(plan.btnMainMenu)
+                   Assert.True(menu.Visible)
+               End Sub)
+    End Sub
 End Class
