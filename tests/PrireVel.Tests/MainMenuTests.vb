@@ -82,6 +82,7 @@ Public Class MainMenuTests
                    UI.Click(menu.Button1)
                    Assert.Equal("30", menu.lblDays.Text)
                    Assert.Equal(Today.AddDays(30), CDate(UI.Query("SELECT WedDat FROM Details").Rows(0)(0)).Date)
+                   Assert.Equal(Today.AddDays(30), CDate(UI.Query("SELECT CCDate FROM CountdownCalendar WHERE CCAutoSource = 'Details.WedDat'").Rows(0)(0)))
                    UI.Click(menu.lblWedDet)
                    Assert.Equal("Ben", menu.txtGroom.Text)
                    Assert.True(menu.datWedding.Checked)
