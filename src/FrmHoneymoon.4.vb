@@ -8,6 +8,11 @@ Partial Public Class frmHoneymoon
     ''' countdown to-do entries for its dates.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
 
         Dim cmd As New OleDb.OleDbCommand
         Dim con As Object = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=<db-password>;")

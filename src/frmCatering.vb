@@ -578,6 +578,11 @@ Public Class frmCatering
     ''' refreshes the countdown calendar entries and reloads the form in read-only mode.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
         Dim cmdSQL As New OleDbCommand
         Dim sConn As Object
         Dim sSQL As String

@@ -628,6 +628,11 @@ Public Class frmCeremony
     ''' without a WHERE clause, and Delete all act on.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
 
         'Save details, delete existing and insert new.
         Dim dbConnection As OleDb.OleDbConnection

@@ -609,6 +609,11 @@ Public Class frmReception
     ''' Replaces the single Reception row: it deletes every row, then inserts one from the form.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
         Dim lCmd As New OleDb.OleDbCommand
         Dim lConnection As Object
         Dim lSQL As String

@@ -664,6 +664,11 @@ Public Class frmVenue
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
         Dim objCmd As OleDbCommand
         Dim objOleCmd As OleDbCommand = New OleDbCommand
         Dim strConnString As String

@@ -635,6 +635,11 @@ Public Class frmVideographer
     ''' inserted as the only row.
     ''' </summary>
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
         Dim myCommand As OleDbCommand = New OleDbCommand()
         Dim myCon As Object
         Dim sSQL As String

@@ -688,6 +688,11 @@ Public Class frmWeddingMusic
     ''' Stores the whole entry as the single Music row, then reloads it read-only.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
 
         Dim SQL_Insert As New OleDb.OleDbCommand
         Dim Cnw
@@ -745,8 +750,6 @@ Public Class frmWeddingMusic
         ' Parameters must be added in the same order as the column list above, because they are
         ' matched by position.
         SQL_Insert = New OleDb.OleDbCommand(SQL, Cnw)
-        ' If no supplier is chosen, SelectedValue has nothing to pass for SupID. The row will then
-        ' not join to Suppliers, and DisplayData will show it as empty.
         SQL_Insert.Parameters.AddWithValue("?", cboSupplier.SelectedValue)
         SQL_Insert.Parameters.AddWithValue("?", txtCerMusic.Text)
         SQL_Insert.Parameters.AddWithValue("?", txtCerMusNam.Text)

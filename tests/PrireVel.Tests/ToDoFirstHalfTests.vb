@@ -1,0 +1,82 @@
+Imports PrireVel.My
+Imports Mono.Data.Sqlite
+
+Public Class ToDoFirstHalfTests
+    ' Each screen: to-do list label, table, a date's tick box and picker, its calendar source.
+    Public Shared ReadOnly Screens As New TheoryData(Of String, String, String, String, String) From {
+        {"lblVenue", "Venue", "chkProv", "datProv", "Venue.ProvBkDat"},
+        {"lblCeremony", "Ceremony", "chkProv", "datProv", "Ceremony.ProvBkDat"},
+        {"lblWedBrek", "Breakfast", "chkProv", "datProv", "Breakfast.ProvBkDat"},
+        {"lblRec", "Reception", "chkProv", "datProv", "Reception.ProvBkDat"},
+        {"lblCater", "Cater", "chkProv", "datProv", "Cater.ProvBkDat"},
+        {"lblHoney", "Honeymoon", "chkBkCon", "datBkCon", "Honeymoon.BkCon"},
+        {"lblMusic", "Music", "chkProvBkDat", "datProvBkDat", "Music.ProvBkDat"},
+        {"lblTransport", "Transport", "chkProv", "datProv", "Transport.ProvBkDat"},
+        {"lblPhoto", "Photo", "chkProvBkDat", "datProvBkDat", "Photo.ProvBkDat"},
+        {"lblVideo", "Video", "chkProvBkDat", "datProvBkDat", "Video.ProvBkDat"}}
+
+    ''' <summary>Opens a to-do screen as a user does: main menu, To-Do List, the screen's label.</summary>
+    Private Shared Function OpenScreen(ByVal label As String) As Form
+        If Not MyProject.Forms.frmToDoList.Visible Then UI.Click(UI.Start().lblToDo)
+        Dim list = MyProject.Forms.frmToDoList
+        UI.Click(list.Controls.Find(label, True)(0))
+        Return Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Visible AndAlso f IsNot list)
+    End Function
+
+    Private Shared Function Ctl(Of T As Control)(ByVal form As Form, ByVal name As String) As T
+        Return DirectCast(form.Controls.Find(name, True)(0), T)
+    End Function
+
+    Private Shared Function AddSupplier(ByVal name As String) As Long
+        Using cnn As New SqliteConnection("Data Source=" & gsDBFile & ";Version=3"), cmd = cnn.CreateCommand()
+            cnn.Open()
+            cmd.CommandText = "INSERT INTO Suppliers (SupNam) VALUES (@n); SELECT last_insert_rowid();"
+            cmd.Parameters.AddWithValue("@n", name)
+            Return CLng(cmd.ExecuteScalar())
+        End Using
+    End Function
+
+    <Theory, MemberData(NameOf(Screens))>
+    Public Sub SaveWithSupplierAndDateThenReopenShowsIt(label As String, table As String, chk As String, dat As String, source As String)
+        UI.Run(Sub()
+                   Dim supID = AddSupplier("Acme")
+                   Dim screen = OpenScreen(label)
+                   UI.Click(Ctl(Of Button)(screen, "btnUpdate"))
+                   Ctl(Of ComboBox)(screen, "cboSupplier").SelectedValue = supID
+                   Ctl(Of CheckBox)(screen, chk).Checked = True
+                   Ctl(Of DateTimePicker)(screen, dat).Value = Today.AddDays(30)
+                   Ctl(Of TextBox)(screen, "txtNotes").Text = "Remember"
+                   UI.Answer("OK")
+                   UI.Click(Ctl(Of Button)(screen, "btnSave"))
+                   Assert.Equal("Data saved successfully", UI.Messages.Last())
+                   Assert.Equal(supID, CLng(UI.Query("SELECT SupID FROM " & table).Rows(0)(0)))
+                   Dim cc = UI.Query("SELECT CCDate, CCInclude FROM CountdownCalendar WHERE CCAutoSource = '" & source & "'").Rows(0)
+                   Assert.Equal(Today.AddDays(30), CDate(cc(0)))
+                   Assert.Equal("Y", cc(1))
+                   UI.Click(Ctl(Of Button)(screen, "btnMainMenu"))
+                   screen = OpenScreen(label)
+                   Assert.Equal(supID, CLng(Ctl(Of ComboBox)(screen, "cboSupplier").SelectedValue))
+                   Assert.True(Ctl(Of CheckBox)(screen, chk).Checked)
+                   Assert.Equal(Today.AddDays(30), Ctl(Of DateTimePicker)(screen, dat).Value.Date)
+                   Assert.Equal("Remember", Ctl(Of TextBox)(screen, "txtNotes").Text)
+               End Sub)
+    End Sub
+
+    <Theory, MemberData(NameOf(Screens))>
+    Public Sub SaveWithNoSupplierKeepsTheStoredRecord(label As String, table As String, chk As String, dat As String, source As String)
+        UI.Run(Sub()
+                   Dim supID = AddSupplier("Acme")
+                   Dim screen = OpenScreen(label)
+                   UI.Click(Ctl(Of Button)(screen, "btnUpdate"))
+                   Ctl(Of ComboBox)(screen, "cboSupplier").SelectedValue = supID
+                   UI.Answer("OK")
+                   UI.Click(Ctl(Of Button)(screen, "btnSave"))
+                   UI.Click(Ctl(Of Button)(screen, "btnUpdate"))
+                   Ctl(Of ComboBox)(screen, "cboSupplier").SelectedIndex = -1
+                   UI.Answer("OK")
+                   UI.Click(Ctl(Of Button)(screen, "btnSave"))
+                   Assert.Equal("A supplier must be specified.", UI.Messages.Last())
+                   Assert.Equal(1, UI.Query("SELECT SupID FROM " & table).Rows.Count)
+               End Sub)
+    End Sub
+End Class
