@@ -163,6 +163,7 @@ Partial Public Class frmBreakfast
         ' frmPreview reads the shared gsReportFile, so it must be set before the preview is
         ' created.
         gsReportFile = "notwedbreak.rpt"
+        gsFormula = ""
         frmPreview = New frmPreview
         frmPreview.Show()
     End Sub

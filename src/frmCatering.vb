@@ -288,6 +288,7 @@ Public Class frmCatering
         btnSaveNotes.PerformClick()
         ' gsReportFile is set before frmPreview is created.
         gsReportFile = "notcatering.rpt"
+        gsFormula = ""
         Dim fr As New frmPreview
         fr.Show()
     End Sub

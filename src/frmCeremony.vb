@@ -311,6 +311,7 @@ Public Class frmCeremony
         'Print Notes
         btnSaveNotes.PerformClick()
         gsReportFile = "notceremony.rpt"
+        gsFormula = ""
         Dim frm As New frmPreview
         frm.Show()
     End Sub

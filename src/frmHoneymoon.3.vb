@@ -344,6 +344,7 @@ Partial Public Class frmHoneymoon
         btnSaveNotes.PerformClick()
         'print out notes.
         TalleTroDecs.gsReportFile = "nothoneymoon.rpt"
+        TalleTroDecs.gsFormula = ""
         Dim frmPrevNot As New frmPreview
         frmPrevNot.Show()
     End Sub

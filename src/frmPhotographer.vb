@@ -374,6 +374,7 @@ Public Class frmPhotographer
 
         ' print report
         gsReportFile = "notphoto.rpt"
+        gsFormula = ""
         Dim frmPreview As New frmPreview
         frmPreview.Show()
 

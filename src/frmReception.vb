@@ -300,6 +300,7 @@ Public Class frmReception
         ' confirmation.
         Me.btnSaveNotes.PerformClick()
         gsReportFile = "notreception.rpt"
+        gsFormula = ""
         Dim frmReportForm As New frmPreview
         frmReportForm.Show()
     End Sub

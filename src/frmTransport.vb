@@ -368,6 +368,7 @@ Public Class frmTransport
 
         'Print notes
         gsReportFile = "nottransport.rpt"
+        gsFormula = ""
 
         ' gsReportFile is set before frmPreview is created. The notes were saved by the click
         ' above, so they are stored before the preview opens.

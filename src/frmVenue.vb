@@ -344,6 +344,7 @@ Public Class frmVenue
         btnSaveNotes.PerformClick() 'save before printing
 
         gsReportFile = "notvenue.rpt" 'report name in project folder
+        gsFormula = ""
 
         objReportForm = New frmPreview
         objReportForm.Show()

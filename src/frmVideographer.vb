@@ -337,6 +337,7 @@ Public Class frmVideographer
 
         ' frmPreview reads the report file name from this global.
         gsReportFile = "notvideo.rpt"
+        gsFormula = ""
         PreviewScreen = New frmPreview
         PreviewScreen.Show()
     End Sub

@@ -316,6 +316,7 @@ Public Class frmWeddingMusic
 
         'Print report for just the music
         gsReportFile = "notmusic.rpt"
+        gsFormula = ""
 
         Dim frmPreview As New frmPreview
 

@@ -79,4 +79,23 @@ Public Class ToDoFirstHalfTests
                    Assert.Equal(1, UI.Query("SELECT SupID FROM " & table).Rows.Count)
                End Sub)
     End Sub
+
+    <Theory, MemberData(NameOf(Screens))>
+    Public Sub NotesPrintAfterASupplierNotesReportHasNoSelection(label As String, table As String, chk As String, dat As String, source As String)
+        UI.Run(Sub()
+                   AddSupplier("Acme")
+                   Dim screen = OpenScreen(label)
+                   UI.Click(Ctl(Of Button)(screen, "btnSuppliers"))
+                   ' As frmSuppliers' notes print leaves it.
+                   gsFormula = "{Suppliers.SupID} = 1"
+                   UI.Click(MyProject.Forms.frmSuppliers.Button1)
+                   Assert.True(screen.Visible)
+                   UI.Click(Ctl(Of Button)(screen, "btnNot"))
+                   UI.Answer("OK")
+                   UI.Click(Ctl(Of Button)(screen, "btnPrintNotes"))
+                   Dim preview = Application.OpenForms.OfType(Of frmPreview)().Last()
+                   Assert.StartsWith("Report: ", preview.ReportViewer1.Text)
+                   Assert.Equal("", preview.ReportViewer1.SelectionFormula)
+               End Sub)
+    End Sub
 End Class
