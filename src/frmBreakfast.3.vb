@@ -153,6 +153,7 @@ Partial Public Class frmBreakfast
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintNotes.Click

@@ -280,6 +280,7 @@ Public Class frmCatering
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintNotes.Click

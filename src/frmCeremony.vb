@@ -305,6 +305,7 @@ Public Class frmCeremony
         Me.pnlNotes.BringToFront()
         Me.pnlToDoItem.Visible = False
         Me.pnlReports.Visible = False
+        Me.pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintNotes.Click

@@ -361,6 +361,7 @@ Public Class frmPhotographer
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     ''' <summary>

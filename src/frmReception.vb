@@ -293,6 +293,7 @@ Public Class frmReception
 
         Me.pnlToDoItem.Visible = False
         Me.pnlReports.Visible = False
+        Me.pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintNotes.Click

@@ -334,6 +334,7 @@ Public Class frmVenue
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
 
     End Sub
 

@@ -328,6 +328,7 @@ Public Class frmVideographer
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(sender As Object, e As EventArgs) Handles btnPrintNotes.Click

@@ -98,4 +98,15 @@ Public Class ToDoFirstHalfTests
                    Assert.Equal("", preview.ReportViewer1.SelectionFormula)
                End Sub)
     End Sub
+
+    <Theory, MemberData(NameOf(Screens))>
+    Public Sub NotesPageShowsOnlyTheNotesPanelForHelp(label As String, table As String, chk As String, dat As String, source As String)
+        UI.Run(Sub()
+                   Dim screen = OpenScreen(label)
+                   UI.Click(Ctl(Of Button)(screen, "btnNot"))
+                   Assert.True(Ctl(Of Panel)(screen, "pnlNotes").Visible)
+                   Assert.False(Ctl(Of Panel)(screen, "pnlAttach").Visible)
+                   UI.Click(Ctl(Of PictureBox)(screen, "picBoxHELP"))
+               End Sub)
+    End Sub
 End Class
