@@ -118,6 +118,7 @@ Public Class frmCatering
             txtRecDrink.Text = ""
             txtDelWho.Text = ""
             txtDelInfo.Text = ""
+            cboDelCol.SelectedIndex = -1
             chkCons.Checked = False
             datCons.Visible = False
             chkProv.Checked = False

@@ -44,7 +44,11 @@ Public Class ToDoFirstHalfTests
                    UI.Click(Ctl(Of Button)(screen, "btnUpdate"))
                    Ctl(Of ComboBox)(screen, "cboSupplier").SelectedValue = supID
                    Ctl(Of CheckBox)(screen, chk).Checked = True
+                   Assert.True(Ctl(Of DateTimePicker)(screen, dat).Visible)
                    Ctl(Of DateTimePicker)(screen, dat).Value = Today.AddDays(30)
+                   For Each c In Ctl(Of Panel)(screen, "pnlToDoItem").Controls.OfType(Of ComboBox)().Where(Function(x) x.Name <> "cboSupplier")
+                       c.SelectedIndex = 0
+                   Next
                    Ctl(Of TextBox)(screen, "txtNotes").Text = "Remember"
                    UI.Answer("OK")
                    UI.Click(Ctl(Of Button)(screen, "btnSave"))
@@ -59,6 +63,13 @@ Public Class ToDoFirstHalfTests
                    Assert.True(Ctl(Of CheckBox)(screen, chk).Checked)
                    Assert.Equal(Today.AddDays(30), Ctl(Of DateTimePicker)(screen, dat).Value.Date)
                    Assert.Equal("Remember", Ctl(Of TextBox)(screen, "txtNotes").Text)
+                   ' Delete empties the table, the calendar entry and every box of the screen.
+                   UI.Answer("Yes")
+                   UI.Click(Ctl(Of Button)(screen, "btnDelete"))
+                   Assert.Equal(0, UI.Query("SELECT * FROM " & table).Rows.Count)
+                   Assert.Equal("N", UI.Query("SELECT CCInclude FROM CountdownCalendar WHERE CCAutoSource = '" & source & "'").Rows(0)(0))
+                   Assert.False(Ctl(Of CheckBox)(screen, chk).Checked)
+                   Assert.All(Ctl(Of Panel)(screen, "pnlToDoItem").Controls.OfType(Of ComboBox)(), Sub(c) Assert.Equal("", c.Text))
                End Sub)
     End Sub
 
