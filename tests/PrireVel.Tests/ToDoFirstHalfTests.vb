@@ -120,4 +120,38 @@ Public Class ToDoFirstHalfTests
                    UI.Click(Ctl(Of PictureBox)(screen, "picBoxHELP"))
                End Sub)
     End Sub
+
+    <Theory, MemberData(NameOf(Screens))>
+    Public Sub FilesReportsAndCostsWorkUnderTheScreensCategory(label As String, table As String, chk As String, dat As String, source As String)
+        UI.Run(Sub()
+                   Dim screen = OpenScreen(label)
+                   Dim catID = CLng(CallByName(screen, "mlCatID", CallType.Get))
+                   Dim file = IO.Path.GetTempFileName()
+                   UI.Click(Ctl(Of Button)(screen, "btnAttFil"))
+                   Ctl(Of TextBox)(screen, "txtFilePath").Text = file
+                   Ctl(Of TextBox)(screen, "txtDocDes").Text = "Plan"
+                   ' Wedding Breakfast confirms after its delete step as well as after the insert.
+                   UI.Answer(If(label = "lblWedBrek", New Object() {"OK", "OK"}, New Object() {"OK"}))
+                   UI.Click(Ctl(Of Button)(screen, "btnSaveDoc"))
+                   Assert.Equal("Plan", UI.Query("SELECT DocDes FROM ToDoFiles WHERE CatID = " & catID).Rows(0)(0))
+                   Assert.Equal(1, Ctl(Of DataGridView)(screen, "grdDocs").Rows.Count)
+                   UI.Answer("Yes")
+                   UI.Click(Ctl(Of Button)(screen, "btnDeleteDoc"))
+                   Assert.Equal(0, UI.Query("SELECT * FROM ToDoFiles").Rows.Count)
+                   UI.Click(Ctl(Of Button)(screen, "btnBack4"))
+                   UI.Click(Ctl(Of Button)(screen, "btnReports"))
+                   Dim reports As New List(Of String)
+                   For Each radio In {"rad1", "rad2", "rad3"}
+                       Ctl(Of RadioButton)(screen, radio).Checked = True
+                       UI.Click(Ctl(Of Button)(screen, "btnPrint"))
+                       reports.Add(Application.OpenForms.OfType(Of frmPreview)().Last().ReportViewer1.Text.Split(CChar(vbCr))(0))
+                   Next
+                   Assert.Equal(3, reports.Distinct().Count())
+                   UI.Click(Ctl(Of Button)(screen, "btnBack"))
+                   UI.Click(Ctl(Of Button)(screen, "btnCosts"))
+                   Assert.Equal(catID, glCatID)
+                   Assert.True(MyProject.Forms.frmCosts.Visible)
+                   Assert.False(screen.Visible)
+               End Sub)
+    End Sub
 End Class
