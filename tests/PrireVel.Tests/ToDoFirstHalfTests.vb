@@ -154,4 +154,26 @@ Public Class ToDoFirstHalfTests
                    Assert.False(screen.Visible)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub BreakfastRefusesANonNumericCountAndCancelRestoresTheRecord()
+        UI.Run(Sub()
+                   Dim supID = AddSupplier("Acme")
+                   Dim screen = DirectCast(OpenScreen("lblWedBrek"), frmBreakfast)
+                   UI.Click(screen.btnUpdate)
+                   screen.cboSupplier.SelectedValue = supID
+                   screen.txtFavNum.Text = "40"
+                   UI.Answer("OK")
+                   UI.Click(screen.btnSave)
+                   UI.Click(screen.btnUpdate)
+                   screen.txtFavNum.Text = "lots"
+                   UI.Answer("OK")
+                   UI.Click(screen.btnSave)
+                   Assert.Equal("Number of Favours must be numeric", UI.Messages.Last())
+                   Assert.Equal(40.0, CDbl(UI.Query("SELECT FavNum FROM Breakfast").Rows(0)(0)))
+                   UI.Click(screen.btnCancel)
+                   Assert.Equal("40", screen.txtFavNum.Text)
+                   Assert.False(screen.txtFavNum.Enabled)
+               End Sub)
+    End Sub
 End Class
