@@ -118,6 +118,7 @@ Public Class frmCatering
             txtRecDrink.Text = ""
             txtDelWho.Text = ""
             txtDelInfo.Text = ""
+            cboDelCol.SelectedIndex = -1
             chkCons.Checked = False
             datCons.Visible = False
             chkProv.Checked = False
@@ -280,6 +281,7 @@ Public Class frmCatering
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintNotes.Click
@@ -288,6 +290,7 @@ Public Class frmCatering
         btnSaveNotes.PerformClick()
         ' gsReportFile is set before frmPreview is created.
         gsReportFile = "notcatering.rpt"
+        gsFormula = ""
         Dim fr As New frmPreview
         fr.Show()
     End Sub
@@ -578,6 +581,11 @@ Public Class frmCatering
     ''' refreshes the countdown calendar entries and reloads the form in read-only mode.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
         Dim cmdSQL As New OleDbCommand
         Dim sConn As Object
         Dim sSQL As String

@@ -305,12 +305,14 @@ Public Class frmCeremony
         Me.pnlNotes.BringToFront()
         Me.pnlToDoItem.Visible = False
         Me.pnlReports.Visible = False
+        Me.pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintNotes.Click
         'Print Notes
         btnSaveNotes.PerformClick()
         gsReportFile = "notceremony.rpt"
+        gsFormula = ""
         Dim frm As New frmPreview
         frm.Show()
     End Sub
@@ -628,6 +630,11 @@ Public Class frmCeremony
     ''' without a WHERE clause, and Delete all act on.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
 
         'Save details, delete existing and insert new.
         Dim dbConnection As OleDb.OleDbConnection

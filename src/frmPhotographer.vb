@@ -361,6 +361,7 @@ Public Class frmPhotographer
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     ''' <summary>
@@ -374,6 +375,7 @@ Public Class frmPhotographer
 
         ' print report
         gsReportFile = "notphoto.rpt"
+        gsFormula = ""
         Dim frmPreview As New frmPreview
         frmPreview.Show()
 
@@ -702,6 +704,11 @@ Public Class frmPhotographer
 
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
 
         Dim strConnection As String
         Dim strSQL As String

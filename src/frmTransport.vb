@@ -360,6 +360,7 @@ Public Class frmTransport
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintNotes.Click
 
@@ -368,6 +369,7 @@ Public Class frmTransport
 
         'Print notes
         gsReportFile = "nottransport.rpt"
+        gsFormula = ""
 
         ' gsReportFile is set before frmPreview is created. The notes were saved by the click
         ' above, so they are stored before the preview opens.
@@ -693,6 +695,11 @@ Public Class frmTransport
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
 
         Dim gsOLEDBConnStr As String
         Dim gOLEDBConn As Object

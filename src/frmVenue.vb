@@ -334,6 +334,7 @@ Public Class frmVenue
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
 
     End Sub
 
@@ -344,6 +345,7 @@ Public Class frmVenue
         btnSaveNotes.PerformClick() 'save before printing
 
         gsReportFile = "notvenue.rpt" 'report name in project folder
+        gsFormula = ""
 
         objReportForm = New frmPreview
         objReportForm.Show()
@@ -664,6 +666,11 @@ Public Class frmVenue
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
         Dim objCmd As OleDbCommand
         Dim objOleCmd As OleDbCommand = New OleDbCommand
         Dim strConnString As String

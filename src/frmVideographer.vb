@@ -328,6 +328,7 @@ Public Class frmVideographer
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(sender As Object, e As EventArgs) Handles btnPrintNotes.Click
@@ -337,6 +338,7 @@ Public Class frmVideographer
 
         ' frmPreview reads the report file name from this global.
         gsReportFile = "notvideo.rpt"
+        gsFormula = ""
         PreviewScreen = New frmPreview
         PreviewScreen.Show()
     End Sub
@@ -635,6 +637,11 @@ Public Class frmVideographer
     ''' inserted as the only row.
     ''' </summary>
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
         Dim myCommand As OleDbCommand = New OleDbCommand()
         Dim myCon As Object
         Dim sSQL As String
