@@ -65,6 +65,14 @@ Partial Public Class frmSuppliers
             MessageBox.Show("Supplier cannot be deleted.  It is in use for Catering", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
+        sIDSQL = "SELECT SupID FROM Ceremony WHERE SupID = " & lSupID
+        myDA = New OleDbDataAdapter(sIDSQL, sdbSQL)
+        myDT = New DataTable
+        myDA.Fill(myDT)
+        If myDT.Rows.Count <> 0 Then
+            MessageBox.Show("Supplier cannot be deleted.  It is in use for Ceremony", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
         sIDSQL = "SELECT SupID FROM Costs WHERE SupID = " & lSupID
         myDA = New OleDbDataAdapter(sIDSQL, sdbSQL)
         myDT = New DataTable
