@@ -187,8 +187,8 @@ Public Class frmCountdownCalendar
             ' The row is read through the lrow counter rather than the loop variable, so lrow has
             ' to be stepped once per row at the bottom of the loop.
             auto_user = Convert.ToString(DataGridView1.Rows(Convert.ToInt32(lrow)).Cells.Item(2).Value)
-            CC_date = DataGridView1.Rows(Convert.ToInt32(lrow)).Cells.Item(1).Value 'date
-            CCautotext = DataGridView1.Rows(Convert.ToInt32(lrow)).Cells.Item(4).Value 'task
+            CC_date = Convert.ToString(DataGridView1.Rows(Convert.ToInt32(lrow)).Cells.Item(1).Value) 'date
+            CCautotext = Convert.ToString(DataGridView1.Rows(Convert.ToInt32(lrow)).Cells.Item(4).Value) 'task
             If CCautotext <> "" And CC_date <> "" Then
                 d_date = Convert.ToDateTime(CC_date)
                 If IsNumeric(DataGridView1.Rows(Convert.ToInt32(lrow)).Cells.Item(0).Value) Then
@@ -222,8 +222,8 @@ Public Class frmCountdownCalendar
         For Each row As DataGridViewRow In DataGridView1.Rows
             auto_user = Convert.ToString(DataGridView1.Rows(Convert.ToInt32(lrow)).Cells.Item(2).Value)
             auto_source = Convert.ToString(DataGridView1.Rows(Convert.ToInt32(lrow)).Cells.Item(3).Value)
-            CC_date = DataGridView1.Rows(Convert.ToInt32(lrow)).Cells.Item(1).Value
-            CCautotext = DataGridView1.Rows(Convert.ToInt32(lrow)).Cells.Item(4).Value
+            CC_date = Convert.ToString(DataGridView1.Rows(Convert.ToInt32(lrow)).Cells.Item(1).Value)
+            CCautotext = Convert.ToString(DataGridView1.Rows(Convert.ToInt32(lrow)).Cells.Item(4).Value)
             ' Column 7 is the C completion flag, despite the CC_notes name. It goes into CCComFlg,
             ' and an empty flag is saved as "N".
             If Convert.IsDBNull(DataGridView1.Rows(Convert.ToInt32(lrow)).Cells.Item(7).Value) Then
@@ -366,14 +366,22 @@ Public Class frmCountdownCalendar
             Exit Sub
         Else
             Dim sAuto = Convert.ToString(DataGridView1.CurrentRow.Cells.Item(2).Value)
-            ' Rows marked AUTO cannot be removed. Removing a row only takes it out of the grid.
+            ' Rows marked AUTO cannot be removed.
             If sAuto.ToString = "AUTO" Then
                 MessageBox.Show("Automatic entries cannot be deleted.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
             response = MessageBox.Show("Are you sure you wish to delete the current line?", "PrireVel Wedding Planner", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If response = DialogResult.Yes Then
-                DataGridView1.Rows.Remove(DataGridView1.CurrentRow)
+                ' The stored line is deleted now, because Save only replaces the lines still in
+                ' the grid. A line not saved yet has no id, and nothing is deleted for it.
+                Dim dcon As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + gsDBFile + ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
+                Dim command As New OleDbCommand("DELETE * FROM CountdownCalendar WHERE CCID = ?", dcon)
+                command.Parameters.AddWithValue("?", Val(Convert.ToString(DataGridView1.CurrentRow.Cells.Item(0).Value)))
+                dcon.Open()
+                command.ExecuteNonQuery()
+                dcon.Close()
+                CType(DataGridView1.CurrentRow.DataBoundItem, DataRowView).Delete()
 
             End If
         End If
