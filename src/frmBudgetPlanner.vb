@@ -663,7 +663,8 @@ Public Class frmBudgetPlanner
     Private Sub DataGridView1_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
 
         'Calculate a new total and Recalculate the difference whenever the value changes
-        If e.RowIndex = -1 Then
+        ' The Difference cell is set below, so its own change is not recalculated again.
+        If e.RowIndex = -1 Or e.ColumnIndex = 3 Then
             Exit Sub
         End If
 
