@@ -390,5 +390,74 @@ Partial Public Class frmGuests
         End If
     End Sub
     Private Sub DisplayData()
+        ' Empty dgv
+        DataGridView1.Columns.Clear()
+
+        ' DB connection
+        Dim mDBPath As String
+        mDBPath = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
+
+        Dim mSQL As String
+        ' The column order of this SELECT fixes the grid indexes used by the other handlers: 1 the
+        ' guest's name, 11 GuestID.
+        mSQL = "SELECT GstKey, GstNam, Head, Friend, Attending, TblNo, GstTit, GstAdd, GstTel, GstMob, GstMail, GuestID FROM Guests;"
+
+        ' DB Access
+        Dim mDA As OleDbDataAdapter = New OleDbDataAdapter(mSQL, mDBPath)
+        Dim mDT As DataTable = New DataTable
+        mMode = ""
+        mDA.Fill(mDT)
+
+        ' The counts are taken from every column of every guest.
+        Dim mDA2 As OleDbDataAdapter = New OleDbDataAdapter("SELECT * FROM Guests;", mDBPath)
+        Dim mDT2 As DataTable = New DataTable
+        mDA2.Fill(mDT2)
+        lblTotalInvited.Text = "Total invited: " & mDT2.Rows.Count
+        lblAdults.Text = "Adults: " & mDT2.Select("GstKey = 'A'").Length
+        lblChildren.Text = "Children: " & mDT2.Select("GstKey = 'C'").Length
+        lblBabies.Text = "Babies: " & mDT2.Select("GstKey = 'B'").Length
+        lblCeremony.Text = "Ceremony: " & mDT2.Select("Attending = 'Y' AND AttCer = 'Y'").Length
+        lblBreakfast.Text = "Wedding breakfast: " & mDT2.Select("Attending = 'Y' AND AttBrek = 'Y'").Length
+        lblReception.Text = "Reception: " & mDT2.Select("Attending = 'Y' AND AttRec = 'Y'").Length
+        lblRSVPsPending.Text = "RSVPs pending: " & mDT2.Select("Inv = 'Y' AND RSVP = 'N'").Length
+
+        ' The heads of family already entered are offered for the next guest.
+        cboHead.Items.Clear()
+        For Each mDR As DataRow In mDT.Rows
+            If mDR("Head") <> "" AndAlso Not cboHead.Items.Contains(mDR("Head")) Then cboHead.Items.Add(mDR("Head"))
+        Next
+
+        If mDT.Rows.Count <> 0 Then
+            ' Fill dataGridView
+            DataGridView1.DataSource = mDT
+
+            'Format datagrid
+            DataGridView1.Columns(0).Width = 50
+            DataGridView1.Columns(1).Width = 200
+            DataGridView1.Columns(2).Width = 200
+            DataGridView1.Columns(3).Width = 140
+            DataGridView1.Columns(4).Width = 90
+            DataGridView1.Columns(5).Width = 90
+            DataGridView1.Columns(0).HeaderText = "Key"
+            DataGridView1.Columns(1).HeaderText = "Name*"
+            DataGridView1.Columns(2).HeaderText = "Head of family"
+            DataGridView1.Columns(3).HeaderText = "Friend of"
+            DataGridView1.Columns(4).HeaderText = "Attending"
+            DataGridView1.Columns(5).HeaderText = "Table no."
+            DataGridView1.Columns(6).HeaderText = "Title"
+            DataGridView1.Columns(7).HeaderText = "Address"
+            DataGridView1.Columns(8).HeaderText = "Tel no."
+            DataGridView1.Columns(9).HeaderText = "Mobile"
+            DataGridView1.Columns(10).HeaderText = "Email"
+
+            'Hide columns
+            DataGridView1.Columns(11).Visible = False
+
+            'Wrap cells
+            DataGridView1.Columns(7).DefaultCellStyle.WrapMode = DataGridViewTriState.True
+        End If
+
+        ' Format font size
+        DataGridView1.Font = New Font("Arial", 10)
     End Sub
 End Class
