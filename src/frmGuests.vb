@@ -585,21 +585,21 @@ Partial Public Class frmGuests
         End If
 
         ' An empty table number means the guest is not yet seated, and it is left as is.
-        If DataGridView1.Rows(e.RowIndex).Cells(5).Value = "" Then
+        If grdSeatingPlan.Rows(e.RowIndex).Cells(5).Value = "" Then
             Exit Sub
         End If
 
         ' A numeric value must not be above glTables, and anything that is above it is blanked.
         ' Text is allowed only as "Top Table". For example, with glTables = 12, the value 12 is
         ' kept, 13 becomes "", "Top Table" is kept and "T1" becomes "".
-        If IsNumeric(DataGridView1.Rows(e.RowIndex).Cells(5).Value) Then
-            If DataGridView1.Rows(e.RowIndex).Cells(5).Value > glTables Then
-                DataGridView1.Rows(e.RowIndex).Cells(5).Value = ""
+        If IsNumeric(grdSeatingPlan.Rows(e.RowIndex).Cells(5).Value) Then
+            If grdSeatingPlan.Rows(e.RowIndex).Cells(5).Value > glTables Then
+                grdSeatingPlan.Rows(e.RowIndex).Cells(5).Value = ""
                 Exit Sub
             End If
         Else
-            If DataGridView1.Rows(e.RowIndex).Cells(5).Value <> "Top Table" Then
-                DataGridView1.Rows(e.RowIndex).Cells(5).Value = ""
+            If grdSeatingPlan.Rows(e.RowIndex).Cells(5).Value <> "Top Table" Then
+                grdSeatingPlan.Rows(e.RowIndex).Cells(5).Value = ""
             End If
             ' TotalColumn is called only while the plan has rows.
             If grdSeatingPlan.Rows.Count > 0 Then
