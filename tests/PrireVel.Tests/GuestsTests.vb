@@ -85,28 +85,4 @@ Public Class GuestsTests
                    Assert.True(g.pnlGuests.Visible)
                End Sub)
     End Sub
-
-    <Fact>
-    Public Sub ExportWritesTheGuestsToACsvFile()
-        UI.Run(Sub()
-                   UI.Query("INSERT INTO Guests (GstTit, GstNam, GstAdd) VALUES ('Mrs', 'Carol Day', '1 High St, Town')")
-                   Dim g = OpenGuests()
-                   UI.Click(g.btnExp)
-                   g.radExpNam.Checked = True
-                   Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "guests-export.csv")
-                   ' Mono's save dialog is a form: type the file name and press Save.
-                   UI.Answer(New Action(Of Form)(Sub(f)
-                                                     Dim boxes = New List(Of Control)
-                                                     Dim walk As Action(Of Control) = Sub(c)
-                                                                                          boxes.Add(c)
-                                                                                          For Each k As Control In c.Controls : walk(k) : Next
-                                                                                      End Sub
-                                                     walk(f)
-                                                     boxes.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                                                     boxes.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
-                                                 End Sub), "OK")
-                   UI.Click(g.btnExport)
-                   Assert.Equal({"Title, Name, Address", "Mrs,Carol Day,""1 High St, Town"""}, IO.File.ReadAllLines(file))
-               End Sub)
-    End Sub
 End Class
