@@ -255,12 +255,14 @@ Public Class frmCake
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintNotes.Click
         ' Saves first so the notes report reads what is on screen, not the last stored text.
         btnSaveNotes.PerformClick()
         gsReportFile = "notcake.rpt"
+        gsFormula = ""
         Dim frmP As New frmPreview
         frmP.Show()
     End Sub

@@ -471,6 +471,7 @@ Partial Public Class frmDress
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintNotes.Click
@@ -481,6 +482,7 @@ Partial Public Class frmDress
 
         ' Define the report file name
         gsReportFile = "notdresses.rpt"
+        gsFormula = ""
 
         ' Run the report and show it on the screen
         Dim fRep As New frmPreview

@@ -91,6 +91,11 @@ Partial Public Class frmDress
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
         Dim cmdData2 As New OleDbCommand
         Dim cmd As OleDbCommand
         Dim sSQL As String

@@ -328,6 +328,7 @@ Partial Public Class frmFlowers
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
 
     End Sub
 
@@ -343,6 +344,7 @@ Partial Public Class frmFlowers
 
         ' Assign global variables for display of report
         gsReportFile = "notflowers.rpt"
+        gsFormula = ""
 
         ' Display report
         frmNew = New frmPreview()

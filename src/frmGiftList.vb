@@ -379,12 +379,12 @@ Public Class frmGiftList
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
     ''' <summary>
     ''' The notes are saved first so the report prints them as they are on screen; this also shows
     ''' the saved message. PerformClick raises Click only while the button is visible and enabled,
     ''' which holds while the notes panel shows. gsReportFile is set before the preview is created.
-    ''' gsFormula is not set here and keeps whatever the last print left in it.
     ''' </summary>
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, _
             ByVal e As System.EventArgs) Handles btnPrintNotes.Click
@@ -400,6 +400,7 @@ Public Class frmGiftList
         ' Print the report
         ' ~~~~~~~~~~~~~~~~
         gsReportFile = "notgiftlist.rpt"
+        gsFormula = ""
 
         ' Show preview report form
         ' ~~~~~~~~~~~~~~~~~~~~~~~~
@@ -837,6 +838,11 @@ Public Class frmGiftList
     End Sub
     Private Sub btnSave_Click(ByVal sender As System.Object, _
           ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
         ' Purpose:  To save the data
         ' Inputs:   None
         ' Outputs:  None
@@ -1042,6 +1048,7 @@ Public Class frmGiftList
         ' On error:  Report and return
 
         gsReportFile = "giftsrec.rpt"
+        gsFormula = ""
         ' Show preview report form
         ' Launch the blank preview form
         Dim frmPreview As New frmPreview
@@ -1266,11 +1273,10 @@ Public Class frmGiftList
             CmdIns.Parameters.AddWithValue("@Gift", Gif)
             CmdIns.ExecuteNonQuery()
             ConPub.Close()
-            ' Being inside the loop, this box appears once for each guest row.
-            MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", _
-                   MessageBoxButtons.OK, MessageBoxIcon.None)
             iRow = iRow + 1
         Next
+        MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", _
+               MessageBoxButtons.OK, MessageBoxIcon.None)
 
         ' Set buttons
         mMode = ""

@@ -310,6 +310,7 @@ Public Class frmGiftParty
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintNotes.Click
@@ -319,6 +320,7 @@ Public Class frmGiftParty
         ' The report is chosen through gsReportFile, so it is set before the preview form is
         ' created.
         gsReportFile = "notgiftparty.rpt"
+        gsFormula = ""
         Dim fNotes As New frmPreview
         fNotes.Show()
     End Sub
@@ -599,6 +601,11 @@ Public Class frmGiftParty
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
 
         Dim cmd As New OleDb.OleDbCommand
         Dim cn As Object

@@ -402,6 +402,7 @@ Public Class frmHair
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     ''' <summary>
@@ -414,6 +415,7 @@ Public Class frmHair
         ' The report name is passed through the shared global, which is set before the preview
         ' form is created.
         TalleTroDecs.gsReportFile = "nothair.rpt"
+        gsFormula = ""
         Dim frmPrev As frmPreview = New frmPreview
         frmPrev.Show()
     End Sub
@@ -756,6 +758,11 @@ Public Class frmHair
     ''' left empty.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
         ' Save data from the form into the database
         Dim strConnString As String
         Dim strSQL As String

@@ -329,6 +329,7 @@ Public Class frmMakeup
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintNotes.Click
@@ -337,6 +338,7 @@ Public Class frmMakeup
         btnSaveNotes.PerformClick()
         ' The report file name is set before the preview form is created.
         gsReportFile = "notmakeup.rpt"
+        gsFormula = ""
         Dim newform As New frmPreview
         newform.Show()
     End Sub
@@ -619,6 +621,11 @@ Public Class frmMakeup
     ''' inserting one is what keeps the table to a single record.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
         Dim strSQL As String
         Dim cnnConnect As Object
         Dim cmdCommand As OleDbCommand

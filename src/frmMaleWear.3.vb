@@ -88,12 +88,14 @@ Partial Public Class frmMaleWear
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintNotes.Click
         ' Saves first so the notes report reads the text currently on screen.
         btnSaveNotes.PerformClick()
         gsReportFile = "notmale.rpt"
+        gsFormula = ""
         Dim obj As New frmPreview
         obj.Show()
     End Sub
@@ -365,6 +367,11 @@ Partial Public Class frmMaleWear
 
     End Sub
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
         Dim cmd As New OleDbCommand
         Dim sSQL As String
         Dim oOLEDBCon

@@ -112,6 +112,7 @@ Public Class frmMisc
     Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         'set file name
         gsReportFile = "misc.rpt"
+        gsFormula = ""
         '
         'preview report
         Dim frmPrev As New frmPreview

@@ -292,6 +292,7 @@ Public Class frmRings
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintNotes.Click
@@ -299,6 +300,7 @@ Public Class frmRings
         btnSaveNotes.PerformClick()
         'show report to preview
         gsReportFile = "notrings.rpt"
+        gsFormula = ""
         Dim frmPreview As New frmPreview
         frmPreview.Show()
     End Sub
@@ -635,6 +637,11 @@ Public Class frmRings
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
         Dim cmd As New System.Data.OleDb.OleDbCommand
         Dim dbConn
         Dim strMsg, mBkCon, mDelDat As String

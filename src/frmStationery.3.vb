@@ -75,6 +75,7 @@ Partial Public Class frmStationery
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintNotes.Click
@@ -82,6 +83,7 @@ Partial Public Class frmStationery
         Call btnSaveNotes.PerformClick() 'Calling the save notes  event so that anything typed in gets saved to the database and appears on the report
 
         gsReportFile = "notstationery.rpt"
+        gsFormula = ""
         Dim frmPrint As New frmPreview
         frmPrint.Show()
     End Sub
@@ -360,6 +362,11 @@ Partial Public Class frmStationery
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
         Dim myCmd As New OleDbCommand
         Dim myConn, myCmd2
         Dim strConnection As String
