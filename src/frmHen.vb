@@ -282,12 +282,14 @@ Public Class frmHen
         pnlNotes.BringToFront()
         pnlToDoItem.Visible = False
         pnlReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     Private Sub btnPrintNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintNotes.Click
         ' Notes are saved first so the report reads the text currently on screen.
         btnSaveNotes.PerformClick()
         gsReportFile = "nothen.rpt"
+        gsFormula = ""
         Dim frmPreview As New frmPreview
         frmPreview.Show()
     End Sub
@@ -558,6 +560,11 @@ Public Class frmHen
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        If cboSupplier.SelectedValue = 0 Then
+            MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            cboSupplier.Focus()
+            Exit Sub
+        End If
         Dim objCommand As New OleDbCommand
         Dim objConnection
         Dim strSQL As String
