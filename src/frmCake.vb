@@ -154,7 +154,15 @@ Public Class frmCake
             cboDelCol.SelectedIndex = -1
             txtDelWho.Text = ""
             txtDelInfo.Text = ""
-            txtNotes.Text = ""
+            ' Notes saved before a supplier was chosen are in a row with no supplier.
+            dt = New DataTable
+            da = New OleDb.OleDbDataAdapter("SELECT CakeNotes FROM Cake", sConnString)
+            da.Fill(dt)
+            If dt.Rows.Count <> 0 Then
+                txtNotes.Text = dt.Rows(0)("CakeNotes")
+            Else
+                txtNotes.Text = ""
+            End If
         End If
         ' This enables every button on the panel, Save and Cancel included. The lines after the
         ' loop then hide and disable those two, so the order matters.
@@ -239,13 +247,16 @@ Public Class frmCake
         Dim sSQL As String
 
         ' With no WHERE clause this sets the notes on every Cake row, which is the single row. If
-        ' no Cake row exists yet, nothing is stored.
+        ' no Cake row exists yet, a new one holds the notes.
         sSQL = "UPDATE Cake SET CakeNotes = ?"
         cmd = New OleDb.OleDbCommand(sSQL, con)
         con.Open()
         cmd = New OleDb.OleDbCommand(sSQL, con)
         cmd.Parameters.AddWithValue("@CakeNotes", txtNotes.Text)
-        cmd.ExecuteNonQuery()
+        If cmd.ExecuteNonQuery() = 0 Then
+            cmd.CommandText = "INSERT INTO Cake (CakeNotes) VALUES (?)"
+            cmd.ExecuteNonQuery()
+        End If
         con.Close()
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK)
     End Sub

@@ -330,7 +330,15 @@ Partial Public Class frmDress
             cboDelCol.SelectedIndex = -1  ' Blank option
             txtDelWho.Text = ""
             txtDelInfo.Text = ""
-            txtNotes.Text = ""
+            ' Notes saved before a supplier was chosen are in a row with no supplier.
+            oTable = New DataTable
+            oData = New OleDbDataAdapter("SELECT DressNotes FROM Dress", sConnection)
+            oData.Fill(oTable)
+            If oTable.Rows.Count <> 0 Then
+                txtNotes.Text = oTable.Rows(0)("DressNotes")
+            Else
+                txtNotes.Text = ""
+            End If
         End If
 
         ' Unlock the form and disable all these kinds of controls
@@ -449,8 +457,8 @@ Partial Public Class frmDress
         m_OleDbConnection = New OleDbConnection(sConnection)
 
         ' There is no WHERE clause, so every row in Dress gets the same notes. This matches
-        ' DisplayData, which reads only the first row. With an empty Dress table no row changes,
-        ' and the message below still appears.
+        ' DisplayData, which reads only the first row. With an empty Dress table the notes go
+        ' into a new row.
         sSQL = "UPDATE Dress SET DressNotes = ?"
         m_OleDbCommand = New OleDbCommand(sSQL, m_OleDbConnection)
 
@@ -459,7 +467,10 @@ Partial Public Class frmDress
         ' OLE DB matches parameters by position, not by name. This value fills the single ? in the
         ' statement.
         m_OleDbCommand2.Parameters.Add("@DressNotes", OleDbType.LongVarWChar).Value = txtNotes.Text
-        m_OleDbCommand2.ExecuteNonQuery()
+        If m_OleDbCommand2.ExecuteNonQuery() = 0 Then
+            m_OleDbCommand2.CommandText = "INSERT INTO Dress (DressNotes) VALUES (?)"
+            m_OleDbCommand2.ExecuteNonQuery()
+        End If
         m_OleDbConnection.Close()
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
     End Sub

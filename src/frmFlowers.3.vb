@@ -141,7 +141,15 @@ Partial Public Class frmFlowers
             cboDelCol.SelectedIndex = -1
             txtDelWho.Text = ""
             txtDelInfo.Text = ""
-            txtNotes.Text = ""
+            ' Notes saved before a supplier was chosen are in a row with no supplier.
+            MyTable = New DataTable
+            MyData = New OleDbDataAdapter("SELECT FlowerNotes FROM Flowers", Str)
+            MyData.Fill(MyTable)
+            If MyTable.Rows.Count <> 0 Then
+                txtNotes.Text = MyTable.Rows(0)("FlowerNotes")
+            Else
+                txtNotes.Text = ""
+            End If
         End If
 
         ' Disable all textboxes & combos etc
@@ -314,7 +322,10 @@ Partial Public Class frmFlowers
         MyCmd = New OleDbCommand(sSQL, MyConn)
         ' OleDb binds ? markers by position. The parameter name is only a label.
         MyCmd.Parameters.AddWithValue("@FlowerNotes", txtNotes.Text)
-        MyCmd.ExecuteNonQuery()
+        If MyCmd.ExecuteNonQuery() = 0 Then
+            MyCmd.CommandText = "INSERT INTO Flowers (FlowerNotes) VALUES (?)"
+            MyCmd.ExecuteNonQuery()
+        End If
         MyConn.Close()
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 

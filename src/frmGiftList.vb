@@ -158,7 +158,15 @@ Public Class frmGiftList
             datAvailDat.Visible = False
             chkDelDat.Checked = False
             datDelDat.Visible = False
-            txtNotes.Text = ""
+            ' Notes saved before a supplier was chosen are in a row with no supplier.
+            datData = New DataTable
+            dadData = New OleDb.OleDbDataAdapter("SELECT GiftListNotes FROM GiftList", sConString)
+            dadData.Fill(datData)
+            If datData.Rows.Count = 0 Then
+                txtNotes.Text = ""
+            Else
+                txtNotes.Text = datData.Rows(0)("GiftListNotes")
+            End If
         Else
             row = datData.Rows(0)
             cboSupplier.SelectedValue = row("SupID")
@@ -357,12 +365,15 @@ Public Class frmGiftList
         ' Update the notes
         sSQLstring = "UPDATE GiftList SET GiftListNotes = ?"
         ' The UPDATE has no WHERE clause, so the notes go into every GiftList row, which btnSave
-        ' keeps to one. With no row saved yet, nothing is written.
+        ' keeps to one. With no row saved yet, a new one is added.
         CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
         ConPub.Open()
         CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
         CmdIns.Parameters.AddWithValue("@GiftListNotes", txtNotes.Text)
-        CmdIns.ExecuteNonQuery()
+        If CmdIns.ExecuteNonQuery() = 0 Then
+            CmdIns.CommandText = "INSERT INTO GiftList (GiftListNotes) VALUES (?)"
+            CmdIns.ExecuteNonQuery()
+        End If
         ConPub.Close()
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", _
                MessageBoxButtons.OK, MessageBoxIcon.None)

@@ -107,7 +107,7 @@ Public Class frmGiftParty
         sConnect = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=<database-password>;"
         ' The GiftParty table is treated as holding a single row: only Rows(0) is read, and Save
         ' deletes every row before inserting one. The INNER JOIN returns nothing when the stored
-        ' SupID has no matching supplier, so the form then shows as empty.
+        ' SupID has no matching supplier, so the form then shows as empty but for its notes.
         sQuery = "SELECT GiftParty.*, Suppliers.SupNam FROM GiftParty" _
                     & " INNER JOIN Suppliers ON GiftParty.SupID = Suppliers.SupID;"
         oAdapt = New OleDbDataAdapter(sQuery, sConnect)
@@ -180,7 +180,15 @@ Public Class frmGiftParty
             cboDelCol.SelectedIndex = -1
             txtDelWho.Text = ""
             txtDelInfo.Text = ""
-            txtNotes.Text = ""
+            ' Notes saved before a supplier was chosen are in a row with no supplier.
+            oTable = New DataTable
+            oAdapt = New OleDbDataAdapter("SELECT GiftPartyNotes FROM GiftParty", sConnect)
+            oAdapt.Fill(oTable)
+            If oTable.Rows.Count <> 0 Then
+                txtNotes.Text = oTable.Rows(0)("GiftPartyNotes")
+            Else
+                txtNotes.Text = ""
+            End If
         End If
 
         ' This is the read-only state. Every input on the item panel is disabled and every button
@@ -291,14 +299,17 @@ Public Class frmGiftParty
         cn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=<database-password>;")
 
         ' There is no WHERE clause, so this writes the notes into every GiftParty row. If the item
-        ' has never been saved, there is no row and the notes are not kept.
+        ' has never been saved, the notes go into a new row.
         sql = "UPDATE GiftParty SET GiftPartyNotes = ?"
         oCmd = New OleDbCommand(sql, cn)
         cn.Open()
 
         cmd = New OleDb.OleDbCommand(sql, cn)
         cmd.Parameters.AddWithValue("?", txtNotes.Text)
-        cmd.ExecuteNonQuery()
+        If cmd.ExecuteNonQuery() = 0 Then
+            cmd.CommandText = "INSERT INTO GiftParty (GiftPartyNotes) VALUES (?)"
+            cmd.ExecuteNonQuery()
+        End If
         cn.Close()
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)

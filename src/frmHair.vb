@@ -119,7 +119,7 @@ Public Class frmHair
     ''' <summary>
     ''' The Hair table is treated as holding a single record; only the first row is read. The inner
     ''' join drops a Hair row whose SupID has no match in Suppliers, and the form then shows as
-    ''' empty.
+    ''' empty but for its notes.
     ''' </summary>
     Private Sub DisplayData()
         ' This sub populates the fields on the form from the database
@@ -173,7 +173,15 @@ Public Class frmHair
             datTrialDat5.Visible = False
             txtAppTime.Text = ""
             txtAppLoc.Text = ""
-            txtNotes.Text = ""
+            ' Notes saved before a supplier was chosen are in a row with no supplier.
+            dtbData = New DataTable
+            dadData = New OleDb.OleDbDataAdapter("SELECT HairNotes FROM Hair", strConnString)
+            dadData.Fill(dtbData)
+            If dtbData.Rows.Count = 0 Then
+                txtNotes.Text = ""
+            Else
+                txtNotes.Text = dtbData.Rows(0)("HairNotes")
+            End If
 
         Else
             ' Populate the text boxes with values from the database
@@ -389,7 +397,10 @@ Public Class frmHair
         cmdUpdate = New OleDbCommand(strSQL, conTalleTro)
         ' Only the position of the placeholder counts here; the parameter name is ignored.
         cmdUpdate.Parameters.AddWithValue("@HairNotes", txtNotes.Text)
-        cmdUpdate.ExecuteNonQuery()
+        If cmdUpdate.ExecuteNonQuery() = 0 Then
+            cmdUpdate.CommandText = "INSERT INTO Hair (HairNotes) VALUES (?)"
+            cmdUpdate.ExecuteNonQuery()
+        End If
         conTalleTro.Close()
 
         ' Display confirmation that the data has been saved

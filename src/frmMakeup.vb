@@ -214,7 +214,15 @@ Public Class frmMakeup
             datTrialDat5.Visible = False
             txtAppTime.Text = ""
             txtAppLoc.Text = ""
-            txtNotes.Text = ""
+            ' Notes saved before a supplier was chosen are in a row with no supplier.
+            tblData = New DataTable
+            adpData = New OleDbDataAdapter("SELECT HairNotes FROM Makeup", strCN)
+            adpData.Fill(tblData)
+            If tblData.Rows.Count <> 0 Then
+                txtNotes.Text = tblData.Rows(0)("HairNotes")
+            Else
+                txtNotes.Text = ""
+            End If
         End If
 
         ' Input controls are locked and every button in the panel is unlocked again, which undoes
@@ -319,7 +327,10 @@ Public Class frmMakeup
         cmdCommand2 = New OleDbCommand(strSQL, cnnConnect)
         ' OleDb matches ? placeholders by position, so the parameter name is only a label.
         cmdCommand2.Parameters.AddWithValue("@HairNotes", txtNotes.Text)
-        cmdCommand2.ExecuteNonQuery()
+        If cmdCommand2.ExecuteNonQuery() = 0 Then
+            cmdCommand2.CommandText = "INSERT INTO Makeup (HairNotes) VALUES (?)"
+            cmdCommand2.ExecuteNonQuery()
+        End If
         cnnConnect.Close()
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
     End Sub

@@ -221,7 +221,15 @@ Partial Public Class frmMaleWear
             datDelDat.Visible = False
             chkRetDat.Checked = False
             datRetDat.Visible = False
-            txtNotes.Text = ""
+            ' Notes saved before a supplier was chosen are in a row with no supplier.
+            MaleWearDT = New DataTable
+            MaleWearDa = New OleDbDataAdapter("SELECT MaleWearNotes FROM MaleWear", myProviderAndSource)
+            MaleWearDa.Fill(MaleWearDT)
+            If MaleWearDT.Rows.Count Then
+                txtNotes.Text = MaleWearDT.Rows(0)("MaleWearNotes")
+            Else
+                txtNotes.Text = ""
+            End If
             cboDelCol.SelectedIndex = -1
             txtDelWho.Text = ""
             txtRetWho.Text = ""

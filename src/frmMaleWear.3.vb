@@ -72,13 +72,16 @@ Partial Public Class frmMaleWear
         sConStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         oOLEDBCon = New OleDbConnection(sConStr)
         ' With no WHERE clause this updates every row in MaleWear, which btnSave keeps to one. If
-        ' btnSave has never run, no row is updated but the success message still shows.
+        ' btnSave has never run, the notes go into a new row.
         sSQL = "UPDATE MaleWear SET MaleWearNotes = ?"
         oOLEDBCmd = New OleDbCommand(sSQL, oOLEDBCon)
         oOLEDBCon.Open()
         cmd = New OleDbCommand(sSQL, oOLEDBCon)
         cmd.Parameters.AddWithValue("?", txtNotes.Text)
-        cmd.ExecuteNonQuery()
+        If cmd.ExecuteNonQuery() = 0 Then
+            cmd.CommandText = "INSERT INTO MaleWear (MaleWearNotes) VALUES (?)"
+            cmd.ExecuteNonQuery()
+        End If
         oOLEDBCon.Close()
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
     End Sub

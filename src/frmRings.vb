@@ -110,7 +110,7 @@ Public Class frmRings
         'get rings data
         mConnstr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         ' The inner join drops a Rings row whose SupID has no matching supplier, and the screen
-        ' then shows as empty.
+        ' then shows as empty but for its notes.
         sSQL = "SELECT Rings.*, Suppliers.SupNam FROM Rings INNER JOIN Suppliers ON Rings.SupID = Suppliers.SupID;"
 
         objcmd = New OleDbDataAdapter(sSQL, mConnstr)
@@ -131,7 +131,15 @@ Public Class frmRings
             cboDelCol.SelectedIndex = -1
             txtDelWho.Text = ""
             txtDelInfo.Text = ""
-            txtNotes.Text = ""
+            ' Notes saved before a supplier was chosen are in a row with no supplier.
+            objds = New DataTable
+            objcmd = New OleDbDataAdapter("SELECT RingNotes FROM Rings", mConnstr)
+            objcmd.Fill(objds)
+            If objds.Rows.Count = 0 Then
+                txtNotes.Text = ""
+            Else
+                txtNotes.Text = objds.Rows(0)("RingNotes")
+            End If
         Else
             'load
             mRow = objds.Rows(0)
@@ -271,14 +279,16 @@ Public Class frmRings
             gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
         ' There is no WHERE clause, so this writes the notes of every Rings row, which under the
-        ' single-row rule is the one record. When Rings is empty, no row changes and the message
-        ' below still shows.
+        ' single-row rule is the one record. When Rings is empty, the notes go into a new row.
         strMsg = "UPDATE Rings SET RingNotes = ?"
         objcmd = New OleDb.OleDbCommand(strMsg, dbConn)
         dbConn.Open()
         cmd = New OleDb.OleDbCommand(strMsg, dbConn)
         cmd.Parameters.AddWithValue("@RingNotes", txtNotes.Text)
-        cmd.ExecuteNonQuery()
+        If cmd.ExecuteNonQuery() = 0 Then
+            cmd.CommandText = "INSERT INTO Rings (RingNotes) VALUES (?)"
+            cmd.ExecuteNonQuery()
+        End If
         dbConn.Close()
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", _

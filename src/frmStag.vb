@@ -89,7 +89,7 @@ Public Class frmStag
 
     ''' <summary>
     ''' This loads the single Stag row and shows it read-only. The INNER JOIN means a row whose
-    ''' SupID has no matching supplier is treated as if no row existed.
+    ''' SupID has no matching supplier is treated as if no row existed, but for its notes.
     ''' </summary>
     Private Sub DisplayData()
         ' retrieve data
@@ -122,7 +122,15 @@ Public Class frmStag
             datDepDat.Visible = False
             chkRetDat.Checked = False
             datRetDat.Visible = False
-            txtNotes.Text = ""
+            ' Notes saved before a supplier was chosen are in a row with no supplier.
+            oDT = New DataTable
+            oDA = New OleDbDataAdapter("SELECT PartyNotes FROM Stag", strConnection)
+            oDA.Fill(oDT)
+            If oDT.Rows.Count = 0 Then
+                txtNotes.Text = ""
+            Else
+                txtNotes.Text = oDT.Rows(0)("PartyNotes")
+            End If
         Else
             ' display the first -- there should only ever be one
             oDataRow = oDT.Rows(0)
@@ -265,14 +273,17 @@ Public Class frmStag
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
              gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         ' There is no WHERE clause, so this updates every Stag row. When no row exists yet,
-        ' nothing is stored, but the success message still appears.
+        ' the notes go into a new row.
         strSQL = "UPDATE Stag SET " & _
                 "PartyNotes = ?"
         objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
         objCommand = New OleDbCommand(strSQL, objConnection)
         objCommand.Parameters.AddWithValue("@PartyNotes", txtNotes.Text)
-        objCommand.ExecuteNonQuery()
+        If objCommand.ExecuteNonQuery() = 0 Then
+            objCommand.CommandText = "INSERT INTO Stag (PartyNotes) VALUES (?)"
+            objCommand.ExecuteNonQuery()
+        End If
         objConnection.Close()
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK)
     End Sub

@@ -165,7 +165,15 @@ Partial Public Class frmStationery
             cboDelCol.SelectedIndex = -1
             txtDelWho.Text = ""
             txtDelInfo.Text = ""
-            txtNotes.Text = ""
+            ' Notes saved before a supplier was chosen are in a row with no supplier.
+            dtTaskList = New DataTable
+            daTaskList = New OleDbDataAdapter("SELECT StationeryNotes FROM Stationery", strConnection)
+            daTaskList.Fill(dtTaskList)
+            If dtTaskList.Rows.Count = 0 Then
+                txtNotes.Text = ""
+            Else
+                txtNotes.Text = dtTaskList.Rows(0)("StationeryNotes")
+            End If
 
         Else
             'If there is a record yet

@@ -63,7 +63,10 @@ Partial Public Class frmStationery
         ' keeps that table at one row, this is the single stationery record.
         myCmd = New OleDbCommand(strSQL, myConn)
         myCmd.Parameters.AddWithValue("@StationeryNotes", CStr(txtNotes.Text))
-        myCmd.ExecuteNonQuery()
+        If myCmd.ExecuteNonQuery() = 0 Then
+            myCmd.CommandText = "INSERT INTO Stationery (StationeryNotes) VALUES (?)"
+            myCmd.ExecuteNonQuery()
+        End If
 
         myConn.Close()
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)

@@ -106,7 +106,7 @@ Public Class frmToDoScreen
 
     ''' <summary>
     ''' This loads the category's single row and shows it read-only. The INNER JOIN means a row whose
-    ''' SupID has no matching supplier is treated as if no row existed.
+    ''' SupID has no matching supplier is treated as if no row existed, but for its notes.
     ''' </summary>
     Private Sub DisplayData()
         ' retrieve data
@@ -135,7 +135,15 @@ Public Class frmToDoScreen
             datProv.Visible = False
             chkConf.Checked = False
             datConf.Visible = False
-            txtNotes.Text = ""
+            ' Notes saved before a supplier was chosen are in a row with no supplier.
+            oDT = New DataTable
+            oDA = New OleDbDataAdapter("SELECT " & msTable & "Notes FROM " & msTable, strConnection)
+            oDA.Fill(oDT)
+            If oDT.Rows.Count = 0 Then
+                txtNotes.Text = ""
+            Else
+                txtNotes.Text = oDT.Rows(0)(msTable & "Notes")
+            End If
         Else
             ' display the first -- there should only ever be one
             oDataRow = oDT.Rows(0)
@@ -274,14 +282,17 @@ Public Class frmToDoScreen
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
              gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         ' There is no WHERE clause, so this updates every row of the table. When no row exists yet,
-        ' nothing is stored, but the success message still appears.
+        ' the notes go into a new row.
         strSQL = "UPDATE " & msTable & " SET " & _
                 msTable & "Notes = ?"
         objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
         objCommand = New OleDbCommand(strSQL, objConnection)
         objCommand.Parameters.AddWithValue("@Notes", txtNotes.Text)
-        objCommand.ExecuteNonQuery()
+        If objCommand.ExecuteNonQuery() = 0 Then
+            objCommand.CommandText = "INSERT INTO " & msTable & " (" & msTable & "Notes) VALUES (?)"
+            objCommand.ExecuteNonQuery()
+        End If
         objConnection.Close()
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK)
     End Sub

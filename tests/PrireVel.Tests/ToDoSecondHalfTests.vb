@@ -75,6 +75,41 @@ Public Class ToDoSecondHalfTests
                End Sub)
     End Sub
 
+    <Theory>
+    <InlineData("lblFlowers", "frmFlowers", "Flowers", "FlowerNotes")>
+    <InlineData("lblRings", "frmRings", "Rings", "RingNotes")>
+    <InlineData("lblCake", "frmCake", "Cake", "CakeNotes")>
+    <InlineData("lblStationery", "frmStationery", "Stationery", "StationeryNotes")>
+    <InlineData("lblDresses", "frmDress", "Dress", "DressNotes")>
+    <InlineData("lblSuits", "frmMaleWear", "MaleWear", "MaleWearNotes")>
+    <InlineData("lblHair", "frmHair", "Hair", "HairNotes")>
+    <InlineData("lblMakeup", "frmMakeup", "Makeup", "HairNotes")>
+    <InlineData("lblGifts", "frmGiftList", "GiftList", "GiftListNotes")>
+    <InlineData("lblGiftParty", "frmGiftParty", "GiftParty", "GiftPartyNotes")>
+    <InlineData("lblStag", "frmStag", "Stag", "PartyNotes")>
+    <InlineData("lblHen", "frmHen", "Hen", "PartyNotes")>
+    <InlineData("lblLicense", "frmToDoScreen", "License", "LicenseNotes")>
+    Public Sub NotesSavedBeforeTheRecordAreShownAndKept(ByVal label As String, ByVal formName As String, ByVal table As String, ByVal notes As String)
+        UI.Run(Sub()
+                   Dim f = OpenScreen(label, formName)
+                   UI.Click(Find(f, "btnNot"))
+                   Find(f, "txtNotes").Text = "Book early"
+                   UI.Answer("OK")
+                   UI.Click(Find(f, "btnSaveNotes"))
+                   UI.Click(Find(f, "btnBack3"))
+                   UI.Click(Find(f, "btnMainMenu"))
+                   UI.Click(Find(MyProject.Forms.frmToDoList, label))
+                   f = Application.OpenForms.Cast(Of Form).First(Function(x) x.Name = formName AndAlso x.Visible)
+                   Assert.Equal("Book early", Find(f, "txtNotes").Text)
+                   UI.Click(Find(f, "btnUpdate"))
+                   DirectCast(Find(f, "cboSupplier"), ComboBox).SelectedValue = 2L
+                   UI.Answer("OK")
+                   UI.Click(Find(f, "btnSave"))
+                   Dim row = UI.Query("SELECT * FROM " & table).Rows.Cast(Of DataRow).Single()
+                   Assert.Equal("2 Book early", row("SupID") & " " & row(notes))
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub GiftListSavesGiftsReceivedOnceAndPrintsThem()
         UI.Run(Sub()
