@@ -195,6 +195,11 @@ Partial Public Class frmBreakfast
             chkConf.Checked = False
             datConf.Visible = False
             txtNotes.Text = ""
+            ' Notes saved on the Notes page before any supplier was chosen are in a row of their own.
+            odaBreakfast = New OleDbDataAdapter("SELECT BrekNotes FROM Breakfast", sDBConnect)
+            dtBreakfast = New DataTable
+            odaBreakfast.Fill(dtBreakfast)
+            If dtBreakfast.Rows.Count <> 0 Then txtNotes.Text = dtBreakfast.Rows(0).Item("BrekNotes")
         End If
 
 

@@ -139,7 +139,10 @@ Partial Public Class frmBreakfast
         cnAdoCon.Open()
         cmd = New OleDb.OleDbCommand(sSql, cnAdoCon)
         cmd.Parameters.AddWithValue("?", txtNotes.Text)
-        cmd.ExecuteNonQuery()
+        If cmd.ExecuteNonQuery() = 0 Then
+            cmd.CommandText = "INSERT INTO Breakfast (BrekNotes) VALUES (?)"
+            cmd.ExecuteNonQuery()
+        End If
         cnAdoCon.Close()
         MessageBox.Show("Data saved successfully", _
                         "PrireVel Wedding Planner", _

@@ -128,6 +128,11 @@ Public Class frmCatering
             chkDelDat.Checked = False
             datDelDat.Visible = False
             txtNotes.Text = ""
+            ' Notes saved on the Notes page before any supplier was chosen are in a row of their own.
+            da = New OleDbDataAdapter("SELECT CatNotes FROM Cater", sConn)
+            dt = New DataTable
+            da.Fill(dt)
+            If dt.Rows.Count <> 0 Then txtNotes.Text = dt.Rows(0).Item("CatNotes")
         End If
         ' Every field stays read-only until Update is clicked, while all buttons are enabled. The
         ' button states below must come after this loop, because it would otherwise overwrite
@@ -271,7 +276,10 @@ Public Class frmCatering
         cmdSQL = New OleDbCommand(sSQL, sConn)
         ' OleDb binds "?" parameters by position, not by name.
         cmdSQL.Parameters.AddWithValue("?", txtNotes.Text)
-        cmdSQL.ExecuteNonQuery()
+        If cmdSQL.ExecuteNonQuery() = 0 Then
+            cmdSQL.CommandText = "INSERT INTO Cater (CatNotes) VALUES (?)"
+            cmdSQL.ExecuteNonQuery()
+        End If
         sConn.Close()
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
     End Sub

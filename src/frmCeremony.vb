@@ -78,6 +78,11 @@ Public Class frmCeremony
             Me.chkConf.Checked = False
             datConf.Visible = False
             Me.txtNotes.Text = ""
+            ' Notes saved on the Notes page before any supplier was chosen are in a row of their own.
+            daDETAILS = New OleDb.OleDbDataAdapter("SELECT CeremNotes FROM Ceremony", strConnection)
+            dtDETAILS = New DataTable
+            daDETAILS.Fill(dtDETAILS)
+            If dtDETAILS.Rows.Count <> 0 Then Me.txtNotes.Text = dtDETAILS.Rows(0).Item("CeremNotes")
         Else
             'Display details
             Dim drDETAILS As DataRow = dtDETAILS.Rows(0)
@@ -275,8 +280,8 @@ Public Class frmCeremony
     End Sub
 
     ''' <summary>
-    ''' Writes to the single Ceremony row. If no row exists yet, nothing is stored until the details
-    ''' are saved, and that save also writes txtNotes.
+    ''' Writes to the single Ceremony row. If no row exists yet, the notes go into a new row with
+    ''' no supplier, which saving the details replaces (that save also writes txtNotes).
     ''' </summary>
     Private Sub btnSaveNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveNotes.Click
         'Save Notes.
@@ -294,7 +299,10 @@ Public Class frmCeremony
         dbCommand = New OleDb.OleDbCommand(strSQL, dbConnection)
         ' The parameter name is only a label; OLE DB binds by position.
         dbCommand.Parameters.AddWithValue("@CeremNotes", Me.txtNotes.Text)
-        dbCommand.ExecuteNonQuery()
+        If dbCommand.ExecuteNonQuery() = 0 Then
+            dbCommand.CommandText = "INSERT INTO Ceremony (CeremNotes) VALUES (?)"
+            dbCommand.ExecuteNonQuery()
+        End If
         dbConnection.Close()
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)

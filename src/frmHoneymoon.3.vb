@@ -164,6 +164,11 @@ Partial Public Class frmHoneymoon
             chkVacDat2.Checked = False
             datVacDat2.Visible = False
             txtNotes.Text = ""
+            ' Notes saved on the Notes page before any supplier was chosen are in a row of their own.
+            DBCom = New OleDbDataAdapter("SELECT HoneyNotes FROM Honeymoon", DBConStr)
+            DBData = New DataTable
+            DBCom.Fill(DBData)
+            If DBData.Rows.Count <> 0 Then txtNotes.Text = DBData.Rows(0).Item("HoneyNotes")
         End If
 
         ' Inputs are locked after every load while buttons, including those inside the panel, stay
@@ -326,7 +331,10 @@ Partial Public Class frmHoneymoon
         ' decides which value fills which placeholder. LongVarWChar lets the notes run longer than
         ' a short text field.
         DBCon.Parameters.Add("?", OleDbType.LongVarWChar).Value = txtNotes.Text
-        DBCon.ExecuteNonQuery()
+        If DBCon.ExecuteNonQuery() = 0 Then
+            DBCon.CommandText = "INSERT INTO Honeymoon (HoneyNotes) VALUES (?)"
+            DBCon.ExecuteNonQuery()
+        End If
         DbConTon.Close()
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
     End Sub

@@ -223,6 +223,11 @@ Public Class frmPhotographer
             txtDelWho.Text = ""
             txtDelInfo.Text = ""
             txtNotes.Text = ""
+            ' Notes saved on the Notes page before any supplier was chosen are in a row of their own.
+            oDA = New OleDbDataAdapter("SELECT PhotoNotes FROM Photo", strConnection)
+            tblPho = New DataTable
+            oDA.Fill(tblPho)
+            If tblPho.Rows.Count <> 0 Then txtNotes.Text = tblPho.Rows(0).Item("PhotoNotes")
 
         End If
 
@@ -336,8 +341,7 @@ Public Class frmPhotographer
         oCN = New OleDbConnection(strConnection)
 
         ' There is no WHERE clause, so this updates every Photo row, of which there is at most
-        ' one. With no saved entry it changes nothing, so notes are only stored once the main
-        ' entry has been saved.
+        ' one. With no saved entry the notes go into a new row with no supplier.
         strSQL = "UPDATE Photo SET PhotoNotes = ?"
 
         ' build SQL command
@@ -347,7 +351,10 @@ Public Class frmPhotographer
         ' execute command 
         oDC = New OleDbCommand(strSQL, oCN)
         oDC.Parameters.AddWithValue("@PhotoNotes", txtNotes.Text)
-        oDC.ExecuteNonQuery()
+        If oDC.ExecuteNonQuery() = 0 Then
+            oDC.CommandText = "INSERT INTO Photo (PhotoNotes) VALUES (?)"
+            oDC.ExecuteNonQuery()
+        End If
 
         ' close connection
         oCN.Close()

@@ -163,6 +163,11 @@ Public Class frmReception
             Me.chkConf.Checked = False
             Me.datConf.Visible = False
             Me.txtNotes.Text = ""
+            ' Notes saved on the Notes page before any supplier was chosen are in a row of their own.
+            da = New OleDb.OleDbDataAdapter("SELECT RecNotes FROM Reception", conString)
+            dt = New DataTable
+            da.Fill(dt)
+            If dt.Rows.Count <> 0 Then Me.txtNotes.Text = dt.Rows(0).Item("RecNotes")
         End If
 
         ' View mode: inputs are disabled and every button on the panel is enabled, including the
@@ -266,8 +271,8 @@ Public Class frmReception
     End Sub
 
     ''' <summary>
-    ''' Updates every Reception row, which Save keeps to one. With no row yet, nothing changes and
-    ''' the confirmation still appears.
+    ''' Updates every Reception row, which Save keeps to one. With no row yet, the notes go into a
+    ''' new row with no supplier.
     ''' </summary>
     Private Sub btnSaveNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveNotes.Click
         Dim lCmd As New OleDb.OleDbCommand
@@ -280,7 +285,10 @@ Public Class frmReception
         lConnection.Open()
         lCmd = New OleDb.OleDbCommand(lSQL, lConnection)
         lCmd.Parameters.AddWithValue("@RecNotes", txtNotes.Text)
-        lCmd.ExecuteNonQuery()
+        If lCmd.ExecuteNonQuery() = 0 Then
+            lCmd.CommandText = "INSERT INTO Reception (RecNotes) VALUES (?)"
+            lCmd.ExecuteNonQuery()
+        End If
         lConnection.Close()
 
         'Confirmation...

@@ -194,6 +194,11 @@ Public Class frmTransport
             chkConf.Checked = False
             datConf.Visible = False
             txtNotes.Text = ""
+            ' Notes saved on the Notes page before any supplier was chosen are in a row of their own.
+            oDBAdapt = New OleDbDataAdapter("SELECT TransportNotes FROM Transport", gsOLEDBConnStr)
+            dTbl = New DataTable
+            oDBAdapt.Fill(dTbl)
+            If dTbl.Rows.Count <> 0 Then txtNotes.Text = dTbl.Rows(0).Item("TransportNotes")
 
         End If
 
@@ -318,7 +323,7 @@ Public Class frmTransport
 
     ''' <summary>
     ''' Writes the notes into every Transport row, and Save keeps at most one. If no row exists yet,
-    ''' the notes are not stored anywhere by this update.
+    ''' the notes go into a new row with no supplier.
     ''' </summary>
     Private Sub btnSaveNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveNotes.Click
 
@@ -345,7 +350,10 @@ Public Class frmTransport
         gOLEDBCmd.Parameters.AddWithValue("@TransportNotes", txtNotes.Text)
 
         'Execute command
-        gOLEDBCmd.ExecuteNonQuery()
+        If gOLEDBCmd.ExecuteNonQuery() = 0 Then
+            gOLEDBCmd.CommandText = "INSERT INTO Transport (TransportNotes) VALUES (?)"
+            gOLEDBCmd.ExecuteNonQuery()
+        End If
 
         'Close database connection
         gOLEDBConn.Close()

@@ -197,6 +197,11 @@ Public Class frmVenue
             chkConf.Checked = False
             datConf.Visible = False
             txtNotes.Text = ""
+            ' Notes saved on the Notes page before any supplier was chosen are in a row of their own.
+            objOleDataAdapter = New OleDbDataAdapter("SELECT VenueNotes FROM Venue", strConnString)
+            rsToDoItem = New DataTable
+            objOleDataAdapter.Fill(rsToDoItem)
+            If rsToDoItem.Rows.Count <> 0 Then txtNotes.Text = rsToDoItem.Rows(0).Item("VenueNotes")
         End If
 
         ' This returns the panel to read-only. Editing is only possible after btnUpdate re-enables
@@ -315,13 +320,16 @@ Public Class frmVenue
         strOleConn = New OleDbConnection(strConnString)
 
         ' There is no WHERE clause, so every Venue row is updated. If no Venue row exists yet,
-        ' nothing is stored but the success message still appears.
+        ' the notes go into a new row with no supplier.
         strOleQry = "UPDATE Venue SET VenueNotes = ?"
         objCmd = New OleDbCommand(strOleQry, strOleConn)
         strOleConn.Open()
         objOleCmd = New OleDbCommand(strOleQry, strOleConn)
         objOleCmd.Parameters.Add("@VenueNotes", OleDbType.LongVarWChar).Value = txtNotes.Text
-        objOleCmd.ExecuteNonQuery()
+        If objOleCmd.ExecuteNonQuery() = 0 Then
+            objOleCmd.CommandText = "INSERT INTO Venue (VenueNotes) VALUES (?)"
+            objOleCmd.ExecuteNonQuery()
+        End If
         strOleConn.Close()
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)

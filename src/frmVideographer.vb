@@ -201,6 +201,11 @@ Public Class frmVideographer
             txtDelWho.Text = ""
             txtDelInfo.Text = ""
             txtNotes.Text = ""
+            ' Notes saved on the Notes page before any supplier was chosen are in a row of their own.
+            ua = New OleDbDataAdapter("SELECT PhotoNotes FROM Video", sAccessConnectionString)
+            dt = New DataTable
+            ua.Fill(dt)
+            If dt.Rows.Count <> 0 Then txtNotes.Text = dt.Rows(0).Item("PhotoNotes")
         End If
 
         ' Read-only mode: inputs are disabled and every button on the panel is enabled.
@@ -299,8 +304,8 @@ Public Class frmVideographer
     End Sub
 
     ''' <summary>
-    ''' Updates PhotoNotes on every Video row. When Video has no row yet, nothing is stored until
-    ''' the main Save creates one.
+    ''' Updates PhotoNotes on every Video row. When Video has no row yet, the notes go into a new
+    ''' row with no supplier, which the main Save replaces.
     ''' </summary>
     Private Sub btnSaveNotes_Click(sender As Object, e As EventArgs) Handles btnSaveNotes.Click
         Dim myCommand As OleDbCommand = New OleDbCommand()
@@ -317,7 +322,10 @@ Public Class frmVideographer
 
         myCommand = New OleDbCommand(sSQL, myCon)
         myCommand.Parameters.AddWithValue("?", txtNotes.Text)
-        myCommand.ExecuteNonQuery()
+        If myCommand.ExecuteNonQuery() = 0 Then
+            myCommand.CommandText = "INSERT INTO Video (PhotoNotes) VALUES (?)"
+            myCommand.ExecuteNonQuery()
+        End If
         myCon.Close()
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)

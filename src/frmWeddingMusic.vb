@@ -181,6 +181,11 @@ Public Class frmWeddingMusic
             chkBkCon.Checked = False
             datBkCon.Visible = False
             txtNotes.Text = ""
+            ' Notes saved on the Notes page before any supplier was chosen are in a row of their own.
+            dbAdapt = New OleDb.OleDbDataAdapter("SELECT MusicNotes FROM Music", strCon)
+            dt = New DataTable
+            dbAdapt.Fill(dt)
+            If dt.Rows.Count <> 0 Then txtNotes.Text = dt.Rows(0).Item("MusicNotes")
         End If
 
         ' Editing controls are locked while buttons stay usable. btnUpdate_Click reverses this.
@@ -282,8 +287,8 @@ Public Class frmWeddingMusic
         Cnw = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
             gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
-        ' There is no WHERE clause, so every Music row gets the notes. With no Music row nothing
-        ' is stored, yet the success message still shows.
+        ' There is no WHERE clause, so every Music row gets the notes. With no Music row the
+        ' notes go into a new row with no supplier.
         SQL = "UPDATE Music SET MusicNotes = ?"
         SQL_Insert = New OleDb.OleDbCommand(SQL, Cnw)
 
@@ -292,7 +297,10 @@ Public Class frmWeddingMusic
         ' The OLE DB provider matches parameters by position, not by the "?" name.
         SQL_Insert = New OleDb.OleDbCommand(SQL, Cnw)
         SQL_Insert.Parameters.AddWithValue("?", txtNotes.Text)
-        SQL_Insert.ExecuteNonQuery()
+        If SQL_Insert.ExecuteNonQuery() = 0 Then
+            SQL_Insert.CommandText = "INSERT INTO Music (MusicNotes) VALUES (?)"
+            SQL_Insert.ExecuteNonQuery()
+        End If
 
         Cnw.Close()
 

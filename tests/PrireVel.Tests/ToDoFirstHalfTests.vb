@@ -92,6 +92,28 @@ Public Class ToDoFirstHalfTests
     End Sub
 
     <Theory, MemberData(NameOf(Screens))>
+    Public Sub NotesSavedWithNoRecordComeBackAndAreKeptBySave(label As String, table As String, chk As String, dat As String, source As String)
+        UI.Run(Sub()
+                   Dim supID = AddSupplier("Acme")
+                   Dim screen = OpenScreen(label)
+                   UI.Click(Ctl(Of Button)(screen, "btnNot"))
+                   Ctl(Of TextBox)(screen, "txtNotes").Text = "Remember"
+                   UI.Answer("OK")
+                   UI.Click(Ctl(Of Button)(screen, "btnSaveNotes"))
+                   UI.Click(Ctl(Of Button)(screen, "btnMainMenu4"))
+                   screen = OpenScreen(label)
+                   Assert.Equal("Remember", Ctl(Of TextBox)(screen, "txtNotes").Text)
+                   UI.Click(Ctl(Of Button)(screen, "btnUpdate"))
+                   Ctl(Of ComboBox)(screen, "cboSupplier").SelectedValue = supID
+                   UI.Answer("OK")
+                   UI.Click(Ctl(Of Button)(screen, "btnSave"))
+                   Assert.Equal(1, UI.Query("SELECT * FROM " & table).Rows.Count)
+                   UI.Click(Ctl(Of Button)(screen, "btnMainMenu"))
+                   Assert.Equal("Remember", Ctl(Of TextBox)(OpenScreen(label), "txtNotes").Text)
+               End Sub)
+    End Sub
+
+    <Theory, MemberData(NameOf(Screens))>
     Public Sub NotesPrintAfterASupplierNotesReportHasNoSelection(label As String, table As String, chk As String, dat As String, source As String)
         UI.Run(Sub()
                    AddSupplier("Acme")
