@@ -70,8 +70,9 @@ Partial Public Class frmGuests
         lngGuestID = Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value)
 
         Dim stConnectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
-        Dim stSQL As String = "Select * from Guests WHERE GuestID = " & lngGuestID
+        Dim stSQL As String = "Select * from Guests WHERE GuestID = ?"
         Dim myCommand As New OleDbDataAdapter(stSQL, stConnectionString)
+        myCommand.SelectCommand.Parameters.AddWithValue("@GuestID", lngGuestID)
         Dim dt As New DataTable
         myCommand.Fill(dt)
         Dim row As DataRow = dt.Rows(0)
@@ -199,9 +200,11 @@ Partial Public Class frmGuests
         myConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
         myConnection.Open()
         ' The guest's notes go with the guest.
-        EmptyCmd = New OleDbCommand("DELETE * FROM GuestNotes WHERE GuestID = " & lGuestID, myConnection)
+        EmptyCmd = New OleDbCommand("DELETE * FROM GuestNotes WHERE GuestID = ?", myConnection)
+        EmptyCmd.Parameters.AddWithValue("@GuestID", lGuestID)
         EmptyCmd.ExecuteNonQuery()
-        EmptyCmd = New OleDbCommand("DELETE * FROM Guests WHERE GuestID = " & lGuestID, myConnection)
+        EmptyCmd = New OleDbCommand("DELETE * FROM Guests WHERE GuestID = ?", myConnection)
+        EmptyCmd.Parameters.AddWithValue("@GuestID", lGuestID)
         EmptyCmd.ExecuteNonQuery()
         myConnection.Close()
 
@@ -253,7 +256,8 @@ Partial Public Class frmGuests
         Dim myCONN As Object = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
         Dim myCMD As OleDbCommand
         myCONN.Open()
-        myCMD = New OleDbCommand("DELETE * FROM GuestNotes WHERE GuestID = " & lGuestID, myCONN)
+        myCMD = New OleDbCommand("DELETE * FROM GuestNotes WHERE GuestID = ?", myCONN)
+        myCMD.Parameters.AddWithValue("@GuestID", lGuestID)
         myCMD.ExecuteNonQuery()
         myCMD = New OleDbCommand("INSERT INTO GuestNotes (GuestID, Notes) VALUES (?, ?)", myCONN)
         myCMD.Parameters.AddWithValue("@GuestID", lGuestID)

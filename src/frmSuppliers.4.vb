@@ -65,8 +65,9 @@ Partial Public Class frmSuppliers
             MessageBox.Show("Supplier cannot be deleted.  It is in use for Catering", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        sIDSQL = "SELECT SupID FROM Ceremony WHERE SupID = " & lSupID
+        sIDSQL = "SELECT SupID FROM Ceremony WHERE SupID = ?"
         myDA = New OleDbDataAdapter(sIDSQL, sdbSQL)
+        myDA.SelectCommand.Parameters.AddWithValue("@SupID", lSupID)
         myDT = New DataTable
         myDA.Fill(myDT)
         If myDT.Rows.Count <> 0 Then

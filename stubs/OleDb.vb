@@ -31,7 +31,7 @@ Namespace Global.System.Data.OleDb
             Me.ConnectionString = connectionString
         End Sub
 
-        Public ReadOnly Property State As ConnectionState
+        Friend ReadOnly Property State As ConnectionState
             Get
                 If Sqlite Is Nothing Then Return ConnectionState.Closed
                 Return Sqlite.State
@@ -62,28 +62,22 @@ Namespace Global.System.Data.OleDb
         End Sub
     End Class
 
+    ' Parameters bind by position, so a parameter's name and type are not kept.
     Public Class OleDbParameter
-        Public Property ParameterName As String
-        Public Property OleDbType As OleDbType
         Public Property Value As Object
-
-        Public Sub New(ByVal name As String, ByVal value As Object)
-            ParameterName = name
-            Me.Value = value
-        End Sub
     End Class
 
     Public Class OleDbParameterCollection
         Inherits List(Of OleDbParameter)
 
         Public Function AddWithValue(ByVal parameterName As String, ByVal value As Object) As OleDbParameter
-            Dim p As New OleDbParameter(parameterName, value)
+            Dim p As New OleDbParameter With {.Value = value}
             Add(p)
             Return p
         End Function
 
         Public Overloads Function Add(ByVal parameterName As String, ByVal oleDbType As OleDbType) As OleDbParameter
-            Dim p As New OleDbParameter(parameterName, Nothing) With {.OleDbType = oleDbType}
+            Dim p As New OleDbParameter
             Add(p)
             Return p
         End Function
@@ -97,10 +91,6 @@ Namespace Global.System.Data.OleDb
         Public ReadOnly Property Parameters As New OleDbParameterCollection
 
         Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal cmdText As String)
-            CommandText = cmdText
         End Sub
 
         Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection)
@@ -129,10 +119,6 @@ Namespace Global.System.Data.OleDb
         Public Sub New()
         End Sub
 
-        Public Sub New(ByVal selectCommand As OleDbCommand)
-            Me.SelectCommand = selectCommand
-        End Sub
-
         Public Sub New(ByVal selectCommandText As String, ByVal selectConnection As OleDbConnection)
             SelectCommand = New OleDbCommand(selectCommandText, selectConnection)
         End Sub
@@ -141,26 +127,14 @@ Namespace Global.System.Data.OleDb
             Me.New(selectCommandText, New OleDbConnection(selectConnectionString))
         End Sub
 
-        Public Function Fill(ByVal dataTable As DataTable) As Integer
-            Return Run(Function(a) a.Fill(dataTable))
-        End Function
-
-        Public Function Fill(ByVal dataSet As DataSet) As Integer
-            Return Run(Function(a) a.Fill(dataSet))
-        End Function
-
-        Public Function Fill(ByVal dataSet As DataSet, ByVal srcTable As String) As Integer
-            Return Run(Function(a) a.Fill(dataSet, srcTable))
-        End Function
-
         ' Like the real adapter, a closed connection is opened for the fill and closed after it.
-        Private Function Run(ByVal fill As Func(Of SqliteDataAdapter, Integer)) As Integer
+        Public Function Fill(ByVal dataTable As DataTable) As Integer
             Dim cnn = SelectCommand.Connection
             Dim wasClosed = cnn.State <> ConnectionState.Open
             If wasClosed Then cnn.Open()
             Try
                 Using cmd = JetSql.ToSqlite(SelectCommand, cnn.Sqlite), adapter As New SqliteDataAdapter(cmd)
-                    Return fill(adapter)
+                    Return adapter.Fill(dataTable)
                 End Using
             Finally
                 If wasClosed Then cnn.Close()

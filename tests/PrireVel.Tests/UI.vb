@@ -116,7 +116,7 @@ Public Module UI
             End Sub)
     End Sub
 
-    ''' <summary>Shows a form and lets its Load and Activated events run.</summary>
+    ''' <summary>Shows a form and lets its Load event run (and Activated, where a window manager raises it).</summary>
     Public Sub Open(ByVal form As Form)
         Act(Sub()
                 form.Show()
