@@ -374,6 +374,7 @@ Partial Public Class frmGuests
         Dim lngGuestID As Long
         lngGuestID = Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value)
         gsReportFile = "seatnotes.rpt"
+        gsFormula = ""
         prvPreview = New frmPreview()
         prvPreview.Show()
     End Sub

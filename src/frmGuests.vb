@@ -359,6 +359,7 @@ Partial Public Class frmGuests
         pnlGuestReports.Visible = False
         pnlExport.Visible = False
         pnlTableSetup.Visible = False
+        btnSeatingPlan_Click(sender, e)
 
         ' This runs after the seating plan panel has been made visible again.
         TotalColumn()
@@ -600,10 +601,11 @@ Partial Public Class frmGuests
         Else
             If grdSeatingPlan.Rows(e.RowIndex).Cells(5).Value <> "Top Table" Then
                 grdSeatingPlan.Rows(e.RowIndex).Cells(5).Value = ""
-            End If
-            ' TotalColumn is called only while the plan has rows.
-            If grdSeatingPlan.Rows.Count > 0 Then
-                TotalColumn()
+                ' TotalColumn is called only while the plan has rows, and only after a bad text
+                ' has been blanked: it reads each FormattedValue, which raises this event again.
+                If grdSeatingPlan.Rows.Count > 0 Then
+                    TotalColumn()
+                End If
             End If
         End If
     End Sub

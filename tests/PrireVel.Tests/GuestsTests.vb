@@ -63,26 +63,29 @@ Public Class GuestsTests
     End Sub
 
     <Fact>
-    Public Sub TheSeatingPlanSavesTableNumbers()
+    Public Sub TheSeatingPlanSavesTableNumbersAndTheTopTable()
         UI.Run(Sub()
-                   UI.Query("INSERT INTO Guests (GstNam, Attending, AttBrek, TblNo) VALUES ('Not coming', 'N', 'N', ''), ('Carol Day', 'Y', 'Y', ''), ('Dan Day', 'Y', 'Y', '9')")
+                   UI.Query("INSERT INTO Guests (GstNam, Attending, AttBrek, TblNo) VALUES ('Not coming', 'N', 'N', ''), ('Carol Day', 'Y', 'Y', ''), ('Dan Day', 'Y', 'Y', ''), ('Eve Day', 'Y', 'Y', '9')")
                    Dim g = OpenGuests()
-                   ' With no tables set up yet, the seating plan asks for them first.
+                   ' With no tables set up yet, the seating plan asks for them first, then shows the plan.
                    UI.Click(g.btnSeatingPlan)
                    Assert.True(g.pnlTableSetup.Visible)
                    g.txtNosTab.Text = "3"
                    g.txtMaxTab.Text = "8"
                    UI.Answer("OK")
                    UI.Click(g.btnNext)
-                   UI.Click(g.btnBack4)
-                   UI.Click(g.btnSeatingPlan)
-                   Assert.Equal(2, g.grdSeatingPlan.Rows.Count)
+                   Assert.Equal(3, g.grdSeatingPlan.Rows.Count)
                    g.grdSeatingPlan.Rows(0).Cells(5).Value = "2"
-                   ' Dan's table 9 is beyond the 3 tables set up: he shows, and is saved, unseated.
+                   g.grdSeatingPlan.Rows(1).Cells(5).Value = "Top Table"
+                   Assert.Equal("Top table guests: 1", g.lblTopTbl.Text)
+                   Assert.Equal("Guests at table 2: 1", g.lblTbl2.Text)
+                   ' Eve's table 9 is beyond the 3 tables set up: she shows, and is saved, unseated.
                    UI.Answer("OK")
                    UI.Click(g.btnSaveSeatingPlan)
-                   Assert.Equal({"", "2", ""}, UI.Query("SELECT TblNo FROM Guests ORDER BY GuestID").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).ToArray())
+                   Assert.Equal({"", "2", "Top Table", ""}, UI.Query("SELECT TblNo FROM Guests ORDER BY GuestID").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).ToArray())
                    Assert.True(g.pnlGuests.Visible)
+                   UI.Click(g.btnSeatingPlan)
+                   Assert.Equal("Top Table", g.grdSeatingPlan.Rows(1).Cells(5).FormattedValue)
                End Sub)
     End Sub
 End Class
