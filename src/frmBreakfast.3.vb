@@ -302,11 +302,6 @@ Partial Public Class frmBreakfast
         cmd.Parameters.AddWithValue("?", txtFilePath.Text)
         cmd.ExecuteNonQuery()
         cnAdoCon.Close()
-        ' This message follows the delete, so a single save shows two confirmations.
-        MessageBox.Show("Data saved successfully", _
-                        "PrireVel Wedding Planner", _
-                        MessageBoxButtons.OK, _
-                        MessageBoxIcon.None)
 
         'Write the document to the database, with information about it
         sSql = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" _

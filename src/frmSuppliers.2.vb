@@ -265,6 +265,7 @@ Partial Public Class frmSuppliers
             'Lose Suppliers form
             pnlSuppliers.Visible = False
             pnlSupplierReports.Visible = False
+            pnlAttach.Visible = False
         End If
 
         ' if email
@@ -319,6 +320,7 @@ Partial Public Class frmSuppliers
         pnlSupMnt.BringToFront()
         pnlSuppliers.Visible = False
         pnlSupplierReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     Private Sub btnBack2_Click(sender As Object, e As EventArgs) Handles btnBack2.Click

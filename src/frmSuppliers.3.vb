@@ -61,6 +61,7 @@ Partial Public Class frmSuppliers
         pnlSupMnt.BringToFront()
         pnlSuppliers.Visible = False
         pnlSupplierReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
     ''' <summary>
@@ -252,6 +253,7 @@ Partial Public Class frmSuppliers
         pnlSupMnt.Visible = False
         pnlExport.Visible = False
         pnlSupplierReports.Visible = False
+        pnlAttach.Visible = False
     End Sub
 
 #End Region

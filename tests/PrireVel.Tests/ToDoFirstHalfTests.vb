@@ -152,8 +152,7 @@ Public Class ToDoFirstHalfTests
                    UI.Click(Ctl(Of Button)(screen, "btnAttFil"))
                    Ctl(Of TextBox)(screen, "txtFilePath").Text = file
                    Ctl(Of TextBox)(screen, "txtDocDes").Text = "Plan"
-                   ' Wedding Breakfast confirms after its delete step as well as after the insert.
-                   UI.Answer(If(label = "lblWedBrek", New Object() {"OK", "OK"}, New Object() {"OK"}))
+                   UI.Answer("OK")
                    UI.Click(Ctl(Of Button)(screen, "btnSaveDoc"))
                    Assert.Equal("Plan", UI.Query("SELECT DocDes FROM ToDoFiles WHERE CatID = " & catID).Rows(0)(0))
                    Assert.Equal(1, Ctl(Of DataGridView)(screen, "grdDocs").Rows.Count)
