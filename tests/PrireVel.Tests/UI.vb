@@ -25,8 +25,10 @@ Public Module UI
                                 Catch ex As Exception
                                     failure = ex
                                 Finally
+                                    ' Disposed here, on the thread that made them: left to the finalizer, Mono's
+                                    ' X11 and GDI+ calls from another thread now and then corrupt the heap.
                                     For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-                                        f.Hide()
+                                        f.Dispose()
                                     Next
                                 End Try
                             End Sub)
