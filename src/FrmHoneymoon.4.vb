@@ -36,11 +36,9 @@ Partial Public Class frmHoneymoon
         End If
 
         If chkDepDat.Checked = True Then
-            sDepDat = datDepDat.Value
-            ' Keeps only the first 10 characters of the date's text, which drops the time part.
-            ' With a dd/MM/yyyy short date, "dd/MM/yyyy hh:mm:ss" becomes "dd/MM/yyyy". A date
-            ' format of another length would be cut at the wrong place.
-            sDepDat = VB.Left(sDepDat, 10)
+            ' Keeps only the short date text, which drops the time part whatever the length of
+            ' the culture's date format.
+            sDepDat = datDepDat.Value.ToShortDateString()
 
         Else
             ' An unchecked date is stored as an empty string. The same empty value is passed to
@@ -49,56 +47,49 @@ Partial Public Class frmHoneymoon
         End If
 
         If chkRetDat.Checked = True Then
-            sRetDat = datRetDat.Value
-            sRetDat = VB.Left(sRetDat, 10)
+            sRetDat = datRetDat.Value.ToShortDateString()
 
         Else
             sRetDat = ""
         End If
 
         If chkOutDepDat.Checked = True Then
-            sOutDepDat = datOutDepDat.Value
-            sOutDepDat = VB.Left(sOutDepDat, 10)
+            sOutDepDat = datOutDepDat.Value.ToShortDateString()
 
         Else
             sOutDepDat = ""
         End If
 
         If chkInDepDat.Checked = True Then
-            sInDepDat = datInDepDat.Value
-            sInDepDat = VB.Left(sInDepDat, 10)
+            sInDepDat = datInDepDat.Value.ToShortDateString()
 
         Else
             sInDepDat = ""
         End If
 
         If chkBkCon.Checked = True Then
-            sSupBkCon = datBkCon.Value
-            sSupBkCon = VB.Left(sSupBkCon, 10)
+            sSupBkCon = datBkCon.Value.ToShortDateString()
 
         Else
             sSupBkCon = ""
         End If
 
         If chkOrdDat.Checked = True Then
-            sOrdDat = datOrdDat.Value
-            sOrdDat = VB.Left(sOrdDat, 10)
+            sOrdDat = datOrdDat.Value.ToShortDateString()
 
         Else
             sOrdDat = ""
         End If
 
         If chkVacDat.Checked = True Then
-            sVacDat = datVacDat.Value
-            sVacDat = VB.Left(sVacDat, 10)
+            sVacDat = datVacDat.Value.ToShortDateString()
 
         Else
             sVacDat = ""
         End If
 
         If chkVacDat2.Checked = True Then
-            sVacDat2 = datVacDat2.Value
-            sVacDat2 = VB.Left(sVacDat2, 10)
+            sVacDat2 = datVacDat2.Value.ToShortDateString()
 
         Else
             sVacDat2 = ""
@@ -109,9 +100,11 @@ Partial Public Class frmHoneymoon
         sSQL = "DELETE * FROM Honeymoon"
         scmd = New OleDb.OleDbCommand(sSQL, con)
         con.Open()
+        Dim tx As OleDb.OleDbTransaction = con.BeginTransaction()
+        Try
         cmd = New OleDb.OleDbCommand(sSQL, con)
+        cmd.Transaction = tx
         cmd.ExecuteNonQuery()
-        con.Close()
 
         'Insert new record
         sSQL = "INSERT INTO Honeymoon (SupID, Dest, DepDat, RetDat, BkRef, Visa, VisaDet, WhatVac, CurReq, Ins, InsPolNum, OutFltNum, OutAirline, OutAirport, OutTerm, OutDepDat, OutDepTime, InFltNum, InAirline, InAirport, InTerm, InDepDat, InDepTime, HoneyNotes, BkCon, OrdDat, VacDat, VacDat2) "
@@ -121,8 +114,8 @@ Partial Public Class frmHoneymoon
 
         scmd = New OleDb.OleDbCommand(sSQL, con)
 
-        con.Open()
         cmd = New OleDb.OleDbCommand(sSQL, con)
+        cmd.Transaction = tx
         cmd.Parameters.AddWithValue("@SupID", cboSupplier.SelectedValue)
         cmd.Parameters.AddWithValue("@Dest", txtDest.Text)
         cmd.Parameters.AddWithValue("@DepDat", sDepDat)
@@ -152,7 +145,13 @@ Partial Public Class frmHoneymoon
         cmd.Parameters.AddWithValue("@VacDat", sVacDat)
         cmd.Parameters.AddWithValue("@VacDat2", sVacDat2)
         cmd.ExecuteNonQuery()
-        con.Close()
+        tx.Commit()
+        Catch
+            tx.Rollback()
+            Throw
+        Finally
+            con.Close()
+        End Try
         ' This message comes before the to-do list is updated, so it reports only the table write.
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -266,11 +265,17 @@ Partial Public Class frmHoneymoon
         sSQL = "SELECT SupID, SupNam FROM Suppliers ORDER BY SupNam;"
         ocmd = New OleDb.OleDbDataAdapter(sSQL, oCon)
         Dim ds As New DataTable
+        Dim oSupID As Object = cboSupplier.SelectedValue
 
         ocmd.Fill(ds)
         cboSupplier.DataSource = ds
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
     End Sub
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click

@@ -52,6 +52,11 @@ Namespace Global.System.Data.OleDb
             Sqlite.Open()
         End Sub
 
+        Public Function BeginTransaction() As OleDbTransaction
+            Return New OleDbTransaction(Sqlite.BeginTransaction())
+        End Function
+
+        ' Closing with a transaction still open rolls it back, as SQLite does.
         Public Sub Close()
             If Sqlite IsNot Nothing Then Sqlite.Dispose()
             Sqlite = Nothing
@@ -59,6 +64,22 @@ Namespace Global.System.Data.OleDb
 
         Public Sub Dispose() Implements IDisposable.Dispose
             Close()
+        End Sub
+    End Class
+
+    Public Class OleDbTransaction
+        Private ReadOnly Sqlite As SqliteTransaction
+
+        Friend Sub New(ByVal sqlite As SqliteTransaction)
+            Me.Sqlite = sqlite
+        End Sub
+
+        Public Sub Commit()
+            Sqlite.Commit()
+        End Sub
+
+        Public Sub Rollback()
+            Sqlite.Rollback()
         End Sub
     End Class
 
@@ -88,6 +109,7 @@ Namespace Global.System.Data.OleDb
 
         Public Property CommandText As String = ""
         Public Property Connection As OleDbConnection
+        Public Property Transaction As OleDbTransaction
         Public ReadOnly Property Parameters As New OleDbParameterCollection
 
         Public Sub New()
@@ -96,6 +118,11 @@ Namespace Global.System.Data.OleDb
         Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection)
             CommandText = cmdText
             Me.Connection = connection
+        End Sub
+
+        Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection, ByVal transaction As OleDbTransaction)
+            Me.New(cmdText, connection)
+            Me.Transaction = transaction
         End Sub
 
         Public Function ExecuteNonQuery() As Integer
