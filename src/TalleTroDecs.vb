@@ -49,9 +49,9 @@ Module TalleTroDecs
         End If
 
         ' A Long compared with Nothing is tested against zero.
+        Try
         If wklCCCatID <> Nothing Then
-            ' From here to the end of the method, a failing statement is skipped.
-            On Error Resume Next
+            ' A failing statement raises to the caller; the connection is released below.
 
             wksSQL = "DELETE * FROM CountdownCalendar WHERE CCCatID = ?" _
                         & " AND CCAutoSource = ?"
@@ -96,6 +96,9 @@ Module TalleTroDecs
         cmd.Parameters.AddWithValue("?", wksCCAutoSource)
         cmd.ExecuteNonQuery()
         cnn.Close()
+        Finally
+            cnn.Dispose()
+        End Try
     End Sub
 
 
