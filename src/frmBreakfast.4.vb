@@ -16,6 +16,7 @@ Partial Public Class frmBreakfast
         Dim strProvBkDat As String
         Dim strBkCon As String
         Dim sToastRep As String
+        Dim otrnTransaction As OleDbTransaction = Nothing
 
         ' The Jet 4.0 OLE DB provider only runs in a 32-bit process. The database file comes from
         ' gsDBFile.
@@ -148,18 +149,18 @@ Partial Public Class frmBreakfast
         End If
 
         ' The Breakfast table is treated as holding one row: every save deletes all rows and then
-        ' inserts the current form. The delete and the insert run on separate opens of the
-        ' connection, so if the insert throws, the delete has already happened.
+        ' inserts the current form. The delete and the insert run in one transaction on the
+        ' same connection, so if the insert throws, the delete is undone.
         strSQLCmd = "DELETE * FROM Breakfast"
 
         ocmdAccess = New OleDbCommand(strSQLCmd, ocnndbConnection)
 
         ocnndbConnection.Open()
-        ocmdAccess = New OleDbCommand(strSQLCmd, ocnndbConnection)
+        Try
+        otrnTransaction = ocnndbConnection.BeginTransaction()
+        ocmdAccess = New OleDbCommand(strSQLCmd, ocnndbConnection, otrnTransaction)
 
         ocmdAccess.ExecuteNonQuery()
-
-        ocnndbConnection.Close()
 
         strSQLInsert = "INSERT INTO Breakfast (SupID, BrekLoc, BrekTime, Toast, Speech, FavDes, FavNum, CamDes, CamNum, ConDes, ConNum, CardDes, CardNum, BalDes, BalNum, TabDes, TabNum, CanDes, CanNum, CenDes, CenNum, NapDes, NapNum, CosDes, CosNum, CovDes, CovNum, CCovDes, CCovNum, Item, BrekNotes, ConDat, ProvBkDat, BkCon) "
         strSQLInsert = strSQLInsert & _
@@ -168,10 +169,7 @@ Partial Public Class frmBreakfast
                        "?, ?, ?, ?, ?, ?, ?, ?, ?, ?, " & _
                        "?, ?, ?, ?)"
 
-        ocmdAccess = New OleDbCommand(strSQLInsert, ocnndbConnection)
-
-        ocnndbConnection.Open()
-        ocmdAccess = New OleDbCommand(strSQLInsert, ocnndbConnection)
+        ocmdAccess = New OleDbCommand(strSQLInsert, ocnndbConnection, otrnTransaction)
 
         ' OleDb parameters are positional, so these 34 values must stay in the same order as the
         ' column list above. Adding a column means adding a "?" and a value at the matching
@@ -188,8 +186,10 @@ Partial Public Class frmBreakfast
         Next
 
         ocmdAccess.ExecuteNonQuery()
-
+        otrnTransaction.Commit()
+        Finally
         ocnndbConnection.Close()
+        End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
