@@ -782,6 +782,7 @@ Public Class frmBudgetPlanner
         wkOleDBconn.Open()
         wkOleDBcommand = New OleDbCommand(wkDeleteQuery, wkOleDBconn)
         wkOleDBcommand.ExecuteNonQuery()
+        wkOleDBconn.Close()
 
         Application.DoEvents()
 
@@ -1312,6 +1313,8 @@ Public Class frmBudgetPlanner
 
             End If
         End If
+
+        wkOleDBconn.Close()
 
     End Sub
 
