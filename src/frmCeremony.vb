@@ -428,7 +428,7 @@ Public Class frmCeremony
         strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         dbConnection = New OleDb.OleDbConnection(strConnection)
         ' activate the error handler
-        On Error Resume Next
+        On Error GoTo SaveDocFailed
 
         ' Removing any row with the same category and path first means saving a path again
         ' replaces its description instead of adding a duplicate row.
@@ -451,6 +451,7 @@ Public Class frmCeremony
         dbCommand.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
         dbCommand.ExecuteNonQuery()
         dbConnection.Close()
+        On Error Resume Next
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -475,6 +476,10 @@ Public Class frmCeremony
             grdDocs.Visible = False
         End If
 
+        Exit Sub
+SaveDocFailed:
+        dbConnection.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     ''' <summary>
@@ -653,24 +658,21 @@ Public Class frmCeremony
         Dim dBkCon As String
         Dim strSQL As String
 
-        ' The picker value is turned into text in the current culture, and only the first 10
-        ' characters are kept. For example, "dd/MM/yyyy hh:mm:ss" becomes "dd/MM/yyyy". An
-        ' unchecked box stores an empty string, which DisplayData reads back as "no date".
+        ' The picker value is stored as its short date text in the current culture, for
+        ' example "dd/MM/yyyy". An unchecked box stores an empty string, which DisplayData reads
+        ' back as "no date".
         If chkCons.Checked Then
-            dConConf = datCons.Value
-            dConConf = Strings.Left(dConConf, 10)
+            dConConf = datCons.Value.ToShortDateString()
         Else
             dConConf = ""
         End If
         If chkProv.Checked Then
-            dProvBk = datProv.Value
-            dProvBk = Strings.Left(dProvBk, 10)
+            dProvBk = datProv.Value.ToShortDateString()
         Else
             dProvBk = ""
         End If
         If chkConf.Checked Then
-            dBkCon = datConf.Value
-            dBkCon = Strings.Left(dBkCon, 10)
+            dBkCon = datConf.Value.ToShortDateString()
         Else
             dBkCon = ""
         End If
@@ -680,29 +682,33 @@ Public Class frmCeremony
         dbConnection = New OleDb.OleDbConnection(strConnection)
         thisSQL = New OleDb.OleDbCommand(strSQL, dbConnection)
         dbConnection.Open()
-        dbCommand = New OleDb.OleDbCommand(strSQL, dbConnection)
-        dbCommand.ExecuteNonQuery()
-        dbConnection.Close()
-        strSQL = "INSERT INTO Ceremony (SupID, CerLoc, CerTim, RegNam, Vow, WitNam, CeremNotes, ConDat, ProvBkDat, BkCon) VALUES (?,?,?,?,?,?,?,?,?,?)"
-        thisSQL = New OleDb.OleDbCommand(strSQL, dbConnection)
-        dbConnection.Open()
-        dbCommand = New OleDb.OleDbCommand(strSQL, dbConnection)
-        ' OLE DB parameters are matched by position, not by name. The order of AddWithValue calls
-        ' must follow the column list in the INSERT.
-        dbCommand.Parameters.AddWithValue("@SupID", Me.cboSupplier.SelectedValue)
-        dbCommand.Parameters.AddWithValue("@CerLoc", Me.txtLocation.Text)
-        dbCommand.Parameters.AddWithValue("@CerTim", Me.txtTime.Text)
-        dbCommand.Parameters.AddWithValue("@RegNam", Me.txtRegNam.Text)
-        dbCommand.Parameters.AddWithValue("@Vow", Me.txtVow.Text)
-        dbCommand.Parameters.AddWithValue("@WitNam", Me.txtWitNam.Text)
-        ' The notes text is written here as well, so saving details does not wipe notes entered on
-        ' the notes panel.
-        dbCommand.Parameters.AddWithValue("@CeremNotes", Me.txtNotes.Text)
-        dbCommand.Parameters.AddWithValue("@ConDat", dConConf)
-        dbCommand.Parameters.AddWithValue("@ProvBkDat", dProvBk)
-        dbCommand.Parameters.AddWithValue("@BkCon", dBkCon)
-        dbCommand.ExecuteNonQuery()
-        dbConnection.Close()
+        Try
+            Dim dbTrans As OleDb.OleDbTransaction = dbConnection.BeginTransaction()
+            dbCommand = New OleDb.OleDbCommand(strSQL, dbConnection, dbTrans)
+            dbCommand.ExecuteNonQuery()
+            strSQL = "INSERT INTO Ceremony (SupID, CerLoc, CerTim, RegNam, Vow, WitNam, CeremNotes, ConDat, ProvBkDat, BkCon) VALUES (?,?,?,?,?,?,?,?,?,?)"
+            thisSQL = New OleDb.OleDbCommand(strSQL, dbConnection)
+            dbCommand = New OleDb.OleDbCommand(strSQL, dbConnection, dbTrans)
+            ' OLE DB parameters are matched by position, not by name. The order of AddWithValue calls
+            ' must follow the column list in the INSERT.
+            dbCommand.Parameters.AddWithValue("@SupID", Me.cboSupplier.SelectedValue)
+            dbCommand.Parameters.AddWithValue("@CerLoc", Me.txtLocation.Text)
+            dbCommand.Parameters.AddWithValue("@CerTim", Me.txtTime.Text)
+            dbCommand.Parameters.AddWithValue("@RegNam", Me.txtRegNam.Text)
+            dbCommand.Parameters.AddWithValue("@Vow", Me.txtVow.Text)
+            dbCommand.Parameters.AddWithValue("@WitNam", Me.txtWitNam.Text)
+            ' The notes text is written here as well, so saving details does not wipe notes entered on
+            ' the notes panel.
+            dbCommand.Parameters.AddWithValue("@CeremNotes", Me.txtNotes.Text)
+            dbCommand.Parameters.AddWithValue("@ConDat", dConConf)
+            dbCommand.Parameters.AddWithValue("@ProvBkDat", dProvBk)
+            dbCommand.Parameters.AddWithValue("@BkCon", dBkCon)
+            dbCommand.ExecuteNonQuery()
+            dbTrans.Commit()
+        Finally
+            ' Closing rolls back an uncommitted transaction.
+            dbConnection.Close()
+        End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
         'update any calendar notes
@@ -765,11 +771,17 @@ Public Class frmCeremony
         daSupp = New OleDb.OleDbDataAdapter(strSQL, strConnection)
         Dim dtSupp As New DataTable
         daSupp.Fill(dtSupp)
+        Dim oSelSupID As Object = cboSupplier.SelectedValue
 
         'suppliers combo
         cboSupplier.DataSource = dtSupp
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSelSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSelSupID
+        End If
     End Sub
 
     ''' <summary>
