@@ -90,6 +90,13 @@ Partial Public Class frmDress
         End If
     End Sub
 
+    Private Function IsNumberBox(ByVal txt As TextBox) As Boolean
+        If IsNumeric(txt.Text) Then Return True
+        MessageBox.Show("Please enter numbers only, without the currency symbol", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        txt.Focus()
+        Return False
+    End Function
+
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If cboSupplier.SelectedValue = 0 Then
             MessageBox.Show("A supplier must be specified.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -100,8 +107,8 @@ Partial Public Class frmDress
         Dim cmd As OleDbCommand
         Dim sSQL As String
 
-        ' The same Jet connection is opened and closed twice below, once for the delete and once
-        ' for the insert.
+        ' The same Jet connection is opened once below, and the delete and the insert share one
+        ' transaction on it.
         Dim dbCon As Object = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD;")
         Dim sOrd As String
         Dim sOrd2 As String
@@ -115,63 +122,53 @@ Partial Public Class frmDress
 
 
         If chkOrdDat.Checked = True Then
-            ' The DateTime is turned into text in the current culture's format, and the first 10
-            ' characters are kept. This drops the time only when the short date fills exactly 10
-            ' characters, as with dd/MM/yyyy.
-            sOrd = datOrdDat.Value
-            sOrd = Strings.Left(sOrd, 10)
+            ' The DateTime is turned into text in the current culture's short date format, without
+            ' the time.
+            sOrd = datOrdDat.Value.ToShortDateString()
         Else
             ' An unticked date is saved as an empty string.
             sOrd = ""
         End If
 
         If chkOrdDat2.Checked = True Then
-            sOrd2 = datOrdDat2.Value
-            sOrd2 = Strings.Left(sOrd2, 10)
+            sOrd2 = datOrdDat2.Value.ToShortDateString()
         Else
             sOrd2 = ""
         End If
 
         If chkFitDat.Checked = True Then
-            sFit = datFitDat.Value
-            sFit = Strings.Left(sFit, 10)
+            sFit = datFitDat.Value.ToShortDateString()
         Else
             sFit = ""
         End If
         If chkFitDat2.Checked = True Then
-            sFit2 = datFitDat2.Value
-            sFit2 = Strings.Left(sFit2, 10)
+            sFit2 = datFitDat2.Value.ToShortDateString()
         Else
             sFit2 = ""
         End If
 
         If chkAltDat.Checked = True Then
-            sAlt = datAltDat.Value
-            sAlt = Strings.Left(sAlt, 10)
+            sAlt = datAltDat.Value.ToShortDateString()
         Else
             sAlt = ""
         End If
         If chkAltDat2.Checked = True Then
-            sAlt2 = datAltDat2.Value
-            sAlt2 = Strings.Left(sAlt2, 10)
+            sAlt2 = datAltDat2.Value.ToShortDateString()
         Else
             sAlt2 = ""
         End If
         If chkAltFitDat.Checked = True Then
-            sAltFit = datAltFitDat.Value
-            sAltFit = Strings.Left(sAltFit, 10)
+            sAltFit = datAltFitDat.Value.ToShortDateString()
         Else
             sAltFit = ""
         End If
         If chkAltFitDat2.Checked = True Then
-            sAltFit2 = datAltFitDat2.Value
-            sAltFit2 = Strings.Left(sAltFit2, 10)
+            sAltFit2 = datAltFitDat2.Value.ToShortDateString()
         Else
             sAltFit2 = ""
         End If
         If chkDelDat.Checked = True Then
-            sDel = datDelDat.Value
-            sDel = Strings.Left(sDel, 10)
+            sDel = datDelDat.Value.ToShortDateString()
         Else
             sDel = ""
         End If
@@ -241,7 +238,7 @@ Partial Public Class frmDress
         End If
 
 
-        ' Only these five costs get a message and focus on bad input. Each failure stops the save
+        ' These five costs each get a message and focus on bad input. Each failure stops the save
         ' before anything is written.
         If IsNumeric(txtBDressCos.Text) = False Then
             MessageBox.Show("Please enter the costs without the currency symbol", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -268,8 +265,9 @@ Partial Public Class frmDress
             txtBMDressCos.Focus()
             Exit Sub
         End If
+        If Not (IsNumberBox(txtBMDressNum) AndAlso IsNumberBox(txtBMHairCos) AndAlso IsNumberBox(txtBMHairNum) AndAlso IsNumberBox(txtBMJewelCos) AndAlso IsNumberBox(txtBMJewelNum) AndAlso IsNumberBox(txtBMShoeCos) AndAlso IsNumberBox(txtBMShoeNum) AndAlso IsNumberBox(txtBShoeCos) AndAlso IsNumberBox(txtBTiaCos) AndAlso IsNumberBox(txtBVeilCos)) Then Exit Sub
         ' These implicit String-to-Decimal conversions use the current culture. Non-numeric text
-        ' in an unchecked field throws here.
+        ' in the other fields is caught by the check just above.
         Dim dBDressCos As Decimal = txtBDressCos.Text
         Dim dBHairCos As Decimal = txtBHairCos.Text
         Dim dBJewelCos As Decimal = txtBJewelCos.Text
@@ -291,17 +289,19 @@ Partial Public Class frmDress
         sSQL = "DELETE * FROM Dress"
         cmd = New OleDbCommand(sSQL, dbCon)
         dbCon.Open()
+        Try
+        Dim tx As OleDbTransaction = dbCon.BeginTransaction()
         cmdData2 = New OleDbCommand(sSQL, dbCon)
+        cmdData2.Transaction = tx
         cmdData2.ExecuteNonQuery()
-        dbCon.Close()
 
         sSQL = "INSERT INTO Dress (SupID, BDressCos,BDressDes,BVeilCos,BVeilDes,BTiaCos,BTiaDes,BShoeCos,BShoeDes,BJewelCos,BJewelDes,BLinCos,BLinDes,BHairCos,BHairDes,BMDressCos,BMDressNum,BMDressDes,BMShoeCos,BMShoeNum,BMShoeDes,BMJewelCos,BMJewelNum,BMJewelDes,BMHairCos,BMHairNum,BMHairDes,OrdDat,OrdDat2,FitDat,FitDat2,AltDat,AltFitDat,AltDat2,AltFitDat2,DelDat,DelCol,DelWho,DelInfo,DressNotes) "
         ' OLE DB binds "?" markers by position, not by name. The 40 parameters below must be added
         ' in exactly the order of the 40 columns listed above.
         sSQL = sSQL & "VALUES (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
         cmd = New OleDbCommand(sSQL, dbCon)
-        dbCon.Open()
         cmdData2 = New OleDbCommand(sSQL, dbCon)
+        cmdData2.Transaction = tx
         cmdData2.Parameters.AddWithValue("?", cboSupplier.SelectedValue)
         cmdData2.Parameters.AddWithValue("?", dBDressCos)
         cmdData2.Parameters.AddWithValue("?", txtBDressDes.Text)
@@ -345,7 +345,10 @@ Partial Public Class frmDress
         cmdData2.Parameters.AddWithValue("?", txtDelInfo.Text)
         cmdData2.Parameters.AddWithValue("?", txtNotes.Text)
         cmdData2.ExecuteNonQuery()
+        tx.Commit()
+        Finally
         dbCon.Close()
+        End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
