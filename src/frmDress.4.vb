@@ -22,11 +22,16 @@ Partial Public Class frmDress
         ' With no WHERE clause, every row in Dress is removed, not just the one shown.
         strQuery = "DELETE * FROM Dress"
         commTemp = New OleDbCommand(strQuery, cnDatabase)
-        cnDatabase.Open()
-        rsResults = New OleDbCommand(strQuery, cnDatabase)
-        rsResults.ExecuteNonQuery()
-        'Close the connection to the database.
-        cnDatabase.Close()
+        Try
+            cnDatabase.Open()
+            rsResults = New OleDbCommand(strQuery, cnDatabase)
+            rsResults.ExecuteNonQuery()
+        Finally
+            'Close the connection to the database.
+            cnDatabase.Close()
+            rsResults.Dispose()
+            commTemp.Dispose()
+        End Try
         ' One call per dress date field; a new date field needs its own call here.
         Call UpdateCountDownCalendar("", "AUTO", "Dress.OrdDat", "", 0)
         Call UpdateCountDownCalendar("", "AUTO", "Dress.OrdDat2", "", 0)
