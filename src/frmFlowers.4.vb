@@ -7,8 +7,8 @@ Partial Public Class frmFlowers
 
     ''' <summary>
     ''' Flowers holds a single row, so saving deletes every row and then inserts one new row. The
-    ''' delete is closed and committed before the insert runs, so if the insert fails the table is
-    ''' left empty.
+    ''' delete and the insert run in one transaction, so if the insert fails the delete is rolled
+    ''' back.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If cboSupplier.SelectedValue = 0 Then
@@ -22,11 +22,9 @@ Partial Public Class frmFlowers
         Dim sSQL, sConDat, sBkCon, sProvBkDat, sDelDat As String
 
         If chkConDat.Checked = True Then
-            ' The DateTime is converted with the current culture. Taking the first ten characters
-            ' keeps a ten-character short date such as dd/mm/yyyy and drops the time. A culture
-            ' with a shorter or longer date format would cut off the wrong part.
-            sConDat = datConDat.Value
-            sConDat = Strings.Left(sConDat, 10)
+            ' The DateTime is converted to the current culture's short date, which drops the time
+            ' whatever the length of the date format.
+            sConDat = datConDat.Value.ToShortDateString()
         Else
             ' An unchecked box stores an empty string rather than the picker's value. That same
             ' empty string is passed to the countdown calendar below.
@@ -102,11 +100,12 @@ Partial Public Class frmFlowers
 
         oleDbSQLCommand = New System.Data.OleDb.OleDbCommand(sSQL, oleDbConnection)
         oleDbConnection.Open()
+        Dim oleDbTrans As OleDbTransaction = oleDbConnection.BeginTransaction()
+        Try
 
         oleDbSQLCommand = New OleDb.OleDbCommand(sSQL, oleDbConnection)
+        oleDbSQLCommand.Transaction = oleDbTrans
         oleDbSQLCommand.ExecuteNonQuery()
-
-        oleDbConnection.Close()
 
         ' Build the SQL Statement for Inserting the record
         sSQL = "INSERT INTO Flowers (SupID, BBouNum, BBouDes, BMBouNum, BMBouDes, FGPosNum, FGPosDes, ButNum, ButDes, " & _
@@ -117,9 +116,9 @@ Partial Public Class frmFlowers
         sSQL = sSQL & "VALUES (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
 
         oleDbSQLCommand = New System.Data.OleDb.OleDbCommand(sSQL, oleDbConnection)
-        oleDbConnection.Open()
 
         oleDbSQLCommand = New OleDb.OleDbCommand(sSQL, oleDbConnection)
+        oleDbSQLCommand.Transaction = oleDbTrans
         ' SelectedValue is the SupID, because the supplier drop-down sets ValueMember to "SupID".
         oleDbSQLCommand.Parameters.AddWithValue("@SupID", Me.cboSupplier.SelectedValue)
         oleDbSQLCommand.Parameters.AddWithValue("@BBouNum", txtBBouNum.Text)
@@ -151,8 +150,11 @@ Partial Public Class frmFlowers
         oleDbSQLCommand.Parameters.AddWithValue("@DelInfo", txtDelInfo.Text)
         oleDbSQLCommand.Parameters.AddWithValue("@FlowerNotes", txtNotes.Text)
         oleDbSQLCommand.ExecuteNonQuery()
+        oleDbTrans.Commit()
 
+        Finally
         oleDbConnection.Close()
+        End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -319,11 +321,14 @@ Partial Public Class frmFlowers
 
         oleDbSQLCommand = New System.Data.OleDb.OleDbCommand(sSQL, oleDbConnection)
         oleDbConnection.Open()
+        Try
 
         oleDbSQLCommand = New OleDb.OleDbCommand(sSQL, oleDbConnection)
         oleDbSQLCommand.ExecuteNonQuery()
 
+        Finally
         oleDbConnection.Close()
+        End Try
 
         ' These mirror the four calls in btnSave_Click, passing the same empty dates that an
         ' unchecked box produces.
