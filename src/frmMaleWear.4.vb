@@ -32,12 +32,18 @@ Partial Public Class frmMaleWear
         Dim dt As New DataTable
         ' Fill DataTable with records from table
         oda.Fill(dt)
+        Dim oSupID As Object = cboSupplier.SelectedValue
         ' Set combo's data source to the DataTable
         cboSupplier.DataSource = dt
         ' Set DisplayMember property
         cboSupplier.DisplayMember = "SupNam"
         ' Set ValueMember property
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
     End Sub
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
@@ -93,9 +99,12 @@ Partial Public Class frmMaleWear
 
         Dim cmd As New System.Data.OleDb.OleDbCommand(Query, cnDB)
         cnDB.Open()
-        myData = New System.Data.OleDb.OleDbCommand(Query, cnDB)
-        myData.ExecuteNonQuery()
-        cnDB.Close()
+        Try
+            myData = New System.Data.OleDb.OleDbCommand(Query, cnDB)
+            myData.ExecuteNonQuery()
+        Finally
+            cnDB.Close()
+        End Try
 
         ' After the record is gone, each of its five date fields is cleared from the countdown
         ' calendar with empty values and 0.
