@@ -519,6 +519,10 @@ Public Class frmPhotographer
 
         ' close connection
         oCN.Close()
+        If Err.Number <> 0 Then
+            MessageBox.Show("The file could not be attached." + vbCrLf + Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
         ' redisplay grid (which should now include the new file)
@@ -727,57 +731,51 @@ Public Class frmPhotographer
 
         ' get dates ready to store
         If chkConDat.Checked = True Then
-            strConDat = datConDat.Value
-            ' Keeps the first 10 characters of the date's string form, dropping the time. With a
-            ' dd/MM/yyyy short date, a value printed as dd/MM/yyyy hh:mm:ss becomes dd/MM/yyyy.
+            ' Keeps the current culture's short date form of the value, dropping the time. With a
+            ' dd/MM/yyyy short date, this is dd/MM/yyyy.
             ' DisplayData converts this text back with the current culture, so that culture must
             ' read it the same way.
-            strConDat = Strings.Left(strConDat, 10)
+            strConDat = datConDat.Value.ToShortDateString()
         Else
             ' An empty string, not Null, marks an unset date; DisplayData tests for exactly that.
             strConDat = ""
         End If
 
         If chkProvBkDat.Checked = True Then
-            strProvBkDat = datProvBkDat.Value
-            strProvBkDat = Strings.Left(strProvBkDat, 10)
+            strProvBkDat = datProvBkDat.Value.ToShortDateString()
         Else
             strProvBkDat = ""
         End If
 
         If chkBkCon.Checked = True Then
-            strBkCon = datBkCon.Value
-            strBkCon = Strings.Left(strBkCon, 10)
+            strBkCon = datBkCon.Value.ToShortDateString()
         Else
             strBkCon = ""
         End If
 
         If chkProfDat.Checked = True Then
-            strProfDat = datProfDat.Value
-            strProfDat = Strings.Left(strProfDat, 10)
+            strProfDat = datProfDat.Value.ToShortDateString()
         Else
             strProfDat = ""
         End If
 
         If chkOrdDat.Checked = True Then
-            strOrdDat = datOrdDat.Value
-            strOrdDat = Strings.Left(strOrdDat, 10)
+            strOrdDat = datOrdDat.Value.ToShortDateString()
         Else
             strOrdDat = ""
         End If
 
         If chkDelDat.Checked = True Then
-            strDelDat = datDelDat.Value
-            strDelDat = Strings.Left(strDelDat, 10)
+            strDelDat = datDelDat.Value.ToShortDateString()
         Else
             strDelDat = ""
         End If
 
         ' open connection
         strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + gsDBFile + ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
-        ' Photo holds at most one row. The old row is deleted before the new one is inserted, and
-        ' DisplayData only reads the first row. If the insert fails after the delete has run, the
-        ' table is left empty.
+        ' Photo holds at most one row. The old row is deleted before the new one is inserted, in
+        ' one transaction, and DisplayData only reads the first row. If the insert fails, the
+        ' delete is rolled back.
         oCN = New OleDbConnection(strConnection)
 
         ' delete any old data
@@ -786,13 +784,12 @@ Public Class frmPhotographer
         ' build SQL command
         oCM = New OleDbCommand(strSQL, oCN)
         oCN.Open()
+        Dim oTR As OleDbTransaction = oCN.BeginTransaction()
+        Try
 
         ' execute command 
-        oDC = New OleDbCommand(strSQL, oCN)
+        oDC = New OleDbCommand(strSQL, oCN, oTR)
         oDC.ExecuteNonQuery()
-
-        ' close connection
-        oCN.Close()
 
         ' build SQL command
         strSQL = "INSERT INTO Photo (SupID, Package, PhotoTime, PhotoNotes, ConDat, ProvBkDat, BkCon, ProfDat, OrdDat, DelDat, DelCol, DelWho, DelInfo) "
@@ -800,10 +797,9 @@ Public Class frmPhotographer
         ' below must stay in the same order as this column list; the @ names are only labels.
         strSQL = strSQL + "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
         oCM = New OleDbCommand(strSQL, oCN)
-        oCN.Open()
 
         ' execute command 
-        oDC = New OleDbCommand(strSQL, oCN)
+        oDC = New OleDbCommand(strSQL, oCN, oTR)
         oDC.Parameters.AddWithValue("@SupID", cboSupplier.SelectedValue)
         oDC.Parameters.AddWithValue("@Package", txtPackage.Text)
         oDC.Parameters.AddWithValue("@PhotoTime", txtPhotoTime.Text)
@@ -818,9 +814,12 @@ Public Class frmPhotographer
         oDC.Parameters.AddWithValue("@DelWho", txtDelWho.Text)
         oDC.Parameters.AddWithValue("@DelInfo", txtDelInfo.Text)
         oDC.ExecuteNonQuery()
+        oTR.Commit()
 
         ' close connection
-        oCN.Close()
+        Finally
+            oCN.Close()
+        End Try
         ' The calendar calls below run only after both database commands have completed. Each date
         ' is passed under a fixed key such as Photo.ConDat, and is empty when its box is unticked.
         ' btnDelete_Click uses the same keys.
