@@ -7,8 +7,8 @@ Public Class frmPreview
 
     Private Sub frmPreview_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Any failing step, such as a missing report file, is skipped and the form still opens.
-        On Error Resume Next
+        ' Any failing step, such as a missing report file, stops loading and is shown to the user.
+        On Error GoTo LoadError
 
         Dim rpt As New ReportDocument
         ' The path is joined without a separator, so gsReportPath must end with one.
@@ -70,5 +70,19 @@ Public Class frmPreview
 
         Next ctrlThis
 
+        Exit Sub
+LoadError:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+        If ReportViewer1.ReportSource Is Nothing AndAlso rpt IsNot Nothing Then rpt.Dispose()
+
+    End Sub
+
+    Private Sub frmPreview_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        Dim rpt As ReportDocument = TryCast(ReportViewer1.ReportSource, ReportDocument)
+        ReportViewer1.ReportSource = Nothing
+        If rpt IsNot Nothing Then
+            rpt.Close()
+            rpt.Dispose()
+        End If
     End Sub
 End Class

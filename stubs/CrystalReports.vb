@@ -21,6 +21,14 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
         Public Sub Load(ByVal filename As String)
             Me.FileName = filename
         End Sub
+
+        Public Sub Close()
+            FileName = ""
+        End Sub
+
+        Public Sub Dispose()
+            Close()
+        End Sub
     End Class
 
     Public Class Database
