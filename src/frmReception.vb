@@ -411,9 +411,8 @@ Public Class frmReception
 
         'just to start with, delete the existing entry with this file path...
         lConnection = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
-        ' From here on, any failing step is skipped silently and the success message below still
-        ' appears.
-        On Error Resume Next
+        ' From here on, a failing database step jumps to the message at the end of this routine.
+        On Error GoTo SaveDocFailed
 
         ' Removing any entry with the same path first means saving a path again replaces its
         ' description instead of adding a second row.
@@ -434,6 +433,7 @@ Public Class frmReception
         lCmd.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
         lCmd.ExecuteNonQuery()
         lConnection.Close()
+        On Error Resume Next
 
         'Confirmation...
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
@@ -462,6 +462,11 @@ Public Class frmReception
         Else
             Me.grdDocs.Visible = False
         End If
+        Exit Sub
+
+SaveDocFailed:
+        lConnection.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     ''' <summary>
@@ -633,27 +638,22 @@ Public Class frmReception
 
         lConnection = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
 
-        ' The date is stored as text. Converting the DateTime to a string gives the culture's date
-        ' and time, and the first 10 characters keep the date part. This assumes a 10-character
-        ' date such as dd/MM/yyyy followed by the time.
+        ' The date is stored as text in the culture's short date format, without the time.
         If Me.chkCons.Checked Then
-            ConsDat = Me.datCons.Value
-            ConsDat = Microsoft.VisualBasic.Left(ConsDat, 10)
+            ConsDat = Me.datCons.Value.ToShortDateString()
         Else
             ' An empty string means "no date". DisplayData reads it back as an unticked box.
             ConsDat = ""
         End If
 
         If Me.chkProv.Checked Then
-            ProvBkDat = Me.datProv.Value
-            ProvBkDat = Microsoft.VisualBasic.Left(ProvBkDat, 10)
+            ProvBkDat = Me.datProv.Value.ToShortDateString()
         Else
             ProvBkDat = ""
         End If
 
         If Me.chkConf.Checked Then
-            BkCon = Me.datConf.Value
-            BkCon = Microsoft.VisualBasic.Left(BkCon, 10)
+            BkCon = Me.datConf.Value.ToShortDateString()
         Else
             BkCon = ""
         End If
@@ -662,16 +662,16 @@ Public Class frmReception
         lSQL = "DELETE * FROM Reception"
         Dim yCmd As New OleDb.OleDbCommand(lSQL, lConnection)
         lConnection.Open()
-        lCmd = New OleDb.OleDbCommand(lSQL, lConnection)
+        Dim lTrans As OleDb.OleDbTransaction = lConnection.BeginTransaction()
+        Try
+        lCmd = New OleDb.OleDbCommand(lSQL, lConnection, lTrans)
         lCmd.ExecuteNonQuery()
-        lConnection.Close()
 
         'Performs a save...
         lSQL = "INSERT INTO Reception (SupID, RecLoc, RecTim, Ent, Decor, RecNotes, ConDat, ProvBkDat, BkCon) VALUES (?,?,?,?,?,?,?,?,?)"
 
         Dim xCmd As New OleDb.OleDbCommand(lSQL, lConnection)
-        lConnection.Open()
-        lCmd = New OleDb.OleDbCommand(lSQL, lConnection)
+        lCmd = New OleDb.OleDbCommand(lSQL, lConnection, lTrans)
         lCmd.Parameters.AddWithValue("@SupID", Me.cboSupplier.SelectedValue)
         lCmd.Parameters.AddWithValue("@RecLoc", Me.txtLocation.Text)
         lCmd.Parameters.AddWithValue("@RecTim", Me.txtTime.Text)
@@ -682,7 +682,10 @@ Public Class frmReception
         lCmd.Parameters.AddWithValue("@ProvBkDat", ProvBkDat)
         lCmd.Parameters.AddWithValue("@BkCon", BkCon)
         lCmd.ExecuteNonQuery()
-        lConnection.Close()
+        lTrans.Commit()
+        Finally
+            lConnection.Close()
+        End Try
 
         'Confirmation...
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
@@ -735,6 +738,7 @@ Public Class frmReception
     Private Sub cboSupplier_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboSupplier.DropDown
         Dim conString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;"
         Dim strSQL As String = "SELECT SupID, SupNam FROM Suppliers ORDER BY SupNam;"
+        Dim lSupID As Object = Me.cboSupplier.SelectedValue
 
         Dim da As New OleDb.OleDbDataAdapter(strSQL, conString)
         Dim dt As New DataTable
@@ -743,6 +747,11 @@ Public Class frmReception
         Me.cboSupplier.DataSource = dt
         Me.cboSupplier.DisplayMember = "SupNam"
         Me.cboSupplier.ValueMember = "SupID"
+        If lSupID Is Nothing Then
+            Me.cboSupplier.SelectedIndex = -1
+        Else
+            Me.cboSupplier.SelectedValue = lSupID
+        End If
 
     End Sub
 
