@@ -157,9 +157,9 @@ Public Class frmReminders
 
         ID = ""
 
-        ' Column 0 is the hidden ID, so any visible cell qualifies; the row acted on is
-        ' CurrentRow, not e.RowIndex.
-        If e.ColumnIndex <> 0 Then
+        ' Column 0 is the hidden ID, so any visible cell below the header row qualifies; the row
+        ' acted on is CurrentRow, not e.RowIndex.
+        If e.ColumnIndex <> 0 AndAlso e.RowIndex >= 0 Then
             If DataGridView1.RowCount < 1 Then
                 MessageBox.Show("There are no Reminders.  Please add a Reminder first.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
