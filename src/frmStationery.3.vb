@@ -195,6 +195,7 @@ Partial Public Class frmStationery
 
         myConnFile.Close()
 
+        On Error GoTo 0
         strSQLFile = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & mlCatID & ",?,?)"
         myCmdFile2 = New OleDbCommand(strSQLFile, myConnFile)
         myConnFile.Open()
@@ -381,30 +382,24 @@ Partial Public Class frmStationery
         Dim sNewDeliveryDate, sNewProvideBackupDate, sNewConfirmationDate, sNewDeleteDate As String
 
         If chkConDat.Checked = True Then
-            sNewDeliveryDate = datConDat.Value
-            ' Putting the Date into a String formats it in the current culture. Keeping the first
-            ' 10 characters leaves only the date when the short date form is 10 characters long,
-            ' as dd/MM/yyyy is.
-            sNewDeliveryDate = Strings.Left(sNewDeliveryDate, 10)
+            ' ToShortDateString formats the Date in the current culture without the time.
+            sNewDeliveryDate = datConDat.Value.ToShortDateString()
         Else
             sNewDeliveryDate = ""
         End If
 
         If chkProvBkDat.Checked = True Then
-            sNewProvideBackupDate = datProvBkDat.Value
-            sNewProvideBackupDate = Strings.Left(sNewProvideBackupDate, 10)
+            sNewProvideBackupDate = datProvBkDat.Value.ToShortDateString()
         Else
             sNewProvideBackupDate = ""
         End If
         If chkBkCon.Checked = True Then
-            sNewConfirmationDate = datBkCon.Value
-            sNewConfirmationDate = Strings.Left(sNewConfirmationDate, 10)
+            sNewConfirmationDate = datBkCon.Value.ToShortDateString()
         Else
             sNewConfirmationDate = ""
         End If
         If chkDelDat.Checked = True Then
-            sNewDeleteDate = datDelDat.Value
-            sNewDeleteDate = Strings.Left(sNewDeleteDate, 10)
+            sNewDeleteDate = datDelDat.Value.ToShortDateString()
         Else
             sNewDeleteDate = ""
         End If
@@ -440,14 +435,15 @@ Partial Public Class frmStationery
         End If
 
         ' Emptying Stationery before the insert keeps the table at a single row, which is why
-        ' btnSaveNotes can update it with no WHERE clause. The delete and the insert run on
-        ' separate opens with no transaction, so if the insert fails the table is left empty.
+        ' btnSaveNotes can update it with no WHERE clause. The delete and the insert run in
+        ' one transaction, so if the insert fails the table keeps its previous row.
         strSQL = "DELETE * FROM Stationery"
         myCmd2 = New OleDbCommand(strSQL, myConn)
         myConn.Open()
-        myCmd = New OleDbCommand(strSQL, myConn)
+        Try
+        Dim myTrans As OleDbTransaction = myConn.BeginTransaction()
+        myCmd = New OleDbCommand(strSQL, myConn, myTrans)
         myCmd.ExecuteNonQuery()
-        myConn.Close()
 
         strSQL = "INSERT INTO Stationery (SupID, KeepDatNum, KeepDatDes, InvNum, InvDes, EInvNum, EInvDes, ThankNum, ThankDes, PlaceNum, PlaceDes, TableNum, TableDes, MenuNum, MenuDes, OOSNum, OOSDes, OtherNum, OtherDes, ConDat, ProvBkDat, BkCon, DelDat, DelCol, DelWho, DelInfo, StationeryNotes) "
 
@@ -459,8 +455,7 @@ Partial Public Class frmStationery
                  & "?,?,?,?,?,?,?)"
 
         myCmd2 = New OleDbCommand(strSQL, myConn)
-        myConn.Open()
-        myCmd = New OleDbCommand(strSQL, myConn)
+        myCmd = New OleDbCommand(strSQL, myConn, myTrans)
         myCmd.Parameters.AddWithValue("@SupID", cboSupplier.SelectedValue)
         myCmd.Parameters.AddWithValue("@KeepDatNum", txtKeepDatNum.Text)
         myCmd.Parameters.AddWithValue("@KeepDatDes", txtKeepDatDes.Text)
@@ -489,8 +484,10 @@ Partial Public Class frmStationery
         myCmd.Parameters.AddWithValue("@DelInfo", txtDelInfo.Text)
         myCmd.Parameters.AddWithValue("@StationeryNotes", txtNotes.Text)
         myCmd.ExecuteNonQuery()
-
+        myTrans.Commit()
+        Finally
         myConn.Close()
+        End Try
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
         ' Each date goes to the countdown calendar under the Table.Column name it was saved to.
