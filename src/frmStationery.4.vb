@@ -63,9 +63,12 @@ Partial Public Class frmStationery
 
         'delete all rows
         objCon.Open()
-        cmd = New OleDbCommand(strSQL, objCon)
-        cmd.ExecuteNonQuery()
-        objCon.Close()
+        Try
+            cmd = New OleDbCommand(strSQL, objCon)
+            cmd.ExecuteNonQuery()
+        Finally
+            objCon.Close()
+        End Try
 
         ' The countdown reminders for each stationery date field are cleared only after the delete
         ' has run.
