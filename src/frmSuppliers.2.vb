@@ -176,7 +176,7 @@ Partial Public Class frmSuppliers
     Private Sub frmSuppliers_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         pnlSuppliers.Visible = True
         pnlSuppliers.BringToFront()
-        pnlSupplierReports.Visible = True
+        pnlSupplierReports.Visible = False
     End Sub
 
     ''' <summary>
@@ -221,7 +221,7 @@ Partial Public Class frmSuppliers
 
             ' Get Supplier selected
             Dim mSuppID As Int64
-            mSuppID = Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value)
+            mSuppID = Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value)
 
             'SQL DB
             Dim mDBPath As String
