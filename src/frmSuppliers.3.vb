@@ -21,15 +21,13 @@ Partial Public Class frmSuppliers
         ' Column 11 of the grid holds SupID, and a value of 0 is taken to mean no supplier is
         ' selected.
         If DataGridView1.CurrentRow.Cells(11).Value <> 0 Then
-            ' Convert.ToInt16 limits the ID to 32767, and a larger value raises an
-            ' OverflowException.
-            lngSupID = Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value)
+            lngSupID = Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value)
         Else
             MessageBox.Show("Please select the Supplier you wish to edit.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
 
-        lngSupID = Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value)
+        lngSupID = Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value)
 
         Dim stConnectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         Dim stSQL As String = "Select * from Suppliers WHERE SupID = " & lngSupID
@@ -97,6 +95,7 @@ Partial Public Class frmSuppliers
 
             Dim myAccessCommand1 As New OleDbCommand(myAccessCommandString, myOleDBCon)
             myOleDBCon.Open()
+            Try
             myAccessCommand = New OleDbCommand(myAccessCommandString, myOleDBCon)
             myAccessCommand.Parameters.AddWithValue("SupNam", txtSupNam.Text)
             myAccessCommand.Parameters.AddWithValue("SupAdd", txtSupAdd.Text)
@@ -109,7 +108,9 @@ Partial Public Class frmSuppliers
             myAccessCommand.Parameters.AddWithValue("SupAddCon", txtSupAddCon.Text)
             myAccessCommand.Parameters.AddWithValue("CatID", cboCategory.SelectedValue)
             myAccessCommand.ExecuteNonQuery()
-            myOleDBCon.Close()
+            Finally
+                myOleDBCon.Close()
+            End Try
 
             MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -126,7 +127,7 @@ Partial Public Class frmSuppliers
             ' read in btnEdi_Click.
             Dim myAccessCommandString As String = "Update Suppliers SET SupNam = ?, SupAdd = ?, SupPcd = ?" & _
             ", SupTel = ?, SupFax = ?, SupMail = ?, SupWeb = ?" & _
-            ", SupCon = ?, SupAddCon = ?, CatID = ? WHERE SupID = " & Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value) & ";"
+            ", SupCon = ?, SupAddCon = ?, CatID = ? WHERE SupID = " & Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value) & ";"
             Dim myAccessCommand1 As New OleDbCommand(myAccessCommandString, myOleDBCon)
             myOleDBCon.Open()
             myAccessCommand = New OleDbCommand(myAccessCommandString, myOleDBCon)
@@ -206,13 +207,16 @@ Partial Public Class frmSuppliers
 
         Dim myAccessCommand As New OleDbCommand
         Dim myOleDBCon As Object = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
-        Dim myAccessCommandString As String = "Update Suppliers SET SupNotes = ? WHERE SupID = " & Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value)
+        Dim myAccessCommandString As String = "Update Suppliers SET SupNotes = ? WHERE SupID = " & Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value)
         Dim myAccessCommand1 As New OleDbCommand(myAccessCommandString, myOleDBCon)
         myOleDBCon.Open()
+        Try
         myAccessCommand = New OleDbCommand(myAccessCommandString, myOleDBCon)
         myAccessCommand.Parameters.AddWithValue("SupNotes", txtNotes.Text)
         myAccessCommand.ExecuteNonQuery()
-        myOleDBCon.Close()
+        Finally
+            myOleDBCon.Close()
+        End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
     End Sub
@@ -234,13 +238,13 @@ Partial Public Class frmSuppliers
         Dim lngSupID As Long
 
         If DataGridView1.CurrentRow.Cells(11).Value <> 0 Then
-            lngSupID = Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value)
+            lngSupID = Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value)
         Else
             MessageBox.Show("Please select the Supplier you wish to edit.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
 
-        lngSupID = Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value)
+        lngSupID = Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value)
 
         lblSupNam.Text = DataGridView1.CurrentRow.Cells(0).Value
         ' Notes come from the grid's column 13, not from a fresh query, so they show the values as
