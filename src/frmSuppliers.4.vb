@@ -17,14 +17,12 @@ Partial Public Class frmSuppliers
         ' Column 11 of the grid holds the supplier's SupID, which every query in this handler
         ' uses. A zero id means no supplier row is selected, so nothing is queried or deleted.
         If DataGridView1.CurrentRow.Cells(11).Value <> 0 Then
-            ' Convert.ToInt16 only accepts ids from -32768 to 32767. A larger id raises
-            ' OverflowException before any query runs.
-            lSupID = Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value)
+            lSupID = Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value)
         Else
             MessageBox.Show("Please select the Supplier you wish to delete.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        lSupID = Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value)
+        lSupID = Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value)
         sdbSQL = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
 
         ' Each table that can point at a supplier is checked in turn, and the first match stops
@@ -300,7 +298,7 @@ Partial Public Class frmSuppliers
         myConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
         ' OleDb binds "?" placeholders by position and ignores the parameter name. The notes value
         ' must stay the first and only parameter added to this command.
-        mySQLCmd = "Update Suppliers SET SupNotes = ? WHERE SupID = " & Convert.ToInt16(Me.DataGridView1.CurrentRow.Cells(11).Value)
+        mySQLCmd = "Update Suppliers SET SupNotes = ? WHERE SupID = " & Convert.ToInt64(Me.DataGridView1.CurrentRow.Cells(11).Value)
         myCommand = New OleDbCommand(mySQLCmd, myConnection)
         myConnection.Open()
         EmptyCmd = New OleDbCommand(mySQLCmd, myConnection)
@@ -309,7 +307,7 @@ Partial Public Class frmSuppliers
         myConnection.Close()
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
-        lSupID = Convert.ToInt16(Me.DataGridView1.CurrentRow.Cells(11).Value)
+        lSupID = Convert.ToInt64(Me.DataGridView1.CurrentRow.Cells(11).Value)
 
         ' The report file and formula are set before the preview form is created and shown.
         gsReportFile = "supnotes.rpt"
@@ -352,12 +350,12 @@ Partial Public Class frmSuppliers
         Dim sdbSQL As String
 
         If DataGridView1.CurrentRow.Cells(11).Value <> 0 Then
-            lSupID = Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value)
+            lSupID = Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value)
         Else
             MessageBox.Show("Please select the Supplier first", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        lSupID = Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value)
+        lSupID = Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value)
         ' Column 0 holds the supplier name, shown as the heading of the attachment panel.
         lblSupNam2.Text = DataGridView1.CurrentRow.Cells(0).Value
 
@@ -456,7 +454,7 @@ Partial Public Class frmSuppliers
         ' Only column 3, the last line of the copied contact block, is used as the web search
         ' query. An empty value opens nothing.
         If DataGridView1.CurrentRow.Cells(3).Value <> "" Then
-            System.Diagnostics.Process.Start("http://www.google.com/search?num=100&hl=en&safe=off&q=" & DataGridView1.CurrentRow.Cells(3).Value & "&btnG=Search&meta=")
+            System.Diagnostics.Process.Start("http://www.google.com/search?num=100&hl=en&safe=off&q=" & Uri.EscapeDataString(DataGridView1.CurrentRow.Cells(3).Value) & "&btnG=Search&meta=")
         End If
 
     End Sub
