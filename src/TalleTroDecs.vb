@@ -101,5 +101,11 @@ Module TalleTroDecs
         End Try
     End Sub
 
+    ''' <summary>A value as one CSV field: quoted, with its quotes doubled, when it holds a comma, quote or line break.</summary>
+    Public Function CsvField(ByVal value As String) As String
+        If value.IndexOfAny({","c, """"c, ControlChars.Cr, ControlChars.Lf}) < 0 Then Return value
+        Return """" & value.Replace("""", """""") & """"
+    End Function
+
 
 End Module

@@ -30,26 +30,32 @@ Partial Public Class frmSuppliers
         conAccessConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
         'firstly delete any existing record with the same file path
-        strSQL = "DELETE * FROM SupFiles WHERE SupID = " & Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value) & " AND FilePath = ?"
+        strSQL = "DELETE * FROM SupFiles WHERE SupID = " & Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value) & " AND FilePath = ?"
         cmdSQL = New OleDbCommand(strSQL, conAccessConnection)
         conAccessConnection.Open()
-        cmdMyCommand = New OleDbCommand(strSQL, conAccessConnection)
-        ' OLE DB matches ? placeholders by position, not by name, so parameters must be added in
-        ' the order the placeholders appear.
-        cmdMyCommand.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
-        cmdMyCommand.ExecuteNonQuery()
-        conAccessConnection.Close()
+        Try
+            cmdMyCommand = New OleDbCommand(strSQL, conAccessConnection)
+            ' OLE DB matches ? placeholders by position, not by name, so parameters must be added in
+            ' the order the placeholders appear.
+            cmdMyCommand.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
+            cmdMyCommand.ExecuteNonQuery()
+        Finally
+            conAccessConnection.Close()
+        End Try
 
-        strSQL = "INSERT INTO SupFiles (SupID, FilePath, DocDes) VALUES (" & Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value) & ",?,?)"
+        strSQL = "INSERT INTO SupFiles (SupID, FilePath, DocDes) VALUES (" & Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value) & ",?,?)"
         cmdSQL = New OleDbCommand(strSQL, conAccessConnection)
         conAccessConnection.Open()
-        cmdMyCommand = New OleDbCommand(strSQL, conAccessConnection)
-        ' FilePath is added before DocDes to match the order of the two placeholders in the VALUES
-        ' list.
-        cmdMyCommand.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
-        cmdMyCommand.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
-        cmdMyCommand.ExecuteNonQuery()
-        conAccessConnection.Close()
+        Try
+            cmdMyCommand = New OleDbCommand(strSQL, conAccessConnection)
+            ' FilePath is added before DocDes to match the order of the two placeholders in the VALUES
+            ' list.
+            cmdMyCommand.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
+            cmdMyCommand.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
+            cmdMyCommand.ExecuteNonQuery()
+        Finally
+            conAccessConnection.Close()
+        End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -62,7 +68,7 @@ Partial Public Class frmSuppliers
 
         strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
 
-        strSQL2 = "Select * from SupFiles WHERE SupID = " & Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value)
+        strSQL2 = "Select * from SupFiles WHERE SupID = " & Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value)
         da = New OleDbDataAdapter(strSQL2, strConnection)
 
         Dim dt As New DataTable
@@ -101,13 +107,16 @@ Partial Public Class frmSuppliers
         conAccessConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
         'delete the record with the selected file path
-        strSQL = "DELETE * FROM SupFiles WHERE SupID = " & Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value) & " AND FilePath = ?"
+        strSQL = "DELETE * FROM SupFiles WHERE SupID = " & Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value) & " AND FilePath = ?"
         cmdSQL = New OleDbCommand(strSQL, conAccessConnection)
         conAccessConnection.Open()
-        cmdMyCommand = New OleDbCommand(strSQL, conAccessConnection)
-        cmdMyCommand.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
-        cmdMyCommand.ExecuteNonQuery()
-        conAccessConnection.Close()
+        Try
+            cmdMyCommand = New OleDbCommand(strSQL, conAccessConnection)
+            cmdMyCommand.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
+            cmdMyCommand.ExecuteNonQuery()
+        Finally
+            conAccessConnection.Close()
+        End Try
 
         'now display the new grid
         grdDocs.Columns.Clear()
@@ -118,7 +127,7 @@ Partial Public Class frmSuppliers
 
         strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
 
-        strSQL2 = "Select * from SupFiles WHERE SupID = " & Convert.ToInt16(DataGridView1.CurrentRow.Cells(11).Value)
+        strSQL2 = "Select * from SupFiles WHERE SupID = " & Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value)
         da = New OleDbDataAdapter(strSQL2, strConnection)
 
         Dim dt As New DataTable
@@ -213,7 +222,9 @@ Partial Public Class frmSuppliers
         End If
 
         SaveFileDialog1.Filter = "CSV Files|*.csv|Text Files|*.txt"
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+            Exit Sub
+        End If
 
         ' An empty file name means the dialog closed without a file being chosen.
         If SaveFileDialog1.FileName = "" Then
@@ -234,10 +245,10 @@ Partial Public Class frmSuppliers
             strFile = "Name, Address, Postcode, Telephone, Fax, Email, Website, MainContact, AdditionalContact" & vbNewLine
             My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, strFile, True)
             For Each dr As DataRow In dt.Rows
-                ' Only the address is wrapped in quotes, so commas inside it stay in one CSV
-                ' field. The other fields are written as they stand.
-                strFile = dr("SupNam").ToString & ",""" & dr("SupAdd").ToString & """," & dr("SupPcd").ToString & "," & dr("SupTel").ToString & "," & dr("SupFax").ToString & "," & dr("SupMail").ToString & _
-                    "," & dr("SupWeb").ToString & "," & dr("SupCon").ToString & "," & dr("SupAddCon").ToString & vbNewLine
+                ' The address is always wrapped in quotes; any other field is quoted only when it
+                ' holds a comma, quote or line break, so each value stays in one CSV field.
+                strFile = CsvField(dr("SupNam").ToString) & ",""" & dr("SupAdd").ToString.Replace("""", """""") & """," & CsvField(dr("SupPcd").ToString) & "," & CsvField(dr("SupTel").ToString) & "," & CsvField(dr("SupFax").ToString) & "," & CsvField(dr("SupMail").ToString) & _
+                    "," & CsvField(dr("SupWeb").ToString) & "," & CsvField(dr("SupCon").ToString) & "," & CsvField(dr("SupAddCon").ToString) & vbNewLine
                 My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, strFile, True)
             Next
         ElseIf radExpNam.Checked Then
@@ -246,7 +257,7 @@ Partial Public Class frmSuppliers
             strFile = "Name, Address, Postcode" & vbNewLine
             My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, strFile, True)
             For Each dr As DataRow In dt.Rows
-                strFile = dr("SupNam").ToString & ",""" & dr("SupAdd").ToString & """," & dr("SupPcd").ToString & vbNewLine
+                strFile = CsvField(dr("SupNam").ToString) & ",""" & dr("SupAdd").ToString.Replace("""", """""") & """," & CsvField(dr("SupPcd").ToString) & vbNewLine
                 My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, strFile, True)
             Next
         End If

@@ -93,9 +93,9 @@ Public Class SuppliersBudgetCalendarTests
                    UI.Click(f.btnBack4)
 
                    UI.Click(f.btnExp)
-                   f.SaveFileDialog1.FileName = IO.Path.GetTempFileName()
+                   f.SaveFileDialog1.FileName = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName() & ".csv")
                    f.radExpNam.Checked = True
-                   UI.Answer(New Action(Of Form)(Sub(d) d.Close()), "OK")
+                   UI.Answer(New Action(Of Form)(Sub(d) d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()), "OK")
                    UI.Click(f.btnExport)
                    Assert.Equal("Name, Address, Postcode|Bloom,""1 High St, Town"",AB1 2CD|", IO.File.ReadAllText(f.SaveFileDialog1.FileName).Replace(vbNewLine, "|"))
                    UI.Click(f.btnBack5)
