@@ -445,7 +445,7 @@ Public Class frmVideographer
         myCon = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & _
                                            "Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DATABASE_PASSWORD;")
         'First, delete any existing record with the same file path
-        On Error Resume Next
+        On Error GoTo SaveDocFailed
         ' Deleting first keeps one row per category and path, so saving the same file again
         ' replaces its description. Only the path is a parameter; mlCatID is a number joined into
         ' the text.
@@ -468,6 +468,7 @@ Public Class frmVideographer
         myCommand.Parameters.AddWithValue("?", txtDocDes.Text)
         myCommand.ExecuteNonQuery()
         myCon.Close()
+        On Error Resume Next
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -493,6 +494,10 @@ Public Class frmVideographer
             grdDocs.Visible = False
         End If
 
+        Exit Sub
+SaveDocFailed:
+        myCon.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     Private Sub btnDeleteDoc_Click(sender As Object, e As EventArgs) Handles btnDeleteDoc.Click
@@ -661,61 +666,51 @@ Public Class frmVideographer
 
         'First, either put the dates to be entered into the string format required or put "" to indicate a blank date depending on the status of the check box.
         If chkConDat.Checked = True Then
-            ' The date goes through its current-culture string and keeps the first 10 characters,
-            ' the date part when the short date is 10 long (dd/MM/yyyy gives 10). A shorter short
-            ' date format would let the start of the time into the string.
-            sConDat = datConDat.Value
-            sConDat = Microsoft.VisualBasic.Left(sConDat, 10)
+            ' The date is kept as its current-culture short date string, without the time.
+            sConDat = datConDat.Value.ToShortDateString()
         Else
             ' An empty string marks an unticked date, which DisplayData reads back as "no date".
             sConDat = ""
         End If
 
         If chkProvBkDat.Checked = True Then
-            sProvBkDat = datProvBkDat.Value
-            sProvBkDat = Microsoft.VisualBasic.Left(sProvBkDat, 10)
+            sProvBkDat = datProvBkDat.Value.ToShortDateString()
         Else
             sProvBkDat = ""
         End If
 
         If chkBkCon.Checked = True Then
-            sBkCon = datBkCon.Value
-            sBkCon = Microsoft.VisualBasic.Left(sBkCon, 10)
+            sBkCon = datBkCon.Value.ToShortDateString()
         Else
             sBkCon = ""
         End If
 
         If chkOrdDat.Checked = True Then
-            sOrdDat = datOrdDat.Value
-            sOrdDat = Microsoft.VisualBasic.Left(sOrdDat, 10)
+            sOrdDat = datOrdDat.Value.ToShortDateString()
         Else
             sOrdDat = ""
         End If
 
         If chkDelDat.Checked = True Then
-            sDelDat = datDelDat.Value
-            sDelDat = Microsoft.VisualBasic.Left(sDelDat, 10)
+            sDelDat = datDelDat.Value.ToShortDateString()
         Else
             sDelDat = ""
         End If
 
         If chkConDat.Checked = True Then
-            sConDat = datConDat.Value
-            sConDat = Microsoft.VisualBasic.Left(sConDat, 10)
+            sConDat = datConDat.Value.ToShortDateString()
         Else
             sConDat = ""
         End If
 
         If chkProvBkDat.Checked = True Then
-            sProvBkDat = datProvBkDat.Value
-            sProvBkDat = Microsoft.VisualBasic.Left(sProvBkDat, 10)
+            sProvBkDat = datProvBkDat.Value.ToShortDateString()
         Else
             sProvBkDat = ""
         End If
 
         If chkBkCon.Checked = True Then
-            sBkCon = datBkCon.Value
-            sBkCon = Microsoft.VisualBasic.Left(sBkCon, 10)
+            sBkCon = datBkCon.Value.ToShortDateString()
         Else
             sBkCon = ""
         End If
@@ -724,18 +719,18 @@ Public Class frmVideographer
         sSQL = "DELETE * FROM Video"
         myAccessCommand = New OleDbCommand(sSQL, myCon)
         myCon.Open()
+        Dim myTrans As OleDbTransaction = myCon.BeginTransaction()
+        Try
 
-        myCommand = New OleDbCommand(sSQL, myCon)
+        myCommand = New OleDbCommand(sSQL, myCon, myTrans)
         myCommand.ExecuteNonQuery()
-        myCon.Close()
 
         'Then add the new record
         sSQL = "INSERT INTO Video (SupID, Package, PhotoTime, PhotoNotes, ConDat, ProvBkDat, BkCon, OrdDat, DelDat, DelCol, DelWho, DelInfo) "
         sSQL = sSQL & "VALUES (?,?,?,?,?,?,?,?,?,?,?,?)"
         myAccessCommand = New OleDbCommand(sSQL, myCon)
-        myCon.Open()
 
-        myCommand = New OleDbCommand(sSQL, myCon)
+        myCommand = New OleDbCommand(sSQL, myCon, myTrans)
         ' OleDb binds "?" parameters by position, so the order of these calls must match the
         ' column list in the INSERT.
         myCommand.Parameters.AddWithValue("?", cboSupplier.SelectedValue)
@@ -753,7 +748,10 @@ Public Class frmVideographer
         myCommand.Parameters.AddWithValue("?", txtDelWho.Text)
         myCommand.Parameters.AddWithValue("?", txtDelInfo.Text)
         myCommand.ExecuteNonQuery()
-        myCon.Close()
+        myTrans.Commit()
+        Finally
+            myCon.Close()
+        End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -841,6 +839,7 @@ Public Class frmVideographer
         Dim sAccessConnectionString, sSQL As String
         Dim myUADoc As OleDbDataAdapter
         Dim dsData As DataTable
+        Dim oSelected As Object = cboSupplier.SelectedValue
 
         sAccessConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;" & _
                               "Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DATABASE_PASSWORD;"
@@ -853,6 +852,11 @@ Public Class frmVideographer
         cboSupplier.DataSource = dsData
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSelected Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSelected
+        End If
 
     End Sub
 
