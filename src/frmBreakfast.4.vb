@@ -126,24 +126,20 @@ Partial Public Class frmBreakfast
         Else
             sToastRep = "N"
         End If
-        ' Only the first 10 characters of the date's string form are kept. With a dd/MM/yyyy style
-        ' culture this keeps the date and drops the time. Other culture formats give a different
-        ' cut. An unticked date is stored as an empty string.
+        ' Each date is kept as the current culture's short date, without the time. An unticked
+        ' date is stored as an empty string.
         If chkCons.Checked Then
-            strConDat = datCons.Value
-            strConDat = Microsoft.VisualBasic.Left(strConDat, 10)
+            strConDat = datCons.Value.ToShortDateString()
         Else
             strConDat = ""
         End If
         If chkProv.Checked Then
-            strProvBkDat = datProv.Value
-            strProvBkDat = Microsoft.VisualBasic.Left(strProvBkDat, 10)
+            strProvBkDat = datProv.Value.ToShortDateString()
         Else
             strProvBkDat = ""
         End If
         If chkConf.Checked Then
-            strBkCon = datConf.Value
-            strBkCon = Microsoft.VisualBasic.Left(strBkCon, 10)
+            strBkCon = datConf.Value.ToShortDateString()
         Else
             strBkCon = ""
         End If

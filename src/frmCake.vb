@@ -542,29 +542,24 @@ Public Class frmCake
         If txtTierNum.Text = "" Then txtTierNum.Text = "0"
         If txtCakeBoxNum.Text = "" Then txtCakeBoxNum.Text = "0"
         If chkConDat.Checked = True Then
-            sConDat = datConDat.Value
-            ' Keeps the first ten characters of the culture-formatted date and time. For example,
-            ' a value shown as "dd/MM/yyyy hh:mm:ss" is cut to "dd/MM/yyyy", which is what
-            ' DisplayData parses back.
-            sConDat = Microsoft.VisualBasic.Left(sConDat, 10)
+            ' Keeps the culture's short date without the time, for example "dd/MM/yyyy", which is
+            ' what DisplayData parses back.
+            sConDat = datConDat.Value.ToShortDateString()
         Else
             sConDat = ""
         End If
         If chkProvBkDat.Checked = True Then
-            sProvBkDat = datProvBkDat.Value
-            sProvBkDat = Microsoft.VisualBasic.Left(sProvBkDat, 10)
+            sProvBkDat = datProvBkDat.Value.ToShortDateString()
         Else
             sProvBkDat = ""
         End If
         If chkBkCon.Checked = True Then
-            sBkCon = datBkCon.Value
-            sBkCon = Microsoft.VisualBasic.Left(sBkCon, 10)
+            sBkCon = datBkCon.Value.ToShortDateString()
         Else
             sBkCon = ""
         End If
         If chkDelDat.Checked = True Then
-            sDelDat = datDelDat.Value
-            sDelDat = Microsoft.VisualBasic.Left(sDelDat, 10)
+            sDelDat = datDelDat.Value.ToShortDateString()
         Else
             sDelDat = ""
         End If

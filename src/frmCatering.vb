@@ -605,29 +605,23 @@ Public Class frmCatering
 
         If chkVenue.Checked = True Then sVen = "Y" Else sVen = "N"
         If chkCons.Checked = True Then
-            ' The date becomes text in the current culture and is cut to 10 characters. With a
-            ' dd/MM/yyyy culture, the 19-character date-and-time text keeps only its 10-character
-            ' date part.
-            sConAt = datCons.Value
-            sConAt = Microsoft.VisualBasic.Left(sConAt, 10)
+            ' The date becomes text in the current culture's short date format, without the time.
+            sConAt = datCons.Value.ToShortDateString()
         Else
             sConAt = ""
         End If
         If chkProv.Checked = True Then
-            sProBk = datProv.Value
-            sProBk = Microsoft.VisualBasic.Left(sProBk, 10)
+            sProBk = datProv.Value.ToShortDateString()
         Else
             sProBk = ""
         End If
         If chkConf.Checked = True Then
-            sBkCon = datConf.Value
-            sBkCon = Microsoft.VisualBasic.Left(sBkCon, 10)
+            sBkCon = datConf.Value.ToShortDateString()
         Else
             sBkCon = ""
         End If
         If chkDelDat.Checked = True Then
-            sDelDat = datDelDat.Value
-            sDelDat = Microsoft.VisualBasic.Left(CStr(sDelDat), 10)
+            sDelDat = datDelDat.Value.ToShortDateString()
         Else
             sDelDat = ""
         End If

@@ -216,12 +216,12 @@ Partial Public Class frmCosts
     End Sub
 
     ''' <summary>
-    ''' A date as the Budget Planner reads it: the first ten characters of the picker's value
-    ''' ("dd/MM/yyyy"), or '' when its box is not ticked.
+    ''' A date as the Budget Planner reads it: the picker's short date ("dd/MM/yyyy"), or '' when
+    ''' its box is not ticked.
     ''' </summary>
     Private Function fnDate(ByVal chk As CheckBox, ByVal dat As DateTimePicker) As String
         If chk.Checked = True Then
-            Return Microsoft.VisualBasic.Left(CStr(dat.Value), 10)
+            Return dat.Value.ToShortDateString()
         Else
             Return ""
         End If

@@ -68,10 +68,8 @@ Public Class frmCountdownCalendar
 
         If optSelMon.Checked Then
             ' sort from 1/9 to 30/11 for instance
-            Dim sFrom As String = datFromDat.Value
-            sFrom = Strings.Left(sFrom, 10)
-            Dim sTo As String = datToDat.Value
-            sTo = Strings.Left(sTo, 10)
+            Dim sFrom As String = datFromDat.Value.ToShortDateString()
+            Dim sTo As String = datToDat.Value.ToShortDateString()
 
             If inclusive = "Y" Then
                 my_string = "SELECT * FROM(CountdownCalendar) WHERE (((CountdownCalendar.[CCDate]) Between format ('" & sFrom & "', 'dd/mm/yyyy') AND format ('" & sTo & "', 'dd/mm/yy')) AND ((CountdownCalendar.CCInclude)='Y'))  AND CCComFlg <> 'Y' ORDER BY CountdownCalendar.CCDate;"

@@ -32,22 +32,19 @@ Partial Public Class frmFlowers
         End If
 
         If chkProvBkDat.Checked = True Then
-            sProvBkDat = datProvBkDat.Value
-            sProvBkDat = Strings.Left(sProvBkDat, 10)
+            sProvBkDat = datProvBkDat.Value.ToShortDateString()
         Else
             sProvBkDat = ""
         End If
 
         If chkBkCon.Checked = True Then
-            sBkCon = datBkCon.Value
-            sBkCon = Strings.Left(sBkCon, 10)
+            sBkCon = datBkCon.Value.ToShortDateString()
         Else
             sBkCon = ""
         End If
 
         If chkDelDat.Checked = True Then
-            sDelDat = datDelDat.Value
-            sDelDat = Strings.Left(sDelDat, 10)
+            sDelDat = datDelDat.Value.ToShortDateString()
         Else
             sDelDat = ""
         End If

@@ -883,28 +883,23 @@ Public Class frmGiftList
         End If
 
         If chkConDat.Checked = True Then
-            ' Only the first 10 characters of the date's string form are kept; with a dd/MM/yyyy
-            ' short date that is the date without its time of day.
-            sO = CDate(datConDat.Value)
-            sO = Strings.Left(sO, 10)
+            ' Only the date's short form is kept, without its time of day.
+            sO = datConDat.Value.ToShortDateString()
         Else
             sO = ""
         End If
         If chkOrdDat.Checked = True Then
-            sC = CDate(datOrdDat.Value)
-            sC = Strings.Left(sC, 10)
+            sC = datOrdDat.Value.ToShortDateString()
         Else
             sC = ""
         End If
         If chkAvailDat.Checked = True Then
-            sA = CDate(datAvailDat.Value)
-            sA = Strings.Left(sA, 10)
+            sA = datAvailDat.Value.ToShortDateString()
         Else
             sA = ""
         End If
         If chkDelDat.Checked = True Then
-            sX = CDate(datDelDat.Value)
-            sX = Strings.Left(sX, 10)
+            sX = datDelDat.Value.ToShortDateString()
         Else
             sX = ""
         End If

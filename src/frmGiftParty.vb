@@ -627,18 +627,14 @@ Public Class frmGiftParty
         cn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=<database-password>;")
 
         If chkPurDat.Checked = True Then
-            ' Assigning the Date to a String gives the culture's date-and-time text. Left(..., 10)
-            ' keeps the date part, for example the first 10 characters of a dd/MM/yyyy date
-            ' followed by its time. This is the same text that DisplayData later reads back with
-            ' CDate.
-            sPurDat = datPurDat.Value
-            sPurDat = Microsoft.VisualBasic.Left(sPurDat, 10)
+            ' The date is kept as the culture's short date text, without the time. This is the same
+            ' text that DisplayData later reads back with CDate.
+            sPurDat = datPurDat.Value.ToShortDateString()
         Else
             sPurDat = ""
         End If
         If chkDelDat.Checked = True Then
-            sDelDat = datDelDat.Value
-            sDelDat = Microsoft.VisualBasic.Left(sDelDat, 10)
+            sDelDat = datDelDat.Value.ToShortDateString()
         Else
             sDelDat = ""
         End If

@@ -791,12 +791,8 @@ Public Class frmHair
 
         ' Get the value of the consultation date if the check box is checked
         If chkConDat.Checked = True Then
-            ' Assigning the DateTime to a String formats it with the current culture. Taking the
-            ' left 10 characters keeps the date and drops the time, so "dd/MM/yyyy hh:mm:ss"
-            ' becomes "dd/MM/yyyy". This relies on the short date being exactly ten characters
-            ' long.
-            strConDat = datConDat.Value
-            strConDat = Strings.Left(strConDat, 10)
+            ' The DateTime is formatted as the current culture's short date, which drops the time.
+            strConDat = datConDat.Value.ToShortDateString()
         Else
             ' otherwise, reset the value
             strConDat = ""
@@ -804,8 +800,7 @@ Public Class frmHair
 
         ' Get the value of the provisional booking date if the check box is checked
         If chkProvBkDat.Checked = True Then
-            strProvDat = datProvBkDat.Value
-            strProvDat = Strings.Left(strProvDat, 10)
+            strProvDat = datProvBkDat.Value.ToShortDateString()
         Else
             ' otherwise, reset the value
             strProvDat = ""
@@ -813,8 +808,7 @@ Public Class frmHair
 
         ' Get the value of the booking confirmed date if the check box is checked
         If chkBkCon.Checked = True Then
-            strBkCon = datBkCon.Value
-            strBkCon = Strings.Left(strBkCon, 10)
+            strBkCon = datBkCon.Value.ToShortDateString()
         Else
             ' otherwise, reset the value
             strBkCon = ""
@@ -822,8 +816,7 @@ Public Class frmHair
 
         ' Get the value of trial date 1 if the check box is checked
         If chkTrialDat.Checked = True Then
-            strTrial = datTrialDat.Value
-            strTrial = Strings.Left(strTrial, 10)
+            strTrial = datTrialDat.Value.ToShortDateString()
         Else
             ' otherwise, reset the value
             strTrial = ""
@@ -831,8 +824,7 @@ Public Class frmHair
 
         ' Get the value of trial date 2 if the check box is checked
         If chkTrialDat2.Checked = True Then
-            strTrial2 = datTrialDat2.Value
-            strTrial2 = Strings.Left(strTrial2, 10)
+            strTrial2 = datTrialDat2.Value.ToShortDateString()
         Else
             ' otherwise, reset the value
             strTrial2 = ""
@@ -840,8 +832,7 @@ Public Class frmHair
 
         ' Get the value of trial date 3 if the check box is checked
         If chkTrialDat3.Checked = True Then
-            strTrial3 = datTrialDat3.Value
-            strTrial3 = Strings.Left(strTrial3, 10)
+            strTrial3 = datTrialDat3.Value.ToShortDateString()
         Else
             ' otherwise, reset the value
             strTrial3 = ""
@@ -849,8 +840,7 @@ Public Class frmHair
 
         ' Get the value of trial date 4 if the check box is checked
         If chkTrialDat4.Checked = True Then
-            strTrial4 = datTrialDat4.Value
-            strTrial4 = Strings.Left(strTrial4, 10)
+            strTrial4 = datTrialDat4.Value.ToShortDateString()
         Else
             ' otherwise, reset the value
             strTrial4 = ""
@@ -858,8 +848,7 @@ Public Class frmHair
 
         ' Get the value of trial date 5 if the check box is checked
         If chkTrialDat5.Checked = True Then
-            strTrial5 = datTrialDat5.Value
-            strTrial5 = Strings.Left(strTrial5, 10)
+            strTrial5 = datTrialDat5.Value.ToShortDateString()
         Else
             ' otherwise, reset the value
             strTrial5 = ""

@@ -583,26 +583,21 @@ Public Class frmHen
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
              gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         Dim strBkDat As String
-        ' CStr gives the date in the current culture's short format followed by the time. With a
-        ' dd/MM/yyyy culture, the first 10 characters are exactly the date. A culture with a
-        ' shorter date pattern such as d/M/yyyy would keep part of the time.
+        ' Each date is kept as the current culture's short date, without the time.
         If chkBkDat.Checked Then
-            strBkDat = CStr(datBkDat.Value)
-            strBkDat = Strings.Left(strBkDat, 10)
+            strBkDat = datBkDat.Value.ToShortDateString()
         Else
             strBkDat = ""
         End If
         Dim strDepDat As String
         If chkDepDat.Checked Then
-            strDepDat = CStr(datDepDat.Value)
-            strDepDat = Strings.Left(strDepDat, 10)
+            strDepDat = datDepDat.Value.ToShortDateString()
         Else
             strDepDat = ""
         End If
         Dim strRetDat As String
         If chkRetDat.Checked Then
-            strRetDat = CStr(datRetDat.Value)
-            strRetDat = Strings.Left(strRetDat, 10)
+            strRetDat = datRetDat.Value.ToShortDateString()
         Else
             strRetDat = ""
         End If

@@ -303,7 +303,7 @@ Public Class frmMainMenu
             lblDays.Text = iDays
             lblDaysToGo.Visible = True
             'Update Count Down Calendar
-            UpdateCountDownCalendar(Strings.Left(datWedding.Value, 10), "AUTO", "Details.WedDat", "", 0)
+            UpdateCountDownCalendar(datWedding.Value.ToShortDateString(), "AUTO", "Details.WedDat", "", 0)
         End If
 
         cmd = New OleDbCommand(sSql, cDb)

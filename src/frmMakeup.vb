@@ -653,63 +653,52 @@ Public Class frmMakeup
         Dim strTrialDat3 As String
         Dim strTrialDat4 As String
         Dim strTrialDat5 As String
-        ' CStr uses the current culture's date and time format. Left(..., 10) keeps the date part
-        ' only when the short date is exactly ten characters. For example, "dd/MM/yyyy hh:mm:ss"
-        ' becomes "dd/MM/yyyy". With a shorter pattern such as d/M/yyyy, the ten characters run
-        ' into the time.
+        ' Each date is kept as the current culture's short date, without the time.
         If chkConDat.Checked = True Then
-            strConDat = CStr(datConDat.Value)
-            strConDat = Strings.Left(strConDat, 10)
+            strConDat = datConDat.Value.ToShortDateString()
         Else
             ' An empty string marks an unticked date. DisplayData reads "" back as "not set".
             strConDat = ""
         End If
 
         If chkProvBkDat.Checked = True Then
-            strProvBi = CStr(datProvBkDat.Value)
-            strProvBi = Strings.Left(strProvBi, 10)
+            strProvBi = datProvBkDat.Value.ToShortDateString()
         Else
             strProvBi = ""
         End If
 
         If chkBkCon.Checked = True Then
-            strBkCon = CStr(datBkCon.Value)
-            strBkCon = Strings.Left(strBkCon, 10)
+            strBkCon = datBkCon.Value.ToShortDateString()
         Else
             strBkCon = ""
         End If
 
         If chkTrialDat.Checked = True Then
-            strTrialDat = CStr(datTrialDat.Value)
-            strTrialDat = Strings.Left(strTrialDat, 10)
+            strTrialDat = datTrialDat.Value.ToShortDateString()
         Else
             strTrialDat = ""
         End If
 
         If chkTrialDat2.Checked = True Then
-            strTrialDat2 = CStr(datTrialDat2.Value)
-            strTrialDat2 = Strings.Left(strTrialDat2, 10)
+            strTrialDat2 = datTrialDat2.Value.ToShortDateString()
         Else
             strTrialDat2 = ""
         End If
 
         If chkTrialDat3.Checked = True Then
-            strTrialDat3 = CStr(datTrialDat3.Value)
-            strTrialDat3 = Strings.Left(strTrialDat3, 10)
+            strTrialDat3 = datTrialDat3.Value.ToShortDateString()
         Else
             strTrialDat3 = ""
         End If
 
         If chkTrialDat4.Checked = True Then
-            strTrialDat4 = CStr(datTrialDat4.Value)
-            strTrialDat4 = Strings.Left(strTrialDat4, 10)
+            strTrialDat4 = datTrialDat4.Value.ToShortDateString()
         Else
             strTrialDat4 = ""
         End If
 
         If chkTrialDat5.Checked = True Then
-            strTrialDat5 = CStr(datTrialDat5.Value)
-            strTrialDat5 = Strings.Left(strTrialDat5, 10)
+            strTrialDat5 = datTrialDat5.Value.ToShortDateString()
         Else
             strTrialDat5 = ""
         End If

@@ -391,36 +391,30 @@ Partial Public Class frmMaleWear
         oOLEDBCon = New OleDbConnection(sConStr)
 
         If chkPurDat.Checked Then
-            sPurDat = datPurDat.Value
-            ' Keeps the first 10 characters of the date's string form, which drops the time part
-            ' where the short date format is 10 characters wide. An unchecked date is stored as an
-            ' empty string.
-            sPurDat = Strings.Left(sPurDat, 10)
+            ' Keeps the date's short form, which drops the time part. An unchecked date is stored as
+            ' an empty string.
+            sPurDat = datPurDat.Value.ToShortDateString()
         Else : sPurDat = ""
         End If
 
         If chkFitDat.Checked Then
-            sFitDat = datFitDat.Value
-            sFitDat = Strings.Left(sFitDat, 10)
+            sFitDat = datFitDat.Value.ToShortDateString()
         Else : sFitDat = ""
         End If
 
         If chkHireBkCon.Checked Then
-            sHireBkCon = datHireBkCon.Value
-            sHireBkCon = Strings.Left(sHireBkCon, 10)
+            sHireBkCon = datHireBkCon.Value.ToShortDateString()
         Else : sHireBkCon = ""
         End If
 
 
         If chkDelDat.Checked Then
-            sDelDat = datDelDat.Value
-            sDelDat = Strings.Left(sDelDat, 10)
+            sDelDat = datDelDat.Value.ToShortDateString()
         Else : sDelDat = ""
         End If
 
         If chkRetDat.Checked Then
-            sRetDat = datRetDat.Value
-            sRetDat = Strings.Left(sRetDat, 10)
+            sRetDat = datRetDat.Value.ToShortDateString()
         Else : sRetDat = ""
         End If
         ' Blank counts become "0" in the text box itself, so the user sees the value that was

@@ -663,12 +663,8 @@ Public Class frmRings
 
         'get dates in correct format
         If chkBkCon.Checked = True Then
-            ' The date is stored as text. The Date is converted using the current culture's short
-            ' date and long time, and only the first 10 characters are kept. So a value shown as
-            ' "dd/MM/yyyy hh:mm:ss" is saved as "dd/MM/yyyy". The whole date survives this cut
-            ' only when the short date format is exactly ten characters long.
-            mBkCon = datBkCon.Value
-            mBkCon = Strings.Left(mBkCon, 10)
+            ' The date is stored as text: the current culture's short date, without the time.
+            mBkCon = datBkCon.Value.ToShortDateString()
         Else
             ' An empty string means no date. When DisplayData reads "" back, it unticks the box
             ' and hides the picker.
@@ -676,8 +672,7 @@ Public Class frmRings
         End If
 
         If chkDelDat.Checked = True Then
-            mDelDat = datDelDat.Value
-            mDelDat = Strings.Left(mDelDat, 10)
+            mDelDat = datDelDat.Value.ToShortDateString()
         Else
             mDelDat = ""
         End If

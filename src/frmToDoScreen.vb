@@ -588,26 +588,21 @@ Public Class frmToDoScreen
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
              gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         Dim strConDat As String
-        ' CStr gives the date in the current culture's short format followed by the time. With a
-        ' dd/MM/yyyy culture, the first 10 characters are exactly the date. A culture with a
-        ' shorter date pattern such as d/M/yyyy would keep part of the time.
+        ' Each date is kept as the current culture's short date, without the time.
         If chkCons.Checked Then
-            strConDat = CStr(datCons.Value)
-            strConDat = Strings.Left(strConDat, 10)
+            strConDat = datCons.Value.ToShortDateString()
         Else
             strConDat = ""
         End If
         Dim strProvBkDat As String
         If chkProv.Checked Then
-            strProvBkDat = CStr(datProv.Value)
-            strProvBkDat = Strings.Left(strProvBkDat, 10)
+            strProvBkDat = datProv.Value.ToShortDateString()
         Else
             strProvBkDat = ""
         End If
         Dim strBkCon As String
         If chkConf.Checked Then
-            strBkCon = CStr(datConf.Value)
-            strBkCon = Strings.Left(strBkCon, 10)
+            strBkCon = datConf.Value.ToShortDateString()
         Else
             strBkCon = ""
         End If

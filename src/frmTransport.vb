@@ -722,17 +722,14 @@ Public Class frmTransport
 
         'Set up a value for dates booked and confirmed
         If chkProv.Checked = True Then
-            ' Assigning the DateTime to a String uses the current culture's date and time format.
-            ' Left then keeps the first 10 characters, so the stored text depends on that format.
-            gsProvBkDat = datProv.Value
-            gsProvBkDat = Microsoft.VisualBasic.Left(gsProvBkDat, 10)
+            ' The stored text is the current culture's short date, without the time.
+            gsProvBkDat = datProv.Value.ToShortDateString()
         Else
             gsProvBkDat = ""
         End If
 
         If chkConf.Checked = True Then
-            gsBkCon = datConf.Value
-            gsBkCon = Microsoft.VisualBasic.Left(gsBkCon, 10)
+            gsBkCon = datConf.Value.ToShortDateString()
         Else
             gsBkCon = ""
         End If

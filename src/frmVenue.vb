@@ -714,25 +714,21 @@ Public Class frmVenue
         End If
         'CONSULT DATE
         If chkCons.Checked Then
-            ' Assigning the Date to a String formats it with the current culture. Left 10 keeps
-            ' only the date part, e.g. "02/01/2008 14:30:00" becomes "02/01/2008". This only holds
-            ' while the culture's short date is exactly 10 characters.
-            strConsul = datCons.Value
-            strConsul = Strings.Left(strConsul, 10) '02/01/2008
+            ' The date is formatted as the current culture's short date, e.g. "02/01/2008", without
+            ' the time.
+            strConsul = datCons.Value.ToShortDateString() '02/01/2008
         Else
             strConsul = ""
         End If
         'PROV BOOK DATE
         If chkProv.Checked Then
-            strProvBook = datProv.Value
-            strProvBook = Strings.Left(strProvBook, 10) '02/01/2008
+            strProvBook = datProv.Value.ToShortDateString() '02/01/2008
         Else
             strProvBook = ""
         End If
         'BOOK CONFIRM DATE
         If chkConf.Checked Then
-            strBookConf = datConf.Value
-            strBookConf = Strings.Left(strBookConf, 10) '02/01/2008
+            strBookConf = datConf.Value.ToShortDateString() '02/01/2008
         Else
             strBookConf = ""
         End If

@@ -714,26 +714,20 @@ Public Class frmWeddingMusic
             gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
         If chkConDat.Checked Then
-            strConDat = datConDat.Value
-            ' A date converted to a string in the current culture starts with its date part.
-            ' Keeping 10 characters drops the time. For example, a 19-character date-and-time
-            ' string keeps its first 10 characters, the date alone. This only works when the
-            ' culture writes a 10-character date.
-            strConDat = Microsoft.VisualBasic.Left(strConDat, 10)
+            ' The date is kept as the current culture's short date, without the time.
+            strConDat = datConDat.Value.ToShortDateString()
         Else
             strConDat = ""
         End If
 
         If chkProvBkDat.Checked Then
-            strProvBkDat = datProvBkDat.Value
-            strProvBkDat = Microsoft.VisualBasic.Left(strProvBkDat, 10)
+            strProvBkDat = datProvBkDat.Value.ToShortDateString()
         Else
             strProvBkDat = ""
         End If
 
         If chkBkCon.Checked Then
-            strBkCon = datBkCon.Value
-            strBkCon = Microsoft.VisualBasic.Left(strBkCon, 10)
+            strBkCon = datBkCon.Value.ToShortDateString()
         Else
             strBkCon = ""
         End If
