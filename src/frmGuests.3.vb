@@ -351,7 +351,9 @@ Partial Public Class frmGuests
         End If
 
         SaveFileDialog1.Filter = "CSV Files|*.csv|Text Files|*.txt"
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+            Exit Sub
+        End If
 
         If SaveFileDialog1.FileName = "" Then
             MessageBox.Show("Please select a file.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -369,16 +371,17 @@ Partial Public Class frmGuests
             strFile = "Title, Name, Address, Telephone, AltTelephone, Mobile, Email, HeadOfFamily, FriendOf, Attending, TableNo" & vbNewLine
             My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, strFile, True)
             For Each dr As DataRow In dt.Rows
-                ' Only the address is wrapped in quotes, so commas inside it stay in one field.
-                strFile = dr("GstTit").ToString & "," & dr("GstNam").ToString & ",""" & dr("GstAdd").ToString & """," & dr("GstTel").ToString & "," & dr("GstAltTel").ToString & "," & dr("GstMob").ToString & _
-                    "," & dr("GstMail").ToString & "," & dr("Head").ToString & "," & dr("Friend").ToString & "," & dr("Attending").ToString & "," & dr("TblNo").ToString & vbNewLine
+                ' The address is always wrapped in quotes; any other field is quoted only when it
+                ' holds a comma, quote or line break, so each value stays in one field.
+                strFile = CsvField(dr("GstTit").ToString) & "," & CsvField(dr("GstNam").ToString) & ",""" & dr("GstAdd").ToString.Replace("""", """""") & """," & CsvField(dr("GstTel").ToString) & "," & CsvField(dr("GstAltTel").ToString) & "," & CsvField(dr("GstMob").ToString) & _
+                    "," & CsvField(dr("GstMail").ToString) & "," & CsvField(dr("Head").ToString) & "," & CsvField(dr("Friend").ToString) & "," & CsvField(dr("Attending").ToString) & "," & CsvField(dr("TblNo").ToString) & vbNewLine
                 My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, strFile, True)
             Next
         ElseIf radExpNam.Checked Then
             strFile = "Title, Name, Address" & vbNewLine
             My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, strFile, True)
             For Each dr As DataRow In dt.Rows
-                strFile = dr("GstTit").ToString & "," & dr("GstNam").ToString & ",""" & dr("GstAdd").ToString & """" & vbNewLine
+                strFile = CsvField(dr("GstTit").ToString) & "," & CsvField(dr("GstNam").ToString) & ",""" & dr("GstAdd").ToString.Replace("""", """""") & """" & vbNewLine
                 My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, strFile, True)
             Next
         End If
