@@ -424,7 +424,7 @@ Public Class frmCountdownCalendar
 
     Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         If DataGridView1.ReadOnly = True Then Exit Sub
-        If e.ColumnIndex = 7 Then
+        If e.ColumnIndex = 7 AndAlso e.RowIndex >= 0 Then
             ' The toggle acts only in edit mode. An empty flag becomes "N", not "Y".
             If Convert.IsDBNull(DataGridView1.CurrentRow.Cells.Item(7).Value) Then
                 DataGridView1.CurrentRow.Cells.Item(7).Value = "N"

@@ -212,7 +212,7 @@ Partial Public Class frmSuppliers
         Dim mURL As String = ""
 
         ' If Supplier details
-        If e.ColumnIndex = 0 Then 'Supplier name
+        If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then 'Supplier name
             'If there are no suppliers
             If DataGridView1.RowCount < 1 Then
                 MessageBox.Show("There are no Suppliers.  Please add a Supplier first.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
