@@ -286,10 +286,8 @@ Partial Public Class frmBreakfast
         New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" _
         & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
-        ' From here to the end of the method a failing statement is skipped and the next one runs,
-        ' so both "saved" messages and the grid refresh happen whether or not the database calls
-        ' succeeded.
-        On Error Resume Next
+        ' From here on, a failing database step jumps to the message at the end of this routine.
+        On Error GoTo SaveDocFailed
 
         'Delete the file to make sure it is not repeated in the database
         sSql = "DELETE * FROM ToDoFiles WHERE " _
@@ -315,6 +313,7 @@ Partial Public Class frmBreakfast
         cmd.Parameters.AddWithValue("?", txtDocDes.Text)
         cmd.ExecuteNonQuery()
         cnAdoCon.Close()
+        On Error Resume Next
 
         MessageBox.Show("Data saved successfully", _
                         "PrireVel Wedding Planner", _
@@ -344,6 +343,10 @@ Partial Public Class frmBreakfast
         Else
             grdDocs.Visible = False
         End If
+        Exit Sub
+SaveDocFailed:
+        cnAdoCon.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
 

@@ -256,9 +256,15 @@ Partial Public Class frmBreakfast
         Dim oadpAdapter As New OleDbDataAdapter(strSQL, strConnection)
         Dim odtbTable As New DataTable
         oadpAdapter.Fill(odtbTable)
+        Dim oSupID As Object = cboSupplier.SelectedValue
         cboSupplier.DataSource = odtbTable
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
     End Sub
     ''' <summary>
     ''' The loop disables every button in the panel. The Save and Cancel lines after it must stay

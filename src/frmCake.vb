@@ -356,7 +356,7 @@ Public Class frmCake
             MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        On Error Resume Next
+        On Error GoTo SaveDocFailed
         ' Deleting any row with this CatID and path before inserting keeps one row per file, so
         ' saving the same path again replaces its description.
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
@@ -376,6 +376,7 @@ Public Class frmCake
         cmd.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
         cmd.ExecuteNonQuery()
         con.Close()
+        On Error Resume Next
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK)
 
@@ -398,6 +399,10 @@ Public Class frmCake
         Else
             grdDocs.Visible = False
         End If
+        Exit Sub
+SaveDocFailed:
+        con.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     Private Sub btnDeleteDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteDoc.Click
@@ -568,16 +573,16 @@ Public Class frmCake
         sSQL = "DELETE * FROM Cake"
         cmd = New OleDb.OleDbCommand(sSQL, con)
         con.Open()
-        cmd = New OleDb.OleDbCommand(sSQL, con)
+        Dim tx As OleDb.OleDbTransaction = con.BeginTransaction()
+        Try
+        cmd = New OleDb.OleDbCommand(sSQL, con, tx)
         cmd.ExecuteNonQuery()
-        con.Close()
 
         sSQL = "INSERT INTO Cake (SupID, TierNum, Tier1, Tier2, Tier3, Tier4, Tier5, CakeSt, CakeBox, CakeBoxNum, ConDat, ProvBkDat, BkCon, DelDat, DelCol, DelWho, DelInfo, CakeNotes) "
         sSQL = sSQL & "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
         cmd = New OleDb.OleDbCommand(sSQL, con)
-        con.Open()
 
-        cmd = New OleDb.OleDbCommand(sSQL, con)
+        cmd = New OleDb.OleDbCommand(sSQL, con, tx)
         cmd.Parameters.AddWithValue("@SupID", cboSupplier.SelectedValue)
         cmd.Parameters.AddWithValue("@TierNum", txtTierNum.Text)
         cmd.Parameters.AddWithValue("@Tier1", txtTier1.Text)
@@ -597,7 +602,10 @@ Public Class frmCake
         cmd.Parameters.AddWithValue("@DelInfo", txtDelInfo.Text)
         cmd.Parameters.AddWithValue("@CakeNotes", txtNotes.Text)
         cmd.ExecuteNonQuery()
+        tx.Commit()
+        Finally
         con.Close()
+        End Try
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK)
 
         ' Each calendar key names a Cake column. Delete sends the same four keys with an empty
@@ -681,6 +689,7 @@ Public Class frmCake
         Dim da As OleDb.OleDbDataAdapter
         Dim sConnString, sSQL As String
         Dim dt As DataTable
+        Dim oSupID As Object = cboSupplier.SelectedValue
 
         sConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=<DB_PASSWORD>;"
         sSQL = "SELECT SupID, SupNam FROM Suppliers ORDER BY SupNam;"
@@ -690,6 +699,11 @@ Public Class frmCake
         cboSupplier.DataSource = dt
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
     End Sub
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click

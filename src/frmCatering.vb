@@ -385,7 +385,7 @@ Public Class frmCatering
         sConn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
 
         'Delete entry in case this file has been previously attached
-        On Error Resume Next
+        On Error GoTo SaveDocFailed
         ' Deleting any row with the same CatID and path first keeps one row per file, with the new
         ' description replacing the old one.
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & 5 & " AND FilePath = ?"
@@ -405,6 +405,7 @@ Public Class frmCatering
         cmdSQL.Parameters.AddWithValue("?", txtDocDes.Text)
         cmdSQL.ExecuteNonQuery()
         sConn.Close()
+        On Error Resume Next
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -432,6 +433,10 @@ Public Class frmCatering
         Else
             grdDocs.Visible = False
         End If
+        Exit Sub
+SaveDocFailed:
+        sConn.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     Private Sub btnDeleteDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteDoc.Click
@@ -630,16 +635,16 @@ Public Class frmCatering
         sSQL = "DELETE * FROM Cater"
         cmdSQL = New OleDbCommand(sSQL, sConn)
         sConn.Open()
-        cmdSQL = New OleDbCommand(sSQL, sConn)
+        Dim tx As OleDbTransaction = sConn.BeginTransaction()
+        Try
+        cmdSQL = New OleDbCommand(sSQL, sConn, tx)
         cmdSQL.ExecuteNonQuery()
-        sConn.Close()
 
         'Then insert new entry
         sSQL = "INSERT INTO Cater (SupID, Venue, WRMenu, WRDrink, WBMenu, WBDrink, RecMenu, RecDrink, CatNotes, ConDat, ProvBkDat, BkCon, DelDat, DelCol, DelWho, DelInfo) "
         sSQL = sSQL & "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
         cmdSQL = New OleDbCommand(sSQL, sConn)
-        sConn.Open()
-        cmdSQL = New OleDbCommand(sSQL, sConn)
+        cmdSQL = New OleDbCommand(sSQL, sConn, tx)
         ' These values must stay in the same order as the column list above, because the sixteen
         ' "?" placeholders are bound by position.
         cmdSQL.Parameters.AddWithValue("?", cboSupplier.SelectedValue)
@@ -659,7 +664,10 @@ Public Class frmCatering
         cmdSQL.Parameters.AddWithValue("?", txtDelWho.Text)
         cmdSQL.Parameters.AddWithValue("?", txtDelInfo.Text)
         cmdSQL.ExecuteNonQuery()
+        tx.Commit()
+        Finally
         sConn.Close()
+        End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
         ' Each date goes to the calendar keyed by its table and field name. An empty string is
@@ -715,10 +723,16 @@ Public Class frmCatering
 
         Dim da As New OleDbDataAdapter(strSQL, strConn)
         Dim dt As New DataTable
+        Dim oSupID As Object = cboSupplier.SelectedValue
         da.Fill(dt)
         cboSupplier.DataSource = dt
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
     End Sub
 
     ''' <summary>

@@ -616,13 +616,13 @@ Partial Public Class frmDress
         m_OleDbConnection = New OleDbConnection(sConnection)
 
         ' Clean up, in case its been renamed, delete the record first
-        On Error Resume Next
+        On Error GoTo SaveDocFailed
 
         ' Delete any record with this catID and also
         ' this file path
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        ' From the On Error Resume Next above to the end of the method, any statement that raises
-        ' an error is skipped and the next one runs. Deleting the same path before inserting keeps
+        ' From the On Error above, a failing database step jumps to the message at the end of this
+        ' routine. Deleting the same path before inserting keeps
         ' at most one row per path for this category. For example, attaching a.pdf as "Quote" and
         ' then again as "Invoice" leaves one row, described "Invoice".
         m_OleDbCommand = New OleDbCommand(sSQL, m_OleDbConnection)
@@ -646,6 +646,7 @@ Partial Public Class frmDress
         m_OleDbCommand2.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
         m_OleDbCommand2.ExecuteNonQuery()
         m_OleDbConnection.Close()
+        On Error Resume Next
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -689,6 +690,10 @@ Partial Public Class frmDress
             grdDocs.Visible = False
 
         End If
+        Exit Sub
+SaveDocFailed:
+        m_OleDbConnection.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     Private Sub btnDeleteDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteDoc.Click

@@ -473,10 +473,16 @@ Partial Public Class frmDress
 
         adp.Fill(tbl)
 
+        Dim oSupID As Object = cboSupplier.SelectedValue
         cboSupplier.DataSource = tbl
         cboSupplier.DisplayMember = "SupNam"
         ' SelectedValue is the SupID, which btnSave stores and btnSuppliers passes on.
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
     End Sub
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click

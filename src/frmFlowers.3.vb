@@ -486,7 +486,7 @@ Partial Public Class frmFlowers
         MyConn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
 
         ' First delete any existing attachment of same name
-        On Error Resume Next
+        On Error GoTo SaveDocFailed
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
         MyData = New OleDbCommand(sSQL, MyConn)
         MyConn.Open()
@@ -504,6 +504,7 @@ Partial Public Class frmFlowers
         MyCmd.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
         MyCmd.ExecuteNonQuery()
         MyConn.Close()
+        On Error Resume Next
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
         ' Refresh document grid
@@ -528,6 +529,10 @@ Partial Public Class frmFlowers
         Else
             grdDocs.Visible = False
         End If
+        Exit Sub
+SaveDocFailed:
+        MyConn.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     Private Sub btnDeleteDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteDoc.Click

@@ -247,9 +247,15 @@ Partial Public Class frmFlowers
 
         odbAdapter.Fill(odtSupplier)
 
+        Dim oSupID As Object = cboSupplier.SelectedValue
         cboSupplier.DataSource = odtSupplier
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
 
     End Sub
 

@@ -558,11 +558,10 @@ Public Class frmGiftList
         ConPub = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
         ' Delete any existing files with the same path
-        On Error Resume Next
+        On Error GoTo SaveDocFailed
         ' Removing any row with this category and path first keeps one row per file, so attaching
-        ' the same file again replaces its description. On Error Resume Next above stays in force
-        ' for the rest of this procedure: any later failing statement, the insert included, is
-        ' passed over and the next line runs.
+        ' the same file again replaces its description. From here on, a failing database step
+        ' jumps to the message at the end of this routine.
         sSQLstring = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & _
           " AND FilePath = ?"
         CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
@@ -586,6 +585,7 @@ Public Class frmGiftList
         CmdIns.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
         CmdIns.ExecuteNonQuery()
         ConPub.Close()
+        On Error Resume Next
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", _
                MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -613,6 +613,10 @@ Public Class frmGiftList
         Else
             grdDocs.Visible = False
         End If
+        Exit Sub
+SaveDocFailed:
+        ConPub.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
     Private Sub btnDeleteDoc_Click(ByVal sender As System.Object, _
        ByVal e As System.EventArgs) Handles btnDeleteDoc.Click
@@ -910,9 +914,10 @@ Public Class frmGiftList
         ' written here. DisplayData reads only that row, and the notes update writes to it.
         CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
         ConPub.Open()
-        CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
+        Dim tx As OleDb.OleDbTransaction = ConPub.BeginTransaction()
+        Try
+        CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub, tx)
         CmdIns.ExecuteNonQuery()
-        ConPub.Close()
 
         ' Update the items to do table
         sSQLstring = "INSERT INTO GiftList (SupID, ListComp, MonVou, VouComp, ConDat, OrdDat, AvailDat, DelDat, GiftListNotes, ListRef) "
@@ -920,8 +925,7 @@ Public Class frmGiftList
         ' in the same order as the column list; the @ names are only labels.
         sSQLstring = sSQLstring & "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
         CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
-        ConPub.Open()
-        CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
+        CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub, tx)
         CmdIns.Parameters.AddWithValue("@SupID", cboSupplier.SelectedValue)
         ' ListComp and VouComp are always written empty from this screen.
         CmdIns.Parameters.AddWithValue("@ListComp", "")
@@ -934,7 +938,10 @@ Public Class frmGiftList
         CmdIns.Parameters.AddWithValue("@GiftListNotes", txtNotes.Text)
         CmdIns.Parameters.AddWithValue("@ListRef", txtListRef.Text)
         CmdIns.ExecuteNonQuery()
+        tx.Commit()
+        Finally
         ConPub.Close()
+        End Try
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", _
                MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -1133,6 +1140,7 @@ Public Class frmGiftList
         Dim sSQLstring As String
         Dim DadSup As OleDb.OleDbDataAdapter
         Dim datSup As DataTable
+        Dim oSupID As Object = cboSupplier.SelectedValue
 
 
         ' Load the Supplier combo
@@ -1145,6 +1153,11 @@ Public Class frmGiftList
         cboSupplier.DataSource = datSup
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
 
     End Sub
     Private Sub btnUpdate_Click(ByVal sender As System.Object, _

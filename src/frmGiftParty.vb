@@ -425,8 +425,8 @@ Public Class frmGiftParty
         Dim cmd As New OleDb.OleDbCommand()
         cn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=<database-password>;")
 
-        ' If file does not exist, then there will be an OLE error.  Continue to create file if error
-        On Error Resume Next
+        ' From here on, a failing database step jumps to the message at the end of this routine.
+        On Error GoTo SaveDocFailed
 
         ' Delete file from database if it already exists
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
@@ -447,6 +447,7 @@ Public Class frmGiftParty
         cmd.Parameters.AddWithValue("?", txtDocDes.Text)
         cmd.ExecuteNonQuery()
         cn.Close()
+        On Error Resume Next
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -473,6 +474,10 @@ Public Class frmGiftParty
             grdDocs.Visible = False
         End If
 
+        Exit Sub
+SaveDocFailed:
+        cn.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     Private Sub btnDeleteDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteDoc.Click
@@ -643,9 +648,10 @@ Public Class frmGiftParty
         sql = "DELETE * FROM GiftParty"
         oCmd = New OleDbCommand(sql, cn)
         cn.Open()
-        cmd = New OleDb.OleDbCommand(sql, cn)
+        Dim tx As OleDb.OleDbTransaction = cn.BeginTransaction()
+        Try
+        cmd = New OleDb.OleDbCommand(sql, cn, tx)
         cmd.ExecuteNonQuery()
-        cn.Close()
 
         sql = "INSERT INTO GiftParty (SupID, BMGiftNam, BMGiftNum, BestGiftNam, BestGiftNum, UshGiftNam, UshGiftNum, " _
             & "MotBGiftNam, MotBGiftNum, MotGGiftNam, MotGGiftNum, OtherGiftNam, OtherGiftNum, PurDat, DelDat, DelCol, DelWho, DelInfo, GiftPartyNotes) "
@@ -655,8 +661,7 @@ Public Class frmGiftParty
         sql = sql & "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
 
         oCmd = New OleDbCommand(sql, cn)
-        cn.Open()
-        cmd = New OleDb.OleDbCommand(sql, cn)
+        cmd = New OleDb.OleDbCommand(sql, cn, tx)
         cmd.Parameters.AddWithValue("?", cboSupplier.SelectedValue)
         cmd.Parameters.AddWithValue("?", txtBMGiftNam.Text)
         ' Val reads leading digits only. "12 boxes" saves 12, and a blank or non-numeric box saves
@@ -679,7 +684,10 @@ Public Class frmGiftParty
         cmd.Parameters.AddWithValue("?", txtDelInfo.Text)
         cmd.Parameters.AddWithValue("?", txtNotes.Text)
         cmd.ExecuteNonQuery()
+        tx.Commit()
+        Finally
         cn.Close()
+        End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -746,6 +754,7 @@ Public Class frmGiftParty
         Dim oAdapt As OleDbDataAdapter
         Dim sbuild, sConnect As String
         Dim oTable As DataTable
+        Dim oSupID As Object = cboSupplier.SelectedValue
 
         sConnect = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=<database-password>;"
         sbuild = "SELECT SupID, SupNam FROM Suppliers ORDER BY SupNam;"
@@ -757,6 +766,11 @@ Public Class frmGiftParty
         cboSupplier.DataSource = oTable
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
     End Sub
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click

@@ -535,7 +535,7 @@ Public Class frmHair
         ' If previously attached, delete from the database so the later update can write the updated info
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         conTalleTro = New OleDbConnection(strConnString)
-        On Error Resume Next
+        On Error GoTo SaveDocFailed
         ' FilePath is compared as exact text, so the same file reached through a different path
         ' counts as a new attachment.
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
@@ -554,6 +554,7 @@ Public Class frmHair
         cmdUpdate.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
         cmdUpdate.ExecuteNonQuery()
         conTalleTro.Close()
+        On Error Resume Next
 
         ' Inform the user the data has been saved
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
@@ -592,6 +593,10 @@ Public Class frmHair
         Else
             grdDocs.Visible = False
         End If
+        Exit Sub
+SaveDocFailed:
+        conTalleTro.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     ''' <summary>
@@ -765,8 +770,7 @@ Public Class frmHair
 
     ''' <summary>
     ''' The record is replaced, not edited: every Hair row is deleted and one new row is inserted.
-    ''' The delete and the insert run as two separate commands, so if the insert fails the table is
-    ''' left empty.
+    ''' The delete and the insert run in one transaction, so a failed insert leaves the old row.
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If cboSupplier.SelectedValue = 0 Then
@@ -858,9 +862,10 @@ Public Class frmHair
         strSQL = ("DELETE * FROM Hair")
         cmdSave = New OleDbCommand(strSQL, conTalleTro)
         conTalleTro.Open()
-        cmdUpdate = New OleDbCommand(strSQL, conTalleTro)
+        Dim tx As OleDbTransaction = conTalleTro.BeginTransaction()
+        Try
+        cmdUpdate = New OleDbCommand(strSQL, conTalleTro, tx)
         cmdUpdate.ExecuteNonQuery()
-        conTalleTro.Close()
 
         ' Append a new Hairdresser record into the Hair table
         strSQL = "INSERT INTO Hair (SupID, Package, Style, BMHair, MotBHair, MotGHair, OtherHair, " & _
@@ -871,8 +876,7 @@ Public Class frmHair
                              "?, ?, ?, ?, ?, ?, ?, " & _
                              "?, ?, ?, ?)"
         cmdSave = New OleDbCommand(strSQL, conTalleTro)
-        conTalleTro.Open()
-        cmdUpdate = New OleDbCommand(strSQL, conTalleTro)
+        cmdUpdate = New OleDbCommand(strSQL, conTalleTro, tx)
         ' OLE DB parameters are matched by position, not by name. These eighteen values must stay
         ' in the same order as the column list above.
         cmdUpdate.Parameters.AddWithValue("@SupID", cboSupplier.SelectedValue)
@@ -894,7 +898,10 @@ Public Class frmHair
         cmdUpdate.Parameters.AddWithValue("@AppTime", txtAppTime.Text)
         cmdUpdate.Parameters.AddWithValue("@AppLoc", txtAppLoc.Text)
         cmdUpdate.ExecuteNonQuery()
+        tx.Commit()
+        Finally
         conTalleTro.Close()
+        End Try
 
         ' Display confirmation that the data has been saved
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
@@ -1019,6 +1026,7 @@ Public Class frmHair
         Dim strConnString As String
         Dim strSQL As String
         Dim dtbIDs As DataTable
+        Dim oSupID As Object = cboSupplier.SelectedValue
 
         ' Open the database
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
@@ -1037,6 +1045,11 @@ Public Class frmHair
         cboSupplier.DataSource = dtbIDs
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
 
     End Sub
 

@@ -444,7 +444,7 @@ Partial Public Class frmHoneymoon
         Dim DBSQLAlter As String
 
         DbConTon = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
-        On Error Resume Next
+        On Error GoTo SaveDocFailed
         ' Any row with the same path is deleted before the insert, so attaching the same file
         ' again replaces its description instead of adding a second entry.
         DBSQLAlter = "DELETE * FROM ToDoFiles WHERE CatID = " & 6 & " AND FilePath = ?"
@@ -466,6 +466,7 @@ Partial Public Class frmHoneymoon
         DBCon.Parameters.AddWithValue("?", txtDocDes.Text)
         DBCon.ExecuteNonQuery()
         DbConTon.Close()
+        On Error Resume Next
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
         ' Columns are cleared before rebinding so the grid builds fresh columns from the new
@@ -491,6 +492,10 @@ Partial Public Class frmHoneymoon
         Else
             grdDocs.Visible = False
         End If
+        Exit Sub
+SaveDocFailed:
+        DbConTon.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     Private Sub btnDeleteDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteDoc.Click

@@ -447,9 +447,8 @@ Public Class frmMakeup
 
         cnnConnect = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & gsDBFile & ";" & "Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
-        ' From here to the end of the method no error is raised. A failing statement is skipped
-        ' and the next one runs, so the success message and grid refresh still happen.
-        On Error Resume Next
+        ' From here on, a failing database step jumps to the message at the end of this routine.
+        On Error GoTo SaveDocFailed
 
         'first, delete any rows with the same file name for same CatID
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
@@ -471,6 +470,7 @@ Public Class frmMakeup
         cmdCommand2.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
         cmdCommand2.ExecuteNonQuery()
         cnnConnect.Close()
+        On Error Resume Next
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -495,6 +495,10 @@ Public Class frmMakeup
             grdDocs.Visible = False
         End If
 
+        Exit Sub
+SaveDocFailed:
+        cnnConnect.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     ''' <summary>
@@ -707,9 +711,10 @@ Public Class frmMakeup
         strSQL = "DELETE * FROM Makeup"
         cmdCommand = New OleDbCommand(strSQL, cnnConnect)
         cnnConnect.Open()
-        cmdCommand2 = New OleDbCommand(strSQL, cnnConnect)
+        Dim trnTransaction As OleDbTransaction = cnnConnect.BeginTransaction()
+        Try
+        cmdCommand2 = New OleDbCommand(strSQL, cnnConnect, trnTransaction)
         cmdCommand2.ExecuteNonQuery()
-        cnnConnect.Close()
 
         'and now insert the new row
         strSQL = "INSERT INTO Makeup (SupID, Package, Style, BMMake, MotBMake, MotGMake, OtherMake, ConDat, ProvBkDat, BkCon, TrialDat, TrialDat2, TrialDat3, TrialDat4, TrialDat5, HairNotes, AppTime, AppLoc) "
@@ -717,8 +722,7 @@ Public Class frmMakeup
 
 
         cmdCommand = New OleDbCommand(strSQL, cnnConnect)
-        cnnConnect.Open()
-        cmdCommand2 = New OleDbCommand(strSQL, cnnConnect)
+        cmdCommand2 = New OleDbCommand(strSQL, cnnConnect, trnTransaction)
         ' The SupID stored is the combo box ValueMember, not the displayed supplier name.
         cmdCommand2.Parameters.AddWithValue("@SupID", cboSupplier.SelectedValue)
         cmdCommand2.Parameters.AddWithValue("@Package", txtPackage.Text)
@@ -739,7 +743,10 @@ Public Class frmMakeup
         cmdCommand2.Parameters.AddWithValue("@AppTime", txtAppTime.Text)
         cmdCommand2.Parameters.AddWithValue("@AppLoc", txtAppLoc.Text)
         cmdCommand2.ExecuteNonQuery()
+        trnTransaction.Commit()
+        Finally
         cnnConnect.Close()
+        End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -875,6 +882,7 @@ Public Class frmMakeup
         Dim strCN As String
         Dim adpAdapter As OleDbDataAdapter
         Dim tblSup As DataTable
+        Dim oSupID As Object = cboSupplier.SelectedValue
 
         strCN = "Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & gsDBFile & ";" & "Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         strSQL = "SELECT SupID, SupNam " & _
@@ -886,6 +894,11 @@ Public Class frmMakeup
         cboSupplier.DataSource = tblSup
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
     End Sub
 
     ''' <summary>

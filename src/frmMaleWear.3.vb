@@ -185,9 +185,8 @@ Partial Public Class frmMaleWear
         sConStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         oOLEDBCon = New OleDbConnection(sConStr)
 
-        ' From here on any error is skipped and execution carries on, so the success message shows
-        ' even if the delete or insert fails.
-        On Error Resume Next
+        ' From here on, a failing database step jumps to the message at the end of this routine.
+        On Error GoTo SaveDocFailed
         ' Deleting before inserting keeps at most one row per CatID and FilePath, so attaching the
         ' same path again replaces its description.
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
@@ -206,6 +205,7 @@ Partial Public Class frmMaleWear
         cmd.Parameters.AddWithValue("?", txtDocDes.Text)
         cmd.ExecuteNonQuery()
         oOLEDBCon.Close()
+        On Error Resume Next
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -236,6 +236,10 @@ Partial Public Class frmMaleWear
         Else
             grdDocs.Visible = False
         End If
+        Exit Sub
+SaveDocFailed:
+        oOLEDBCon.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     Private Sub btnDeleteDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteDoc.Click
@@ -439,17 +443,17 @@ Partial Public Class frmMaleWear
         sSQL = "DELETE * FROM MaleWear"
         oOLEDBCmd = New OleDbCommand(sSQL, oOLEDBCon)
         oOLEDBCon.Open()
-        cmd = New OleDbCommand(sSQL, oOLEDBCon)
+        Dim oOLEDBTrans As OleDbTransaction = oOLEDBCon.BeginTransaction()
+        Try
+        cmd = New OleDbCommand(sSQL, oOLEDBCon, oOLEDBTrans)
         cmd.ExecuteNonQuery()
-        oOLEDBCon.Close()
 
         'Then add data - reduces risk of having to add lines of SQL code for each new field added on here - just one line of code each
         sSQL = "INSERT INTO MaleWear (SupID,GroomHB, GroomDes, BMHB, BMNum, BMDes, FotBHB, FotBNum, FotBDes, FotGHB, FotGNum, FotGDes, UsherHB, UsherNum, UsherDes, OtherHB, OtherNum, OtherDes, PurDat, HireBkCon, DelDat, RetDat, DelCol, DelWho, RetWho, DelInfo, MaleWearNotes, FitDat) "
         sSQL = sSQL & "VALUES (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
 
         oOLEDBCmd = New OleDbCommand(sSQL, oOLEDBCon)
-        oOLEDBCon.Open()
-        cmd = New OleDbCommand(sSQL, oOLEDBCon)
+        cmd = New OleDbCommand(sSQL, oOLEDBCon, oOLEDBTrans)
         ' OLE DB binds "?" placeholders by position, not name, so this array must follow the
         ' column list above exactly: 28 columns, 28 placeholders and 28 values. Adding a field
         ' means adding it in the same place in all three.
@@ -457,7 +461,10 @@ Partial Public Class frmMaleWear
             cmd.Parameters.AddWithValue("?", oVal)
         Next
         cmd.ExecuteNonQuery()
+        oOLEDBTrans.Commit()
+        Finally
         oOLEDBCon.Close()
+        End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 

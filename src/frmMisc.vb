@@ -144,9 +144,10 @@ Public Class frmMisc
 
         'Open connection and add to table
         conn.Open()
-        cmd = New OleDbCommand(sql, conn)
+        Dim trans As OleDbTransaction = conn.BeginTransaction()
+        Try
+        cmd = New OleDbCommand(sql, conn, trans)
         cmd.ExecuteNonQuery()
-        conn.Close()
         '
         'add record
         sql = "INSERT INTO Misc(MiscNotes) "
@@ -154,15 +155,17 @@ Public Class frmMisc
         '
         cmd = New OleDbCommand(sql, conn)
 
-        ' Open connection and add to table
-        conn.Open()
-        cmd = New OleDbCommand(sql, conn)
+        ' Add to table
+        cmd = New OleDbCommand(sql, conn, trans)
         ' OLE DB binds "?" placeholders by position, so the parameter name does not matter. This
         ' must stay the only parameter added. LongVarWChar carries the long text (the textbox
         ' allows up to 65000 characters).
         cmd.Parameters.Add("@MiscNotes", OleDbType.LongVarWChar).Value = txtNotes.Text
         cmd.ExecuteNonQuery()
+        trans.Commit()
+        Finally
         conn.Close()
+        End Try
         '
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
         mMode = ""

@@ -921,9 +921,15 @@ Public Class frmPhotographer
         oDA = New OleDbDataAdapter(strSQL, strConnection)
         tblSup = New DataTable
         oDA.Fill(tblSup)
+        Dim oSupID As Object = cboSupplier.SelectedValue
         cboSupplier.DataSource = tblSup
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
     End Sub
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click

@@ -421,9 +421,8 @@ Public Class frmRings
                 ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
                 gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
-        ' From here to the end of the method, any runtime error is skipped and execution carries
-        ' on with the next statement, through the success message and the grid refresh.
-        On Error Resume Next
+        ' From here on, a failing database step jumps to the message at the end of this routine.
+        On Error GoTo SaveDocFailed
         'delete file details if exists
         strMsg = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & _
             " AND FilePath = ?"
@@ -450,6 +449,7 @@ Public Class frmRings
         cmd.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
         cmd.ExecuteNonQuery()
         dbConn.Close()
+        On Error Resume Next
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", _
                         MessageBoxButtons.OK, MessageBoxIcon.None)
@@ -479,6 +479,10 @@ Public Class frmRings
 
         End If
 
+        Exit Sub
+SaveDocFailed:
+        dbConn.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     Private Sub btnDeleteDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteDoc.Click
@@ -682,9 +686,10 @@ Public Class frmRings
         strMsg = "DELETE * FROM Rings"
         objcmd = New OleDb.OleDbCommand(strMsg, dbConn)
         dbConn.Open()
-        cmd = New OleDb.OleDbCommand(strMsg, dbConn)
+        Dim dbTrans As OleDb.OleDbTransaction = dbConn.BeginTransaction()
+        Try
+        cmd = New OleDb.OleDbCommand(strMsg, dbConn, dbTrans)
         cmd.ExecuteNonQuery()
-        dbConn.Close()
 
         strMsg = "INSERT INTO Rings (SupID, BRingSiz, BRingTyp, GRingSiz, " & _
             "GRingTyp, BkCon, DelDat, DelCol, DelWho, DelInfo, " & _
@@ -693,8 +698,7 @@ Public Class frmRings
         strMsg = strMsg & "VALUES (?,?,?,?,?,?,?,?,?,?,?)"
 
         objcmd = New OleDb.OleDbCommand(strMsg, dbConn)
-        dbConn.Open()
-        cmd = New OleDb.OleDbCommand(strMsg, dbConn)
+        cmd = New OleDb.OleDbCommand(strMsg, dbConn, dbTrans)
         cmd.Parameters.AddWithValue("@SupID", cboSupplier.SelectedValue)
         cmd.Parameters.AddWithValue("@BRingSiz", txtBRingSize.Text)
         cmd.Parameters.AddWithValue("@BRingTyp", txtBRingTyp.Text)
@@ -707,7 +711,10 @@ Public Class frmRings
         cmd.Parameters.AddWithValue("@DelInfo", txtDelInfo.Text)
         cmd.Parameters.AddWithValue("@RingNotes", txtNotes.Text)
         cmd.ExecuteNonQuery()
+        dbTrans.Commit()
+        Finally
         dbConn.Close()
+        End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", _
                         MessageBoxButtons.OK, MessageBoxIcon.None)
@@ -766,6 +773,7 @@ Public Class frmRings
         Dim mDBConn As String
         Dim objcmd As OleDbDataAdapter
         Dim dt As DataTable
+        Dim oSupID As Object = cboSupplier.SelectedValue
 
         mDBConn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         sSQL = "SELECT SupID, SupNam FROM Suppliers ORDER BY SupNam;"
@@ -778,6 +786,11 @@ Public Class frmRings
         cboSupplier.DataSource = dt
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
 
     End Sub
 

@@ -386,9 +386,8 @@ Public Class frmStag
         Dim objCBCommand As OleDbCommand
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
              gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
-        ' From here to the end of the procedure, any error is skipped and execution carries on
-        ' with the next statement. That includes the success message and the grid refresh.
-        On Error Resume Next
+        ' From here on, a failing database step jumps to the message at the end of this routine.
+        On Error GoTo SaveDocFailed
         ' Deleting first means attaching the same path again replaces its description instead of
         ' adding a duplicate row.
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
@@ -408,6 +407,7 @@ Public Class frmStag
         objCommand.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
         objCommand.ExecuteNonQuery()
         objConnection.Close()
+        On Error Resume Next
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK)
         ' Columns are cleared before rebinding so indexes 0 to 3 refer to the fresh table's
         ' columns.
@@ -434,6 +434,10 @@ Public Class frmStag
             grdDocs.Visible = False
         End If
 
+        Exit Sub
+SaveDocFailed:
+        objConnection.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     Private Sub btnDeleteDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteDoc.Click
@@ -602,14 +606,14 @@ Public Class frmStag
             strRetDat = ""
         End If
         ' Saving replaces the whole table, which keeps the one-row rule. The delete and insert run
-        ' on separate opens with no transaction, so if the insert fails the old row is already
-        ' gone.
+        ' in one transaction, so if the insert fails the old row is kept.
         strSQL = "DELETE * FROM Stag"
         objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
-        objCommand = New OleDbCommand(strSQL, objConnection)
+        Dim objTrans As OleDbTransaction = objConnection.BeginTransaction()
+        Try
+        objCommand = New OleDbCommand(strSQL, objConnection, objTrans)
         objCommand.ExecuteNonQuery()
-        objConnection.Close()
 
         strSQL = "INSERT INTO Stag(SupID, Chosen, Dest, Guests, Organiser, PartyNotes, BkDat, DepDat, RetDat) "
         ' SupID is written into the SQL text, so a supplier must be selected. OleDb binds the ?
@@ -619,8 +623,7 @@ Public Class frmStag
             cboSupplier.SelectedValue & ",?,?,?,?,?,?,?,?)"
 
         objCBCommand = New OleDbCommand(strSQL, objConnection)
-        objConnection.Open()
-        objCommand = New OleDbCommand(strSQL, objConnection)
+        objCommand = New OleDbCommand(strSQL, objConnection, objTrans)
         objCommand.Parameters.AddWithValue("@Chosen", txtChosen.Text)
         objCommand.Parameters.AddWithValue("@Dest", txtDest.Text)
         objCommand.Parameters.AddWithValue("@Guests", txtGuests.Text)
@@ -630,7 +633,10 @@ Public Class frmStag
         objCommand.Parameters.AddWithValue("@DepDat", strDepDat)
         objCommand.Parameters.AddWithValue("@RetDat", strRetDat)
         objCommand.ExecuteNonQuery()
+        objTrans.Commit()
+        Finally
         objConnection.Close()
+        End Try
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK)
         'update countdown calendar
         UpdateCountDownCalendar(strBkDat, "AUTO", "Stag.BkDat", "", 0)
@@ -680,6 +686,7 @@ Public Class frmStag
         Dim strSQL As String
         Dim oDT As DataTable
         Dim strConnection As String
+        Dim oSupID As Object = cboSupplier.SelectedValue
         strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & _
                         ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;"
         strSQL = "SELECT SupID, SupNam FROM Suppliers ORDER BY SupNam;"
@@ -690,6 +697,11 @@ Public Class frmStag
         cboSupplier.DataSource = oDT
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
     End Sub
 
     ''' <summary>

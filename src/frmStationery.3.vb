@@ -563,9 +563,15 @@ Partial Public Class frmStationery
 
         Call dDataAdapterCaterers.Fill(dDataSetCaterers)
 
+        Dim oSupID As Object = cboSupplier.SelectedValue
         cboSupplier.DataSource = dDataSetCaterers
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
 
 
     End Sub

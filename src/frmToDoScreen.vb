@@ -395,9 +395,8 @@ Public Class frmToDoScreen
         Dim objCBCommand As OleDbCommand
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
              gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
-        ' From here to the end of the procedure, any error is skipped and execution carries on
-        ' with the next statement. That includes the success message and the grid refresh.
-        On Error Resume Next
+        ' From here on, a failing database step jumps to the message at the end of this routine.
+        On Error GoTo SaveDocFailed
         ' Deleting first means attaching the same path again replaces its description instead of
         ' adding a duplicate row.
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
@@ -417,6 +416,7 @@ Public Class frmToDoScreen
         objCommand.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
         objCommand.ExecuteNonQuery()
         objConnection.Close()
+        On Error Resume Next
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK)
         ' Columns are cleared before rebinding so indexes 0 to 3 refer to the fresh table's
         ' columns.
@@ -443,6 +443,10 @@ Public Class frmToDoScreen
             grdDocs.Visible = False
         End If
 
+        Exit Sub
+SaveDocFailed:
+        objConnection.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     Private Sub btnDeleteDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteDoc.Click
@@ -607,14 +611,14 @@ Public Class frmToDoScreen
             strBkCon = ""
         End If
         ' Saving replaces the whole table, which keeps the one-row rule. The delete and insert run
-        ' on separate opens with no transaction, so if the insert fails the old row is already
-        ' gone.
+        ' in one transaction, so a failed insert leaves the old row.
         strSQL = "DELETE * FROM " & msTable
         objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
-        objCommand = New OleDbCommand(strSQL, objConnection)
+        Dim objTransaction As OleDbTransaction = objConnection.BeginTransaction()
+        Try
+        objCommand = New OleDbCommand(strSQL, objConnection, objTransaction)
         objCommand.ExecuteNonQuery()
-        objConnection.Close()
 
         strSQL = "INSERT INTO " & msTable & "(SupID, " & msTable & "Notes, ConDat, ProvBkDat, BkCon) "
         ' SupID is written into the SQL text, so a supplier must be selected. OleDb binds the ?
@@ -624,14 +628,16 @@ Public Class frmToDoScreen
             cboSupplier.SelectedValue & ",?,?,?,?)"
 
         objCBCommand = New OleDbCommand(strSQL, objConnection)
-        objConnection.Open()
-        objCommand = New OleDbCommand(strSQL, objConnection)
+        objCommand = New OleDbCommand(strSQL, objConnection, objTransaction)
         objCommand.Parameters.AddWithValue("@Notes", txtNotes.Text)
         objCommand.Parameters.AddWithValue("@ConDat", strConDat)
         objCommand.Parameters.AddWithValue("@ProvBkDat", strProvBkDat)
         objCommand.Parameters.AddWithValue("@BkCon", strBkCon)
         objCommand.ExecuteNonQuery()
+        objTransaction.Commit()
+        Finally
         objConnection.Close()
+        End Try
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK)
         'update countdown calendar
         UpdateCountDownCalendar(strConDat, "AUTO", msTable & ".ConDat", "", 0)
@@ -681,6 +687,7 @@ Public Class frmToDoScreen
         Dim strSQL As String
         Dim oDT As DataTable
         Dim strConnection As String
+        Dim oSupID As Object = cboSupplier.SelectedValue
         strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & _
                         ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;"
         strSQL = "SELECT SupID, SupNam FROM Suppliers ORDER BY SupNam;"
@@ -691,6 +698,11 @@ Public Class frmToDoScreen
         cboSupplier.DataSource = oDT
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
     End Sub
 
     ''' <summary>

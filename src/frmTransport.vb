@@ -492,10 +492,8 @@ Public Class frmTransport
                     gsOLEDBConnStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;"
                     gOLEDBConn = New OleDbConnection(gsOLEDBConnStr)
 
-                    ' From here to the end of the sub, a failing statement is skipped and the next
-                    ' one runs. The success message therefore appears whatever the outcome of the
-                    ' delete and insert.
-                    On Error Resume Next
+                    ' From here on, a failing database step jumps to the message at the end of this routine.
+                    On Error GoTo SaveDocFailed
 
                     'Delete any existing record of this file
                     sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
@@ -522,6 +520,7 @@ Public Class frmTransport
                     gOLEDBCmd.ExecuteNonQuery()
 
                     gOLEDBConn.Close()
+                    On Error Resume Next
 
                     MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -557,6 +556,10 @@ Public Class frmTransport
             End If
         End If
 
+        Exit Sub
+SaveDocFailed:
+        gOLEDBConn.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     Private Sub btnDeleteDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteDoc.Click
@@ -744,15 +747,14 @@ Public Class frmTransport
 
         'Open database connection
         gOLEDBConn.Open()
+        Dim gOLEDBTrans As OleDbTransaction = gOLEDBConn.BeginTransaction()
+        Try
 
         'Initialise a database command object
-        gOLEDBCmd = New OleDbCommand(gsSQLStr, gOLEDBConn)
+        gOLEDBCmd = New OleDbCommand(gsSQLStr, gOLEDBConn, gOLEDBTrans)
 
         'Execute command
         gOLEDBCmd.ExecuteNonQuery()
-
-        'Close database connection
-        gOLEDBConn.Close()
 
         'Define SQL string
         gsSQLStr = "INSERT INTO Transport " & _
@@ -764,11 +766,8 @@ Public Class frmTransport
         'Define SQL command
         gOLEDBCmd = New OleDbCommand(gsSQLStr, gOLEDBConn)
 
-        'Open database connection
-        gOLEDBConn.Open()
-
         'Initialise a database command object
-        gOLEDBCmd = New OleDbCommand(gsSQLStr, gOLEDBConn)
+        gOLEDBCmd = New OleDbCommand(gsSQLStr, gOLEDBConn, gOLEDBTrans)
         ' OLE DB matches parameters by position, not by name. These 13 values must stay in the
         ' same order as the column list and the ? marks above.
         gOLEDBCmd.Parameters.AddWithValue("@SupID", cboSupplier.SelectedValue)
@@ -789,9 +788,12 @@ Public Class frmTransport
 
         'Execute command
         gOLEDBCmd.ExecuteNonQuery()
+        gOLEDBTrans.Commit()
+        Finally
 
         'Close database connection
         gOLEDBConn.Close()
+        End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -848,6 +850,7 @@ Public Class frmTransport
         Dim gsSQLStr As String
         Dim oDBAdapt As OleDbDataAdapter
         Dim dTbl As DataTable
+        Dim oSupID As Object = cboSupplier.SelectedValue
 
         'Define connection string, SQL string and fill DataAdapter
         gsOLEDBConnStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;"
@@ -862,6 +865,11 @@ Public Class frmTransport
         cboSupplier.DataSource = dTbl
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
 
     End Sub
 

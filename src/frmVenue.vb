@@ -466,9 +466,8 @@ Public Class frmVenue
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         strOleConn = New OleDbConnection(strConnString)
 
-        ' From here on, every error in this Sub is skipped. The success message and grid refresh
-        ' run even if the delete or insert fails.
-        On Error Resume Next
+        ' From here on, a failing database step jumps to the message at the end of this routine.
+        On Error GoTo SaveDocFailed
         'delete any existing entry
         strQry = "DELETE * FROM ToDoFiles WHERE CatID = " & 1 & " AND FilePath = ?"
         objCmd = New OleDbCommand(strQry, strOleConn)
@@ -488,6 +487,7 @@ Public Class frmVenue
         objOleCmd.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
         objOleCmd.ExecuteNonQuery()
         strOleConn.Close()
+        On Error Resume Next
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -512,6 +512,10 @@ Public Class frmVenue
             grdDocs.Visible = False
         End If
 
+        Exit Sub
+SaveDocFailed:
+        strOleConn.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     Private Sub btnDeleteDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteDoc.Click
@@ -737,9 +741,10 @@ Public Class frmVenue
         strOleQry = "DELETE * FROM Venue"
         objCmd = New OleDbCommand(strOleQry, strOleConn)
         strOleConn.Open()
-        objOleCmd = New OleDbCommand(strOleQry, strOleConn)
+        Dim objOleTrans As OleDbTransaction = strOleConn.BeginTransaction()
+        Try
+        objOleCmd = New OleDbCommand(strOleQry, strOleConn, objOleTrans)
         objOleCmd.ExecuteNonQuery()
-        strOleConn.Close()
 
         'create qry and save
         strOleQry = "INSERT INTO Venue (" _
@@ -752,8 +757,7 @@ Public Class frmVenue
 
         objCmd = New OleDbCommand(strOleQry, strOleConn)
 
-        strOleConn.Open()
-        objOleCmd = New OleDbCommand(strOleQry, strOleConn)
+        objOleCmd = New OleDbCommand(strOleQry, strOleConn, objOleTrans)
         ' OLE DB binds ? placeholders by position, not by name. These ten values must stay in the
         ' same order as the columns after SupID in the INSERT list. SupID is concatenated into the
         ' SQL text instead of bound.
@@ -770,7 +774,10 @@ Public Class frmVenue
         objOleCmd.Parameters.AddWithValue("@ProvBkDat", strProvBook)
         objOleCmd.Parameters.AddWithValue("@BkCon", strBookConf)
         objOleCmd.ExecuteNonQuery()
+        objOleTrans.Commit()
+        Finally
         strOleConn.Close()
+        End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -834,6 +841,7 @@ Public Class frmVenue
         Dim strOleQry As String
         Dim objOleDataAdapter As OleDbDataAdapter
         Dim rsSupplier As DataTable
+        Dim oSupID As Object = cboSupplier.SelectedValue
 
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         strOleQry = "SELECT SupID, SupNam FROM Suppliers ORDER BY SupNam;"
@@ -843,6 +851,11 @@ Public Class frmVenue
         cboSupplier.DataSource = rsSupplier
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
 
     End Sub
 

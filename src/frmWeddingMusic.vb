@@ -450,9 +450,8 @@ Public Class frmWeddingMusic
         Cnw = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
             gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
-        ' From here on, any runtime error moves on to the next statement. The success message is
-        ' shown even if the delete or insert failed.
-        On Error Resume Next
+        ' From here on, a failing database step jumps to the message at the end of this routine.
+        On Error GoTo SaveDocFailed
 
         ' Deleting first keeps one row per path within this category. Saving the same file again
         ' replaces its description instead of adding a duplicate.
@@ -478,6 +477,7 @@ Public Class frmWeddingMusic
         SQL_Insert.ExecuteNonQuery()
 
         Cnw.Close()
+        On Error Resume Next
 
         ' Old columns are cleared so the rebind rebuilds them and indices 0 to 3 line up with the
         ' new table.
@@ -513,6 +513,9 @@ Public Class frmWeddingMusic
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", _
             MessageBoxButtons.OK, MessageBoxIcon.None)
         Exit Sub
+SaveDocFailed:
+        Cnw.Close()
+        MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
     End Sub
 
@@ -732,16 +735,17 @@ Public Class frmWeddingMusic
             strBkCon = ""
         End If
 
-        ' The delete and the insert below are separate steps with no transaction. If the insert
-        ' fails, the table is left empty.
+        ' The delete and the insert below run in one transaction, so if the insert fails the old
+        ' row is left in place.
         SQL = "DELETE * FROM Music"
         SQL_Insert = New OleDb.OleDbCommand(SQL, Cnw)
 
         Cnw.Open()
+        Dim SQL_Trans As OleDb.OleDbTransaction = Cnw.BeginTransaction()
+        Try
 
-        SQL_Insert = New OleDb.OleDbCommand(SQL, Cnw)
+        SQL_Insert = New OleDb.OleDbCommand(SQL, Cnw, SQL_Trans)
         SQL_Insert.ExecuteNonQuery()
-        Cnw.Close()
 
         SQL = "INSERT INTO Music " _
               & "(SupID, CerMusic, CerMusicNam, WBMusic, WBMusicNam, RecMusic, " _
@@ -749,11 +753,9 @@ Public Class frmWeddingMusic
         SQL = SQL & "VALUES (?,?,?,?,?,?,?,?,?,?,?)"
         SQL_Insert = New OleDb.OleDbCommand(SQL, Cnw)
 
-        Cnw.Open()
-
         ' Parameters must be added in the same order as the column list above, because they are
         ' matched by position.
-        SQL_Insert = New OleDb.OleDbCommand(SQL, Cnw)
+        SQL_Insert = New OleDb.OleDbCommand(SQL, Cnw, SQL_Trans)
         SQL_Insert.Parameters.AddWithValue("?", cboSupplier.SelectedValue)
         SQL_Insert.Parameters.AddWithValue("?", txtCerMusic.Text)
         SQL_Insert.Parameters.AddWithValue("?", txtCerMusNam.Text)
@@ -766,7 +768,10 @@ Public Class frmWeddingMusic
         SQL_Insert.Parameters.AddWithValue("?", strProvBkDat)
         SQL_Insert.Parameters.AddWithValue("?", strBkCon)
         SQL_Insert.ExecuteNonQuery()
+        SQL_Trans.Commit()
+        Finally
         Cnw.Close()
+        End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", _
             MessageBoxButtons.OK, MessageBoxIcon.None)
@@ -837,6 +842,7 @@ Public Class frmWeddingMusic
         Dim strCon, strSQL As String
         Dim dbAdapt As OleDb.OleDbDataAdapter
         Dim dt As DataTable
+        Dim oSupID As Object = cboSupplier.SelectedValue
 
         strCon = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile _
          & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
@@ -854,6 +860,11 @@ Public Class frmWeddingMusic
         cboSupplier.DataSource = dt
         cboSupplier.DisplayMember = "SupNam"
         cboSupplier.ValueMember = "SupID"
+        If oSupID Is Nothing Then
+            cboSupplier.SelectedIndex = -1
+        Else
+            cboSupplier.SelectedValue = oSupID
+        End If
 
     End Sub
 
