@@ -149,6 +149,10 @@ Public Class MainMenuTests
                    Assert.Equal("Taste the cake", row(1))
                    Assert.Equal("N", row(2))
 
+                   ' A double click on the column header opens no reminder; one on the row does.
+                   UI.Act(Sub() rems.GetType().GetMethod("DataGridView1_CellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                              .Invoke(rems, {rems.DataGridView1, New DataGridViewCellEventArgs(2, -1)}))
+                   Assert.False(rems.pnlRemMnt.Visible)
                    UI.Act(Sub() GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
                               .Invoke(rems.DataGridView1, {New DataGridViewCellEventArgs(2, 0)}))
                    Assert.True(rems.pnlRemMnt.Visible)

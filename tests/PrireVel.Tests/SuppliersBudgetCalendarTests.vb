@@ -98,6 +98,11 @@ Public Class SuppliersBudgetCalendarTests
                    UI.Answer(New Action(Of Form)(Sub(d) d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()), "OK")
                    UI.Click(f.btnExport)
                    Assert.Equal("Name, Address, Postcode|Bloom,""1 High St, Town"",AB1 2CD|", IO.File.ReadAllText(f.SaveFileDialog1.FileName).Replace(vbNewLine, "|"))
+                   ' A cancelled dialog writes no file.
+                   IO.File.Delete(f.SaveFileDialog1.FileName)
+                   UI.Answer(New Action(Of Form)(Sub(d) d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()))
+                   UI.Click(f.btnExport)
+                   Assert.False(IO.File.Exists(f.SaveFileDialog1.FileName))
                    UI.Click(f.btnBack5)
 
                    UI.Click(f.btnReports)

@@ -73,6 +73,28 @@ Public Class ToDoFirstHalfTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub AMonthFirstCultureStoresTheDayItsPickerShows()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        UI.Run(Sub()
+                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+                   Try
+                       Dim supID = AddSupplier("Acme")
+                       Dim screen = OpenScreen("lblHoney")
+                       UI.Click(Ctl(Of Button)(screen, "btnUpdate"))
+                       Ctl(Of ComboBox)(screen, "cboSupplier").SelectedValue = supID
+                       Ctl(Of CheckBox)(screen, "chkBkCon").Checked = True
+                       Ctl(Of DateTimePicker)(screen, "datBkCon").Value = New Date(Today.Year + 1, 1, 5, 15, 4, 5)
+                       UI.Answer("OK")
+                       UI.Click(Ctl(Of Button)(screen, "btnSave"))
+                       Assert.Equal(New Date(Today.Year + 1, 1, 5), CDate(UI.Query("SELECT BkCon FROM Honeymoon").Rows(0)(0)))
+                       Assert.Equal(New Date(Today.Year + 1, 1, 5), CDate(UI.Query("SELECT CCDate FROM CountdownCalendar WHERE CCAutoSource = 'Honeymoon.BkCon'").Rows(0)(0)))
+                   Finally
+                       Threading.Thread.CurrentThread.CurrentCulture = culture
+                   End Try
+               End Sub)
+    End Sub
+
     <Theory, MemberData(NameOf(Screens))>
     Public Sub SaveWithNoSupplierKeepsTheStoredRecord(label As String, table As String, chk As String, dat As String, source As String)
         UI.Run(Sub()

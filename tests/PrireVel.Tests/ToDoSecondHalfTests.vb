@@ -40,7 +40,10 @@ Public Class ToDoSecondHalfTests
                    UI.Click(Find(f, "btnSave"))
                    Assert.Equal("A supplier must be specified.", UI.Messages.Last())
                    Assert.Equal(0, Count("SELECT * FROM " & table))
-                   DirectCast(Find(f, "cboSupplier"), ComboBox).SelectedValue = 2L
+                   Dim cbo = DirectCast(Find(f, "cboSupplier"), ComboBox)
+                   cbo.SelectedValue = 2L
+                   ' Opening the list again and closing it keeps the chosen supplier.
+                   UI.Act(Sub() GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(cbo, {EventArgs.Empty}))
                    For Each chk In Find(f, "pnlToDoItem").Controls.OfType(Of CheckBox)()
                        chk.Checked = True
                    Next
