@@ -17,7 +17,6 @@ Partial Public Class frmHoneymoon
         Dim cmd As New OleDb.OleDbCommand
         Dim con As Object = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=<db-password>;")
         Dim sSQL As String
-        Dim scmd As OleDb.OleDbCommand
         Dim sDepDat As String
         Dim sRetDat As String
         Dim sSupBkCon As String
@@ -98,7 +97,6 @@ Partial Public Class frmHoneymoon
 
         'Clean out table
         sSQL = "DELETE * FROM Honeymoon"
-        scmd = New OleDb.OleDbCommand(sSQL, con)
         con.Open()
         Dim tx As OleDb.OleDbTransaction = con.BeginTransaction()
         Try
@@ -111,8 +109,6 @@ Partial Public Class frmHoneymoon
         ' OleDb ignores parameter names and binds by position, so the AddWithValue calls below
         ' must stay in the same order as these 28 columns and 28 placeholders.
         sSQL = sSQL & "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
-
-        scmd = New OleDb.OleDbCommand(sSQL, con)
 
         cmd = New OleDb.OleDbCommand(sSQL, con)
         cmd.Transaction = tx
@@ -324,10 +320,8 @@ Partial Public Class frmHoneymoon
         Dim cmd As New OleDb.OleDbCommand
         Dim con As Object = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=<db-password>;")
         Dim sSQL As String
-        Dim scmd As OleDb.OleDbCommand
         'Clean out table
         sSQL = "DELETE * FROM Honeymoon"
-        scmd = New OleDb.OleDbCommand(sSQL, con)
         con.Open()
         cmd = New OleDb.OleDbCommand(sSQL, con)
         cmd.ExecuteNonQuery()

@@ -56,7 +56,6 @@ Module TalleTroDecs
             wksSQL = "DELETE * FROM CountdownCalendar WHERE CCCatID = ?" _
                         & " AND CCAutoSource = ?"
 'Open connection
-            Dim command As New OleDb.OleDbCommand(wksSQL, cnn)
             cnn.Open()
             cmd = New OleDb.OleDbCommand(wksSQL, cnn)
             ' OLE DB parameters bind by position, so add them in placeholder order.
@@ -70,7 +69,6 @@ Module TalleTroDecs
                 ' Only a dated item is reinserted, so clearing the date just removes the entry.
                 wksSQL = "INSERT INTO CountdownCalendar(CCDate, CCAutoUser, CCAutoSource, CCText, CCInclude, CCCatID, CCComFlg) " _
                                 & " VALUES(?,'AUTO', ?, ?,'Y',?,?)"
-                Dim command2 As New OleDb.OleDbCommand(wksSQL, cnn)
                 cnn.Open()
                 cmd = New OleDb.OleDbCommand(wksSQL, cnn)
                 cmd.Parameters.AddWithValue("?", CStr(wksCCDate2))
@@ -87,7 +85,6 @@ Module TalleTroDecs
         ' No category filter here, so every entry with this source changes.
         wksSQL = "UPDATE CountdownCalendar SET CCDate = ?, CCInclude = ?, CCComFlg = ?" _
                 & " WHERE CCAutoSource = ?"
-        Dim command1 As New OleDb.OleDbCommand(wksSQL, cnn)
         cnn.Open()
         cmd = New OleDb.OleDbCommand(wksSQL, cnn)
         cmd.Parameters.AddWithValue("?", CStr(wksCCDate2))

@@ -127,7 +127,6 @@ Partial Public Class frmBreakfast
         Dim cmd As New OleDb.OleDbCommand
         Dim sSql As String
         Dim cnAdoCon As Object
-        Dim cmAdoCmd As OleDb.OleDbCommand
 
         cnAdoCon = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" _
                                & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
@@ -135,7 +134,6 @@ Partial Public Class frmBreakfast
         ' There is no WHERE clause, so every row of Breakfast gets the same notes.
         sSql = "UPDATE Breakfast SET BrekNotes = ?"
 
-        cmAdoCmd = New OleDb.OleDbCommand(sSql, cnAdoCon)
         cnAdoCon.Open()
         cmd = New OleDb.OleDbCommand(sSql, cnAdoCon)
         cmd.Parameters.AddWithValue("?", txtNotes.Text)
@@ -247,7 +245,6 @@ Partial Public Class frmBreakfast
         Dim cmd As New OleDb.OleDbCommand
         Dim sSql As String
         Dim cnAdoCon As Object
-        Dim cmAdoCmd As OleDb.OleDbCommand
         Dim strConnection As String
         Dim strSQL As String
         Dim adp As OleDb.OleDbDataAdapter
@@ -294,7 +291,6 @@ Partial Public Class frmBreakfast
          & "CatID = " & 3 & _
          " AND FilePath = ?"
 
-        cmAdoCmd = New OleDb.OleDbCommand(sSql, cnAdoCon)
         cnAdoCon.Open()
         cmd = New OleDb.OleDbCommand(sSql, cnAdoCon)
         cmd.Parameters.AddWithValue("?", txtFilePath.Text)
@@ -306,7 +302,6 @@ Partial Public Class frmBreakfast
                & 3 & ",?,?)"
 
 
-        cmAdoCmd = New OleDb.OleDbCommand(sSql, cnAdoCon)
         cnAdoCon.Open()
         cmd = New OleDb.OleDbCommand(sSql, cnAdoCon)
         cmd.Parameters.AddWithValue("?", txtFilePath.Text)
@@ -354,7 +349,6 @@ SaveDocFailed:
         Dim cmd As New OleDb.OleDbCommand
         Dim sSql As String
         Dim cnAdoCon As Object
-        Dim cmAdoCmd As OleDb.OleDbCommand
         Dim strConnection As String
         Dim strSQL As String
         Dim adp As OleDb.OleDbDataAdapter
@@ -385,7 +379,6 @@ SaveDocFailed:
          & "CatID = " & 3 & _
          " AND FilePath = ?"
 
-        cmAdoCmd = New OleDb.OleDbCommand(sSql, cnAdoCon)
         cnAdoCon.Open()
         cmd = New OleDb.OleDbCommand(sSql, cnAdoCon)
         cmd.Parameters.AddWithValue("?", txtFilePath.Text)

@@ -149,8 +149,6 @@ Partial Public Class frmBreakfast
         ' same connection, so if the insert throws, the delete is undone.
         strSQLCmd = "DELETE * FROM Breakfast"
 
-        ocmdAccess = New OleDbCommand(strSQLCmd, ocnndbConnection)
-
         ocnndbConnection.Open()
         Try
         otrnTransaction = ocnndbConnection.BeginTransaction()
@@ -317,8 +315,6 @@ Partial Public Class frmBreakfast
 
         ' This removes every row in Breakfast, not a single entry.
         strSQLCmd = "DELETE * FROM Breakfast"
-
-        ocmdAccess = New OleDbCommand(strSQLCmd, ocnndbConnection)
 
         ocnndbConnection.Open()
         ocmdAccess = New OleDbCommand(strSQLCmd, ocnndbConnection)

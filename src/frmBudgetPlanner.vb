@@ -577,18 +577,15 @@ Public Class frmBudgetPlanner
                                           "Data Source=" & gsDBFile & ";" & _
                                           "Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
         Dim wkDeleteQuery As String = ""
-        Dim wkcmd5 As OleDb.OleDbCommand
         ' Budget and BudgetOption are wiped and then rewritten in full from the grid, one Budget
         ' row per grid row.
         wkDeleteQuery = "DELETE * FROM Budget"
-        wkcmd5 = New OleDbCommand(wkDeleteQuery, wkOleDBconn)
         wkOleDBconn.Open()
         wkOleDBcommand = New OleDbCommand(wkDeleteQuery, wkOleDBconn)
         wkOleDBcommand.ExecuteNonQuery()
 
         'Delete the option
         wkDeleteQuery = "DELETE * FROM BudgetOption"
-        wkcmd5 = New OleDbCommand(wkDeleteQuery, wkOleDBconn)
         wkOleDBcommand = New OleDbCommand(wkDeleteQuery, wkOleDBconn)
         wkOleDBcommand.ExecuteNonQuery()
 
@@ -637,7 +634,6 @@ Public Class frmBudgetPlanner
             wkCatID & "," & wkBud & "," & wkAct & "," & wkDiff & "," & _
                 wkPaid & "," & wkToPay & ",'" & wkOpt & "')"
 
-            wkcmd5 = New OleDbCommand(wkInstQuery, wkOleDBconn)
             wkOleDBconn.Open()
             wkOleDBcommand = New OleDbCommand(wkInstQuery, wkOleDBconn)
             wkOleDBcommand.ExecuteNonQuery()
@@ -645,7 +641,6 @@ Public Class frmBudgetPlanner
             'Update the Budget option table
             wkInstQuery1 = "INSERT INTO BudgetOption (BudgetOption) VALUES (" & ControlChars.Quote & wkOpt & ControlChars.Quote & ")"
 
-            wkcmd5 = New OleDbCommand(wkInstQuery1, wkOleDBconn)
             wkOleDBcommand = New OleDbCommand(wkInstQuery1, wkOleDBconn)
             wkOleDBcommand.ExecuteNonQuery()
             wkOleDBconn.Close()
@@ -774,11 +769,9 @@ Public Class frmBudgetPlanner
                                           "Data Source=" & gsDBFile & ";" & _
                                           "Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
         Dim wkDeleteQuery As String = ""
-        Dim wkcmd5 As OleDb.OleDbCommand
         ' TempBudgetReport is emptied here and again at the start of FillTempTable, so the chosen
         ' report only sees rows written for this print.
         wkDeleteQuery = "DELETE * FROM TempBudgetReport"
-        wkcmd5 = New OleDbCommand(wkDeleteQuery, wkOleDBconn)
         wkOleDBconn.Open()
         wkOleDBcommand = New OleDbCommand(wkDeleteQuery, wkOleDBconn)
         wkOleDBcommand.ExecuteNonQuery()
@@ -859,9 +852,7 @@ Public Class frmBudgetPlanner
                                           "Data Source=" & gsDBFile & ";" & _
                                           "Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
         Dim wkDeleteQuery As String = ""
-        Dim wkcmd5 As OleDb.OleDbCommand
         wkDeleteQuery = "DELETE * FROM TempBudgetReport"
-        wkcmd5 = New OleDbCommand(wkDeleteQuery, wkOleDBconn)
         wkOleDBconn.Open()
         wkOleDBcommand = New OleDbCommand(wkDeleteQuery, wkOleDBconn)
         wkOleDBcommand.ExecuteNonQuery()
@@ -912,7 +903,6 @@ Public Class frmBudgetPlanner
                             ' current culture.
                             wkSelstr = "INSERT INTO TempBudgetReport (CatNam, CatID, AmountDue, PayType, DueDate) VALUES (?," & _
                              wkDataRow1(1) & "," & wkDataRow1("DepVal") & ",'Deposit','" & Convert.ToDateTime(wkDataRow1("DepDue")) & "')"
-                            wkcmd5 = New OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand = New OleDb.OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand.Parameters.AddWithValue("?", wkDataRow1("CatNam"))
                             wkOleDBcommand.ExecuteNonQuery()
@@ -925,7 +915,6 @@ Public Class frmBudgetPlanner
                         If wkDataRow1("BalPayBG") = "Y" And wkDataRow1("BalFullPaid") = "" Then
                             wkSelstr = "INSERT INTO TempBudgetReport (CatNam, CatID, AmountDue, PayType, DueDate) VALUES (?," & _
                              wkDataRow1(1) & "," & wkDataRow1("RemBal") & ",'Remaining Balance','" & Convert.ToDateTime(wkDataRow1("BalDue")) & "')"
-                            wkcmd5 = New OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand = New OleDb.OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand.Parameters.AddWithValue("?", wkDataRow1("CatNam"))
                             wkOleDBcommand.ExecuteNonQuery()
@@ -938,7 +927,6 @@ Public Class frmBudgetPlanner
                         If wkDataRow1("AddPay1BG") = "Y" And wkDataRow1("AddPay1Paid") = "" Then
                             wkSelstr = "INSERT INTO TempBudgetReport (CatNam, CatID, AmountDue, PayType, DueDate) VALUES (?," & _
                              wkDataRow1(1) & "," & wkDataRow1("AddPay1") & ",'1st Additional','" & Convert.ToDateTime(wkDataRow1("AddPay1Due")) & "')"
-                            wkcmd5 = New OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand = New OleDb.OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand.Parameters.AddWithValue("?", wkDataRow1("CatNam"))
                             wkOleDBcommand.ExecuteNonQuery()
@@ -951,7 +939,6 @@ Public Class frmBudgetPlanner
                         If wkDataRow1("AddPay2BG") = "Y" And wkDataRow1("AddPay2Paid") = "" Then
                             wkSelstr = "INSERT INTO TempBudgetReport (CatNam, CatID, AmountDue, PayType, DueDate) VALUES (?," & _
                              wkDataRow1(1) & "," & wkDataRow1("AddPay2") & ",'2st Additional','" & Convert.ToDateTime(wkDataRow1("AddPay2Due")) & "')"
-                            wkcmd5 = New OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand = New OleDb.OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand.Parameters.AddWithValue("?", wkDataRow1("CatNam"))
                             wkOleDBcommand.ExecuteNonQuery()
@@ -964,7 +951,6 @@ Public Class frmBudgetPlanner
                         If wkDataRow1("AddPay3BG") = "Y" And wkDataRow1("AddPay3Paid") = "" Then
                             wkSelstr = "INSERT INTO TempBudgetReport (CatNam, CatID, AmountDue, PayType, DueDate) VALUES (?," & _
                              wkDataRow1(1) & "," & wkDataRow1("AddPay3") & ",'3st Additional','" & Convert.ToDateTime(wkDataRow1("AddPay3Due")) & "')"
-                            wkcmd5 = New OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand = New OleDb.OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand.Parameters.AddWithValue("?", wkDataRow1("CatNam"))
                             wkOleDBcommand.ExecuteNonQuery()
@@ -977,7 +963,6 @@ Public Class frmBudgetPlanner
                         If wkDataRow1("AddPay4BG") = "Y" And wkDataRow1("AddPay4Paid") = "" Then
                             wkSelstr = "INSERT INTO TempBudgetReport (CatNam, CatID, AmountDue, PayType, DueDate) VALUES (?," & _
                              wkDataRow1(1) & "," & wkDataRow1("AddPay4") & ",'4st Additional','" & Convert.ToDateTime(wkDataRow1("AddPay4Due")) & "')"
-                            wkcmd5 = New OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand = New OleDb.OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand.Parameters.AddWithValue("?", wkDataRow1("CatNam"))
                             wkOleDBcommand.ExecuteNonQuery()
@@ -1022,7 +1007,6 @@ Public Class frmBudgetPlanner
                             ' text is not empty before Convert.ToDateTime runs on it.
                             wkSelstr = "INSERT INTO TempBudgetReport (CatNam, CatID, AmountDue, PayType, DueDate) VALUES (?," & _
                              wkDataRow1(1) & "," & wkDataRow1("DepVal") & ",'Deposit','" & Convert.ToDateTime(wkDataRow1("DepDue")) & "')"
-                            wkcmd5 = New OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand = New OleDb.OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand.Parameters.AddWithValue("?", wkDataRow1("CatNam"))
                             wkOleDBcommand.ExecuteNonQuery()
@@ -1035,7 +1019,6 @@ Public Class frmBudgetPlanner
                         If wkDataRow1("BalPayBG") <> "Y" And wkDataRow1("BalFullPaid") = "" And Convert.ToDateTime(wkDataRow1("BalDue")) <= Today Then
                             wkSelstr = "INSERT INTO TempBudgetReport (CatNam, CatID, AmountDue, PayType, DueDate) VALUES (?," & _
                              wkDataRow1(1) & "," & wkDataRow1("RemBal") & ",'Remaining Balance','" & Convert.ToDateTime(wkDataRow1("BalDue")) & "')"
-                            wkcmd5 = New OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand = New OleDb.OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand.Parameters.AddWithValue("?", wkDataRow1("CatNam"))
                             wkOleDBcommand.ExecuteNonQuery()
@@ -1048,7 +1031,6 @@ Public Class frmBudgetPlanner
                         If wkDataRow1("AddPay1BG") <> "Y" And wkDataRow1("AddPay1Paid") = "" And Convert.ToDateTime(wkDataRow1("AddPay1Due")) <= Today Then
                             wkSelstr = "INSERT INTO TempBudgetReport (CatNam, CatID, AmountDue, PayType, DueDate) VALUES (?," & _
                              wkDataRow1(1) & "," & wkDataRow1("AddPay1") & ",'1st Additional','" & Convert.ToDateTime(wkDataRow1("AddPay1Due")) & "')"
-                            wkcmd5 = New OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand = New OleDb.OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand.Parameters.AddWithValue("?", wkDataRow1("CatNam"))
                             wkOleDBcommand.ExecuteNonQuery()
@@ -1061,7 +1043,6 @@ Public Class frmBudgetPlanner
                         If wkDataRow1("AddPay2BG") <> "Y" And wkDataRow1("AddPay2Paid") = "" And Convert.ToDateTime(wkDataRow1("AddPay2Due")) <= Today Then
                             wkSelstr = "INSERT INTO TempBudgetReport (CatNam, CatID, AmountDue, PayType, DueDate) VALUES (?," & _
                              wkDataRow1(1) & "," & wkDataRow1("AddPay2") & ",'2st Additional','" & Convert.ToDateTime(wkDataRow1("AddPay2Due")) & "')"
-                            wkcmd5 = New OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand = New OleDb.OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand.Parameters.AddWithValue("?", wkDataRow1("CatNam"))
                             wkOleDBcommand.ExecuteNonQuery()
@@ -1074,7 +1055,6 @@ Public Class frmBudgetPlanner
                         If wkDataRow1("AddPay3BG") <> "Y" And wkDataRow1("AddPay3Paid") = "" And Convert.ToDateTime(wkDataRow1("AddPay3Due")) <= Today Then
                             wkSelstr = "INSERT INTO TempBudgetReport (CatNam, CatID, AmountDue, PayType, DueDate) VALUES (?," & _
                              wkDataRow1(1) & "," & wkDataRow1("AddPay3") & ",'3st Additional','" & Convert.ToDateTime(wkDataRow1("AddPay3Due")) & "')"
-                            wkcmd5 = New OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand = New OleDb.OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand.Parameters.AddWithValue("?", wkDataRow1("CatNam"))
                             wkOleDBcommand.ExecuteNonQuery()
@@ -1087,7 +1067,6 @@ Public Class frmBudgetPlanner
                         If wkDataRow1("AddPay4BG") <> "Y" And wkDataRow1("AddPay4Paid") = "" And Convert.ToDateTime(wkDataRow1("AddPay4Due")) <= Today Then
                             wkSelstr = "INSERT INTO TempBudgetReport (CatNam, CatID, AmountDue, PayType, DueDate) VALUES (?," & _
                              wkDataRow1(1) & "," & wkDataRow1("AddPay4") & ",'4st Additional','" & Convert.ToDateTime(wkDataRow1("AddPay4Due")) & "')"
-                            wkcmd5 = New OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand = New OleDb.OleDbCommand(wkSelstr, wkOleDBconn)
                             wkOleDBcommand.Parameters.AddWithValue("?", wkDataRow1("CatNam"))
                             wkOleDBcommand.ExecuteNonQuery()
@@ -1196,7 +1175,6 @@ Public Class frmBudgetPlanner
                     ' One TempBudgetReport row is written per Costs row, not per category, so a
                     ' category with several costs appears several times. The row is inserted even
                     ' when both Paid and ToPay are 0.
-                    wkcmd5 = New OleDbCommand(wkSelstr, wkOleDBconn)
                     wkOleDBcommand = New OleDb.OleDbCommand(wkSelstr, wkOleDBconn)
                     wkOleDBcommand.Parameters.AddWithValue("?", wkDataRow1("CatNam"))
                     wkOleDBcommand.ExecuteNonQuery()
@@ -1300,7 +1278,6 @@ Public Class frmBudgetPlanner
                         wkSelstr = "INSERT INTO TempBudgetReport (CatNam, CatID, Paid, ToPay) VALUES (?," & _
                          wkDataRow1(1) & "," & wkPaid & "," & wkToPay & ")"
 
-                        wkcmd5 = New OleDbCommand(wkSelstr, wkOleDBconn)
                         wkOleDBcommand = New OleDb.OleDbCommand(wkSelstr, wkOleDBconn)
                         wkOleDBcommand.Parameters.AddWithValue("?", wkDataRow1("CatNam"))
                         wkOleDBcommand.ExecuteNonQuery()

@@ -249,7 +249,6 @@ Public Class frmCake
         ' With no WHERE clause this sets the notes on every Cake row, which is the single row. If
         ' no Cake row exists yet, a new one holds the notes.
         sSQL = "UPDATE Cake SET CakeNotes = ?"
-        cmd = New OleDb.OleDbCommand(sSQL, con)
         con.Open()
         cmd = New OleDb.OleDbCommand(sSQL, con)
         cmd.Parameters.AddWithValue("@CakeNotes", txtNotes.Text)
@@ -360,7 +359,6 @@ Public Class frmCake
         ' Deleting any row with this CatID and path before inserting keeps one row per file, so
         ' saving the same path again replaces its description.
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        cmd = New OleDb.OleDbCommand(sSQL, con)
         con.Open()
 
         cmd = New OleDb.OleDbCommand(sSQL, con)
@@ -368,7 +366,6 @@ Public Class frmCake
         cmd.ExecuteNonQuery()
         con.Close()
         sSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & mlCatID & ", ?, ?)"
-        cmd = New OleDb.OleDbCommand(sSQL, con)
         con.Open()
 
         cmd = New OleDb.OleDbCommand(sSQL, con)
@@ -420,7 +417,6 @@ SaveDocFailed:
         If MessageBox.Show("Are you sure you wish to delete the selected file?", "PrireVel Wedding Planner", _
         MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        cmd = New OleDb.OleDbCommand(sSQL, con)
         con.Open()
 
         cmd = New OleDb.OleDbCommand(sSQL, con)
@@ -571,7 +567,6 @@ SaveDocFailed:
         ' The Cake table holds at most one row. Save deletes every row and inserts a new one, and
         ' DisplayData reads only the first row, so this delete must come before the insert.
         sSQL = "DELETE * FROM Cake"
-        cmd = New OleDb.OleDbCommand(sSQL, con)
         con.Open()
         Dim tx As OleDb.OleDbTransaction = con.BeginTransaction()
         Try
@@ -580,7 +575,6 @@ SaveDocFailed:
 
         sSQL = "INSERT INTO Cake (SupID, TierNum, Tier1, Tier2, Tier3, Tier4, Tier5, CakeSt, CakeBox, CakeBoxNum, ConDat, ProvBkDat, BkCon, DelDat, DelCol, DelWho, DelInfo, CakeNotes) "
         sSQL = sSQL & "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
-        cmd = New OleDb.OleDbCommand(sSQL, con)
 
         cmd = New OleDb.OleDbCommand(sSQL, con, tx)
         cmd.Parameters.AddWithValue("@SupID", cboSupplier.SelectedValue)
@@ -741,7 +735,6 @@ SaveDocFailed:
         If MessageBox.Show("Are you sure you wish to delete this entry?" & vbCrLf & _
         "This cannot be undone.", "PrireVel Wedding Planner", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
         sSQL = "DELETE * FROM Cake"
-        cmd = New OleDb.OleDbCommand(sSQL, con)
         con.Open()
         cmd = New OleDb.OleDbCommand(sSQL, con)
         cmd.ExecuteNonQuery()

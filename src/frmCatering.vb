@@ -271,7 +271,6 @@ Public Class frmCatering
         Dim sSQL As String
         sConn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         sSQL = "UPDATE Cater SET CatNotes = ?"
-        cmdSQL = New OleDbCommand(sSQL, sConn)
         sConn.Open()
         cmdSQL = New OleDbCommand(sSQL, sConn)
         ' OleDb binds "?" parameters by position, not by name.
@@ -389,7 +388,6 @@ Public Class frmCatering
         ' Deleting any row with the same CatID and path first keeps one row per file, with the new
         ' description replacing the old one.
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & 5 & " AND FilePath = ?"
-        cmdSQL = New OleDbCommand(sSQL, sConn)
         sConn.Open()
         cmdSQL = New OleDbCommand(sSQL, sConn)
         cmdSQL.Parameters.AddWithValue("?", txtFilePath.Text)
@@ -398,7 +396,6 @@ Public Class frmCatering
 
         'Now save file Description
         sSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & 5 & ", ?, ?)"
-        cmdSQL = New OleDbCommand(sSQL, sConn)
         sConn.Open()
         cmdSQL = New OleDbCommand(sSQL, sConn)
         cmdSQL.Parameters.AddWithValue("?", txtFilePath.Text)
@@ -459,7 +456,6 @@ SaveDocFailed:
         ' Matches on the exact path text, so the path must be the one stored, as filled in by a
         ' grid click.
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & 5 & " AND FilePath = ?"
-        cmdSQL = New OleDbCommand(sSQL, sConn)
         sConn.Open()
         cmdSQL = New OleDbCommand(sSQL, sConn)
         cmdSQL.Parameters.AddWithValue("?", txtFilePath.Text)
@@ -633,7 +629,6 @@ SaveDocFailed:
 
         'Delete old entry first
         sSQL = "DELETE * FROM Cater"
-        cmdSQL = New OleDbCommand(sSQL, sConn)
         sConn.Open()
         Dim tx As OleDbTransaction = sConn.BeginTransaction()
         Try
@@ -643,7 +638,6 @@ SaveDocFailed:
         'Then insert new entry
         sSQL = "INSERT INTO Cater (SupID, Venue, WRMenu, WRDrink, WBMenu, WBDrink, RecMenu, RecDrink, CatNotes, ConDat, ProvBkDat, BkCon, DelDat, DelCol, DelWho, DelInfo) "
         sSQL = sSQL & "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
-        cmdSQL = New OleDbCommand(sSQL, sConn)
         cmdSQL = New OleDbCommand(sSQL, sConn, tx)
         ' These values must stay in the same order as the column list above, because the sixteen
         ' "?" placeholders are bound by position.
@@ -778,7 +772,6 @@ SaveDocFailed:
         ' Removes every Cater row. Empty strings are then sent so the four catering calendar
         ' entries are cleared too.
         sSQL = "DELETE * FROM Cater"
-        cmdSQL = New OleDbCommand(sSQL, sConn)
         sConn.Open()
         cmdSQL = New OleDbCommand(sSQL, sConn)
         cmdSQL.ExecuteNonQuery()

@@ -294,7 +294,6 @@ Public Class frmCeremony
         Dim strConnection As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         dbConnection = New OleDb.OleDbConnection(strConnection)
         strSQL = "UPDATE Ceremony SET CeremNotes = ?"
-        thisSQL = New OleDb.OleDbCommand(strSQL, dbConnection)
         dbConnection.Open()
         dbCommand = New OleDb.OleDbCommand(strSQL, dbConnection)
         ' The parameter name is only a label; OLE DB binds by position.
@@ -434,7 +433,6 @@ Public Class frmCeremony
         ' replaces its description instead of adding a duplicate row.
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & 2 & " AND FilePath = ?"
 
-        thisSQL = New OleDb.OleDbCommand(strSQL, dbConnection)
         dbConnection.Open()
         dbCommand = New OleDb.OleDbCommand(strSQL, dbConnection)
         dbCommand.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -444,7 +442,6 @@ Public Class frmCeremony
         'Save New Record
         strSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & 2 & ",?,?)"
 
-        thisSQL = New OleDb.OleDbCommand(strSQL, dbConnection)
         dbConnection.Open()
         dbCommand = New OleDb.OleDbCommand(strSQL, dbConnection)
         dbCommand.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -508,7 +505,6 @@ SaveDocFailed:
         dbConnection = New OleDb.OleDbConnection(strConnection)
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & 2 & " AND FilePath = ?"
 
-        thisSQL = New OleDb.OleDbCommand(strSQL, dbConnection)
         dbConnection.Open()
         dbCommand = New OleDb.OleDbCommand(strSQL, dbConnection)
         dbCommand.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -680,14 +676,12 @@ SaveDocFailed:
         Dim strConnection As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         strSQL = "DELETE * FROM Ceremony"
         dbConnection = New OleDb.OleDbConnection(strConnection)
-        thisSQL = New OleDb.OleDbCommand(strSQL, dbConnection)
         dbConnection.Open()
         Try
             Dim dbTrans As OleDb.OleDbTransaction = dbConnection.BeginTransaction()
             dbCommand = New OleDb.OleDbCommand(strSQL, dbConnection, dbTrans)
             dbCommand.ExecuteNonQuery()
             strSQL = "INSERT INTO Ceremony (SupID, CerLoc, CerTim, RegNam, Vow, WitNam, CeremNotes, ConDat, ProvBkDat, BkCon) VALUES (?,?,?,?,?,?,?,?,?,?)"
-            thisSQL = New OleDb.OleDbCommand(strSQL, dbConnection)
             dbCommand = New OleDb.OleDbCommand(strSQL, dbConnection, dbTrans)
             ' OLE DB parameters are matched by position, not by name. The order of AddWithValue calls
             ' must follow the column list in the INSERT.
@@ -843,7 +837,6 @@ SaveDocFailed:
         Dim strConnection As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         strSQL = "DELETE * FROM Ceremony"
         dbConnection = New OleDb.OleDbConnection(strConnection)
-        thisSQL = New OleDb.OleDbCommand(strSQL, dbConnection)
         dbConnection.Open()
         dbCommand = New OleDb.OleDbCommand(strSQL, dbConnection)
         dbCommand.ExecuteNonQuery()

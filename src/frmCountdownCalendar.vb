@@ -54,7 +54,6 @@ Public Class frmCountdownCalendar
     ''' </summary>
     Public Sub FillGrid()
         Dim my_string As String
-        Dim command As OleDbCommand
         Dim adapter As OleDbDataAdapter
         Dim pers_table As DataTable
         Dim dsn As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + gsDBFile + ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
@@ -162,21 +161,17 @@ Public Class frmCountdownCalendar
     Public Sub sbSaveData()
         Dim sInsertSQL As String
         Dim mycon As Object
-        Dim command2 As OleDbCommand
         Dim lIns As Long
         Dim lrow As Decimal
-        Dim command3 As OleDb.OleDbCommand
         Dim auto_user As Object, auto_source As String, CCautotext As Object
         Dim CC_date As String
         Dim CC_notes, lDummy As String
-        Dim lRowCount As Integer
         Dim d_date As Date
         Dim command As OleDb.OleDbCommand
 
         'first save any lines needing deletion
         lrow = 0
         Dim dcon As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + gsDBFile + ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
-        command = New OleDbCommand()
 
         ' Saving deletes and re-inserts rather than updating in place. This first pass deletes the
         ' stored record for every grid row that has a task, a date and a numeric id. Rows with an
@@ -197,7 +192,6 @@ Public Class frmCountdownCalendar
 
                 If lIns <> 0 Then
                     sInsertSQL = "DELETE * FROM(CountdownCalendar) WHERE CCID = " & lIns
-                    command3 = New OleDbCommand(sInsertSQL, dcon)
                     dcon.Open()
 
                     command = New OleDbCommand(sInsertSQL, dcon)
@@ -247,7 +241,6 @@ Public Class frmCountdownCalendar
                 sInsertSQL = "INSERT INTO CountdownCalendar (CCDate, CCAutoUser, CCText, CCInclude, CCComFlg, CCNotes, CCAutoSource) " & _
                 "VALUES (?, ?, ?, 'Y', ?, ?, ?)"
 
-                command2 = New OleDbCommand(sInsertSQL, mycon)
                 mycon.Open()
                 com = New OleDbCommand(sInsertSQL, mycon)
                 com.Parameters.AddWithValue("?", d_date)

@@ -447,7 +447,6 @@ Partial Public Class frmDress
 
         ' Save the changes
         Dim m_OleDbConnection As Object
-        Dim m_OleDbCommand As OleDbCommand
         Dim m_OleDbCommand2 As New OleDbCommand
         Dim sConnection As String
         Dim sSQL As String
@@ -460,7 +459,6 @@ Partial Public Class frmDress
         ' DisplayData, which reads only the first row. With an empty Dress table the notes go
         ' into a new row.
         sSQL = "UPDATE Dress SET DressNotes = ?"
-        m_OleDbCommand = New OleDbCommand(sSQL, m_OleDbConnection)
 
         m_OleDbConnection.Open()
         m_OleDbCommand2 = New OleDbCommand(sSQL, m_OleDbConnection)
@@ -606,7 +604,6 @@ Partial Public Class frmDress
         End If
 
         Dim m_OleDbConnection As Object
-        Dim m_OleDbCommand As OleDbCommand
         Dim m_OleDbCommand2 As New OleDbCommand
         Dim sConnection As String
         Dim sSQL As String
@@ -625,7 +622,6 @@ Partial Public Class frmDress
         ' routine. Deleting the same path before inserting keeps
         ' at most one row per path for this category. For example, attaching a.pdf as "Quote" and
         ' then again as "Invoice" leaves one row, described "Invoice".
-        m_OleDbCommand = New OleDbCommand(sSQL, m_OleDbConnection)
 
         m_OleDbConnection.Open()
         m_OleDbCommand2 = New OleDbCommand(sSQL, m_OleDbConnection)
@@ -636,7 +632,6 @@ Partial Public Class frmDress
         m_OleDbConnection.Close()
 
         sSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & mlCatID & ",?,?)"
-        m_OleDbCommand = New OleDbCommand(sSQL, m_OleDbConnection)
 
         ' The connection closed above can be opened again for the insert.
         m_OleDbConnection.Open()
@@ -711,7 +706,6 @@ SaveDocFailed:
         End If
 
         Dim m_OleDbConnection As Object
-        Dim m_OleDbCommand As OleDbCommand
         Dim m_OleDbCommand2 As New OleDbCommand
         Dim sConnection As String
         Dim sSQL As String
@@ -725,7 +719,6 @@ SaveDocFailed:
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
         ' Only the database row is removed; the file on disk is not touched. The match on FilePath
         ' is exact, and if no row matches nothing is deleted and the grid is simply reloaded.
-        m_OleDbCommand = New OleDbCommand(sSQL, m_OleDbConnection)
 
         m_OleDbConnection.Open()
         m_OleDbCommand2 = New OleDbCommand(sSQL, m_OleDbConnection)

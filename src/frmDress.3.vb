@@ -104,7 +104,6 @@ Partial Public Class frmDress
             Exit Sub
         End If
         Dim cmdData2 As New OleDbCommand
-        Dim cmd As OleDbCommand
         Dim sSQL As String
 
         ' The same Jet connection is opened once below, and the delete and the insert share one
@@ -287,7 +286,6 @@ Partial Public Class frmDress
         ' The Dress table holds one row: every save deletes all rows and inserts the current
         ' screen as the only record.
         sSQL = "DELETE * FROM Dress"
-        cmd = New OleDbCommand(sSQL, dbCon)
         dbCon.Open()
         Try
         Dim tx As OleDbTransaction = dbCon.BeginTransaction()
@@ -299,7 +297,6 @@ Partial Public Class frmDress
         ' OLE DB binds "?" markers by position, not by name. The 40 parameters below must be added
         ' in exactly the order of the 40 columns listed above.
         sSQL = sSQL & "VALUES (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
-        cmd = New OleDbCommand(sSQL, dbCon)
         cmdData2 = New OleDbCommand(sSQL, dbCon)
         cmdData2.Transaction = tx
         cmdData2.Parameters.AddWithValue("?", cboSupplier.SelectedValue)

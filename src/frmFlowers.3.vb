@@ -310,14 +310,12 @@ Partial Public Class frmFlowers
         Dim sSQL As String
         Dim MyConn As Object
         Dim MyCmd As OleDbCommand = New OleDbCommand()
-        Dim MyData As OleDbCommand
 
         MyConn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         ' There is no WHERE clause, so every Flowers row gets these notes. DisplayData shows only
         ' the first row, so the form treats the table as one row.
         sSQL = "UPDATE Flowers SET FlowerNotes = ?"
 
-        MyData = New OleDbCommand(sSQL, MyConn)
         MyConn.Open()
         MyCmd = New OleDbCommand(sSQL, MyConn)
         ' OleDb binds ? markers by position. The parameter name is only a label.
@@ -461,7 +459,6 @@ Partial Public Class frmFlowers
         Dim sSQL As String
         Dim MyConn As Object
         Dim MyCmd As OleDbCommand = New OleDbCommand()
-        Dim MyData As OleDbCommand
         Dim sSQL2 As String
         Dim MyConn2 As String
         Dim MyData2 As OleDbDataAdapter
@@ -488,7 +485,6 @@ Partial Public Class frmFlowers
         ' First delete any existing attachment of same name
         On Error GoTo SaveDocFailed
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        MyData = New OleDbCommand(sSQL, MyConn)
         MyConn.Open()
         MyCmd = New OleDbCommand(sSQL, MyConn)
         MyCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -497,7 +493,6 @@ Partial Public Class frmFlowers
 
         ' Save attachment
         sSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & mlCatID & ",?,?)"
-        MyData = New OleDbCommand(sSQL, MyConn)
         MyConn.Open()
         MyCmd = New OleDbCommand(sSQL, MyConn)
         MyCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -541,7 +536,6 @@ SaveDocFailed:
         Dim sSQL As String
         Dim MyConn As Object
         Dim MyCmd As OleDbCommand = New OleDbCommand()
-        Dim MyData As OleDbCommand
         Dim sSQL2 As String
         Dim MyConn2 As String
         Dim MyData2 As OleDbDataAdapter
@@ -561,7 +555,6 @@ SaveDocFailed:
 
         ' Delete the selected attachment
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        MyData = New OleDbCommand(sSQL, MyConn)
         MyConn.Open()
         MyCmd = New OleDbCommand(sSQL, MyConn)
         MyCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)

@@ -95,7 +95,6 @@ Partial Public Class frmFlowers
         ' Build a SQL Delete statement (as may be an update of existing info or adding to blank entry
         sSQL = "DELETE * FROM Flowers"
 
-        oleDbSQLCommand = New System.Data.OleDb.OleDbCommand(sSQL, oleDbConnection)
         oleDbConnection.Open()
         Dim oleDbTrans As OleDbTransaction = oleDbConnection.BeginTransaction()
         Try
@@ -111,8 +110,6 @@ Partial Public Class frmFlowers
         ' OLE DB matches "?" placeholders by position, not by name. The parameters below must be
         ' added in exactly this column order.
         sSQL = sSQL & "VALUES (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
-
-        oleDbSQLCommand = New System.Data.OleDb.OleDbCommand(sSQL, oleDbConnection)
 
         oleDbSQLCommand = New OleDb.OleDbCommand(sSQL, oleDbConnection)
         oleDbSQLCommand.Transaction = oleDbTrans
@@ -322,7 +319,6 @@ Partial Public Class frmFlowers
         ' Build a SQL Delete statement (as may be an update of existing info or adding to blank entry
         sSQL = "DELETE * FROM Flowers"
 
-        oleDbSQLCommand = New System.Data.OleDb.OleDbCommand(sSQL, oleDbConnection)
         oleDbConnection.Open()
         Try
 

@@ -366,7 +366,6 @@ Public Class frmGiftList
         sSQLstring = "UPDATE GiftList SET GiftListNotes = ?"
         ' The UPDATE has no WHERE clause, so the notes go into every GiftList row, which btnSave
         ' keeps to one. With no row saved yet, a new one is added.
-        CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
         ConPub.Open()
         CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
         CmdIns.Parameters.AddWithValue("@GiftListNotes", txtNotes.Text)
@@ -564,7 +563,6 @@ Public Class frmGiftList
         ' jumps to the message at the end of this routine.
         sSQLstring = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & _
           " AND FilePath = ?"
-        CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
         ' Open the connection
         ConPub.Open()
         ' Create and execute the delete command
@@ -578,7 +576,6 @@ Public Class frmGiftList
         ' Save the data
         sSQLstring = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & _
           mlCatID & ", ?, ?)"
-        CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
         ConPub.Open()
         CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
         CmdIns.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -652,7 +649,6 @@ SaveDocFailed:
         ' Delete the requested file
         sSQLstring = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & _
           " AND FilePath = ?"
-        CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
         ' Open the connection
         ConPub.Open()
         ' Create and execute the delete command
@@ -912,7 +908,6 @@ SaveDocFailed:
         sSQLstring = "DELETE * FROM GiftList"
         ' Every GiftList row is removed before the insert, so the table holds at most the one row
         ' written here. DisplayData reads only that row, and the notes update writes to it.
-        CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
         ConPub.Open()
         Dim tx As OleDb.OleDbTransaction = ConPub.BeginTransaction()
         Try
@@ -924,7 +919,6 @@ SaveDocFailed:
         ' The ? markers are matched by position, not by name. The parameters below must be added
         ' in the same order as the column list; the @ names are only labels.
         sSQLstring = sSQLstring & "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
-        CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
         CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub, tx)
         CmdIns.Parameters.AddWithValue("@SupID", cboSupplier.SelectedValue)
         ' ListComp and VouComp are always written empty from this screen.
@@ -1238,7 +1232,6 @@ SaveDocFailed:
                                       gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
         ' Delete existing gift list
         sSQLstring = "DELETE * FROM GiftList"
-        CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
         ConPub.Open()
         CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
         CmdIns.ExecuteNonQuery()
@@ -1286,7 +1279,6 @@ SaveDocFailed:
             ' string rather than null.
             Gif = grdSeatingPlan.Rows(CInt(iRow)).Cells(3).FormattedValue
             sSQLstring = "Update Guests SET Gift = ? WHERE GuestID = " & gusID & ";"
-            CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
             ConPub.Open()
             CmdIns = New OleDb.OleDbCommand(sSQLstring, ConPub)
             CmdIns.Parameters.AddWithValue("@Gift", Gif)

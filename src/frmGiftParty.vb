@@ -294,14 +294,12 @@ Public Class frmGiftParty
         Dim cmd As New OleDb.OleDbCommand
         Dim cn As Object
         Dim sql As String
-        Dim oCmd As OleDbCommand
 
         cn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=<database-password>;")
 
         ' There is no WHERE clause, so this writes the notes into every GiftParty row. If the item
         ' has never been saved, the notes go into a new row.
         sql = "UPDATE GiftParty SET GiftPartyNotes = ?"
-        oCmd = New OleDbCommand(sql, cn)
         cn.Open()
 
         cmd = New OleDb.OleDbCommand(sql, cn)
@@ -405,7 +403,6 @@ Public Class frmGiftParty
         Dim oDS As DataTable
         Dim sSQL, sConnect As String
         Dim oAdapt As OleDbDataAdapter
-        Dim oCmd As OleDbCommand
         Dim cn As Object
 
         If txtFilePath.Text = "" Then
@@ -430,7 +427,6 @@ Public Class frmGiftParty
 
         ' Delete file from database if it already exists
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        oCmd = New OleDbCommand(sSQL, cn)
         cn.Open()
         cmd = New OleDb.OleDbCommand(sSQL, cn)
         cmd.Parameters.AddWithValue("?", txtFilePath.Text)
@@ -440,7 +436,6 @@ Public Class frmGiftParty
         ' Add file to database
         sSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" _
                & mlCatID & ", ?, ?)"
-        oCmd = New OleDbCommand(sSQL, cn)
         cn.Open()
         cmd = New OleDb.OleDbCommand(sSQL, cn)
         cmd.Parameters.AddWithValue("?", txtFilePath.Text)
@@ -486,7 +481,6 @@ SaveDocFailed:
         Dim sSQL As String
         Dim sConnect As String
         Dim oAdapt As OleDbDataAdapter
-        Dim oCmd As OleDbCommand
         Dim cn As Object
         Dim result As DialogResult
 
@@ -504,7 +498,6 @@ SaveDocFailed:
 
         ' Delete file from database
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        oCmd = New OleDbCommand(sSQL, cn)
         cn.Open()
         cmd = New OleDb.OleDbCommand(sSQL, cn)
         cmd.Parameters.AddWithValue("?", txtFilePath.Text)
@@ -626,7 +619,6 @@ SaveDocFailed:
         Dim cmd As New OleDb.OleDbCommand
         Dim cn As Object
         Dim sql As String
-        Dim oCmd As OleDbCommand
         Dim sPurDat, sDelDat As String
 
         cn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=<database-password>;")
@@ -646,7 +638,6 @@ SaveDocFailed:
         ' The single GiftParty row is replaced rather than updated, so the insert below always
         ' works whether or not a row existed before.
         sql = "DELETE * FROM GiftParty"
-        oCmd = New OleDbCommand(sql, cn)
         cn.Open()
         Dim tx As OleDb.OleDbTransaction = cn.BeginTransaction()
         Try
@@ -660,7 +651,6 @@ SaveDocFailed:
         ' same order as the column list.
         sql = sql & "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
 
-        oCmd = New OleDbCommand(sql, cn)
         cmd = New OleDb.OleDbCommand(sql, cn, tx)
         cmd.Parameters.AddWithValue("?", cboSupplier.SelectedValue)
         cmd.Parameters.AddWithValue("?", txtBMGiftNam.Text)
@@ -828,13 +818,11 @@ SaveDocFailed:
         Dim cmd As New OleDb.OleDbCommand
         Dim cn As Object
         Dim sql As String
-        Dim oCmd As OleDbCommand
 
         cn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=<database-password>;")
 
         ' This removes the whole item, since the table holds only this screen's single row.
         sql = "DELETE * FROM GiftParty"
-        oCmd = New OleDbCommand(sql, cn)
         cn.Open()
         cmd = New OleDb.OleDbCommand(sql, cn)
         cmd.ExecuteNonQuery()

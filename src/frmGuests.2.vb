@@ -304,7 +304,6 @@ Partial Public Class frmGuests
                 End If
             End If
             sSQL = "Update Guests SET TblNo = ? WHERE GuestID = ?;"
-            cmdTemp = New OleDbCommand(sSQL, rsParty)
             rsParty.Open()
             Dim cmdCust As New OleDbCommand(sSQL, rsParty)
             ' OLE DB parameters are matched by position, not name, so these two Adds must stay in

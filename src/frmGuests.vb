@@ -319,12 +319,10 @@ Partial Public Class frmGuests
         Dim sSQL As String
         Dim myCMD As New OleDbCommand
         Dim myCONN As Object = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
-        Dim myCMD1 As OleDbCommand
 
         ' TabSetup is kept to a single row: the old row is deleted, then the new one is inserted,
         ' in one transaction, so a failed insert leaves the old row.
         sSQL = "DELETE * FROM TabSetup"
-        myCMD1 = New OleDbCommand(sSQL, myCONN)
         myCONN.Open()
         Dim myTrans As OleDbTransaction = myCONN.BeginTransaction()
         Try
@@ -334,7 +332,6 @@ Partial Public Class frmGuests
         ' OLE DB uses positional ? markers and ignores the parameter names. The AddWithValue calls
         ' must stay in the same order as TabNum, MaxGuest.
         sSQL = "INSERT INTO TabSetup (TabNum, MaxGuest) VALUES (?, ?)"
-        myCMD1 = New OleDbCommand(sSQL, myCONN)
         myCMD = New OleDbCommand(sSQL, myCONN, myTrans)
         myCMD.Parameters.AddWithValue("@TabNum", txtNosTab.Text)
         myCMD.Parameters.AddWithValue("@MaxGuest", txtMaxTab.Text)
@@ -413,12 +410,10 @@ Partial Public Class frmGuests
         Dim sSQL As String
         Dim myCMD As New OleDbCommand
         Dim myCONN As Object = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
-        Dim myCMD1 As OleDbCommand
 
         ' SeatNotes also holds a single row, replaced by delete-then-insert in one transaction:
         ' a failed insert keeps the old notes.
         sSQL = "DELETE * FROM SeatNotes"
-        myCMD1 = New OleDbCommand(sSQL, myCONN)
         myCONN.Open()
         Dim myTrans As OleDbTransaction = myCONN.BeginTransaction()
         Try
@@ -428,7 +423,6 @@ Partial Public Class frmGuests
         ' This uses one positional parameter, so only the order of the Add call matters, not its
         ' name.
         sSQL = "INSERT INTO SeatNotes (Notes) VALUES (?)"
-        myCMD1 = New OleDbCommand(sSQL, myCONN)
         myCMD = New OleDbCommand(sSQL, myCONN, myTrans)
         myCMD.Parameters.AddWithValue("@Notes", txtSeatPlanNotes.Text)
         myCMD.ExecuteNonQuery()

@@ -378,7 +378,6 @@ Public Class frmHair
         ' Sub to save the notes 
         Dim strConnString As String
         Dim strSQL As String
-        Dim cmdSave As OleDbCommand
         Dim conTalleTro As Object
         Dim cmdUpdate As New OleDbCommand
 
@@ -390,7 +389,6 @@ Public Class frmHair
                  "SET HairNotes = ?"
 
         ' Open the connection to the database
-        cmdSave = New OleDbCommand(strSQL, conTalleTro)
         conTalleTro.Open()
 
         ' Create the update command
@@ -539,7 +537,6 @@ Public Class frmHair
         ' FilePath is compared as exact text, so the same file reached through a different path
         ' counts as a new attachment.
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        cmdDelelte = New OleDbCommand(strSQL, conTalleTro)
         conTalleTro.Open()
         cmdUpdate = New OleDbCommand(strSQL, conTalleTro)
         cmdUpdate.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -616,14 +613,12 @@ SaveDocFailed:
         ' Delete the selected file from the database
         Dim strConnString As String
         Dim strSQL As String
-        Dim cmdDelelte As OleDbCommand
         Dim conTalleTro As Object
         Dim cmdUpdate As New OleDbCommand
 
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         conTalleTro = New OleDbConnection(strConnString)
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        cmdDelelte = New OleDbCommand(strSQL, conTalleTro)
         conTalleTro.Open()
         cmdUpdate = New OleDbCommand(strSQL, conTalleTro)
         cmdUpdate.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -779,9 +774,7 @@ SaveDocFailed:
             Exit Sub
         End If
         ' Save data from the form into the database
-        Dim strConnString As String
         Dim strSQL As String
-        Dim cmdSave As OleDbCommand
         Dim conTalleTro As Object
         Dim cmdUpdate As New OleDbCommand
         conTalleTro = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
@@ -860,7 +853,6 @@ SaveDocFailed:
 
         ' Delete the existing Hairdresser record from the Hair Table
         strSQL = ("DELETE * FROM Hair")
-        cmdSave = New OleDbCommand(strSQL, conTalleTro)
         conTalleTro.Open()
         Dim tx As OleDbTransaction = conTalleTro.BeginTransaction()
         Try
@@ -875,7 +867,6 @@ SaveDocFailed:
         strSQL = strSQL & ("VALUES (") & "?, ?, ?, ?, ?, ?, ?, " & _
                              "?, ?, ?, ?, ?, ?, ?, " & _
                              "?, ?, ?, ?)"
-        cmdSave = New OleDbCommand(strSQL, conTalleTro)
         cmdUpdate = New OleDbCommand(strSQL, conTalleTro, tx)
         ' OLE DB parameters are matched by position, not by name. These eighteen values must stay
         ' in the same order as the column list above.
@@ -1107,14 +1098,11 @@ SaveDocFailed:
             Exit Sub
         End If
         ' Deleting the existing Hairdressers record from the Hair Table
-        Dim strConnString As String
         Dim strSQL As String
-        Dim cmdSave As OleDbCommand
         Dim conTalleTro As Object
         Dim cmdUpdate As New OleDbCommand
         conTalleTro = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
         strSQL = ("DELETE * FROM Hair")
-        cmdSave = New OleDbCommand(strSQL, conTalleTro)
         conTalleTro.Open()
         cmdUpdate = New OleDbCommand(strSQL, conTalleTro)
         cmdUpdate.ExecuteNonQuery()

@@ -315,7 +315,6 @@ Partial Public Class frmHoneymoon
         'save the text that the user has entered into the notes box
         Dim DBCon As New OleDbCommand
         Dim DbConTon As OleDbConnection
-        Dim DBComAlter As OleDbCommand
         Dim DBSQLAlter As String
 
         DbConTon = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
@@ -323,7 +322,6 @@ Partial Public Class frmHoneymoon
         ' DisplayData, which reads only the first row, so the screen treats the table as holding
         ' one honeymoon.
         DBSQLAlter = "UPDATE Honeymoon SET HoneyNotes = ?"
-        DBComAlter = New OleDbCommand(DBSQLAlter, DbConTon)
 
         DbConTon.Open()
         DBCon = New OleDbCommand(DBSQLAlter, DbConTon)
@@ -440,7 +438,6 @@ Partial Public Class frmHoneymoon
         Dim catid As Long
         Dim DBCon As New OleDbCommand
         Dim DbConTon As OleDbConnection
-        Dim DBComAlter As OleDbCommand
         Dim DBSQLAlter As String
 
         DbConTon = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
@@ -448,7 +445,6 @@ Partial Public Class frmHoneymoon
         ' Any row with the same path is deleted before the insert, so attaching the same file
         ' again replaces its description instead of adding a second entry.
         DBSQLAlter = "DELETE * FROM ToDoFiles WHERE CatID = " & 6 & " AND FilePath = ?"
-        DBComAlter = New OleDbCommand(DBSQLAlter, DbConTon)
 
         DbConTon.Open()
         DBCon = New OleDbCommand(DBSQLAlter, DbConTon)
@@ -459,7 +455,6 @@ Partial Public Class frmHoneymoon
         DbConTon.Close()
         DBSQLAlter = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & 6 _
                      & ",?,?)"
-        DBComAlter = New OleDbCommand(DBSQLAlter, DbConTon)
         DbConTon.Open()
         DBCon = New OleDbCommand(DBSQLAlter, DbConTon)
         DBCon.Parameters.AddWithValue("?", txtFilePath.Text)
@@ -511,13 +506,11 @@ SaveDocFailed:
 
         Dim DBCon As New OleDbCommand
         Dim DbConTon As OleDbConnection
-        Dim DBComAlter As OleDbCommand
         Dim DBSQLAlter As String
         DbConTon = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
         ' Only the list entry is removed; the file itself on disk is left untouched.
         DBSQLAlter = "DELETE * FROM ToDoFiles WHERE CatID = " & 6 & " AND FilePath = ?"
-        DBComAlter = New OleDbCommand(DBSQLAlter, DbConTon)
 
         DbConTon.Open()
         DBCon = New OleDbCommand(DBSQLAlter, DbConTon)

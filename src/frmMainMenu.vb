@@ -224,7 +224,6 @@ Public Class frmMainMenu
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim cmd As OleDbCommand
         Dim cDb As OleDbConnection
         Dim sSql As String
         Dim cmd2 As OleDbCommand
@@ -279,10 +278,8 @@ Public Class frmMainMenu
 
 
         ' Clear the Details Table
-        cmd2 = New OleDbCommand()
         cDb = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + gsDBFile + ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
         sSql = "DELETE * FROM Details"
-        cmd = New OleDbCommand(sSql, cDb)
         cDb.Open()
         cmd2 = New OleDbCommand(sSql, cDb)
         cmd2.ExecuteNonQuery()
@@ -305,8 +302,6 @@ Public Class frmMainMenu
             'Update Count Down Calendar
             UpdateCountDownCalendar(datWedding.Value.ToShortDateString(), "AUTO", "Details.WedDat", "", 0)
         End If
-
-        cmd = New OleDbCommand(sSql, cDb)
 
         cDb.Open()
         cmd2 = New OleDbCommand(sSql, cDb)

@@ -318,11 +318,9 @@ Public Class frmMakeup
     Private Sub btnSaveNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveNotes.Click
         Dim strSQL As String
         Dim cnnConnect As Object
-        Dim cmdCommand As OleDbCommand
         Dim cmdCommand2 As New OleDbCommand
         cnnConnect = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & gsDBFile & ";" & "Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
         strSQL = "UPDATE Makeup SET HairNotes = ?"
-        cmdCommand = New OleDbCommand(strSQL, cnnConnect)
         cnnConnect.Open()
         cmdCommand2 = New OleDbCommand(strSQL, cnnConnect)
         ' OleDb matches ? placeholders by position, so the parameter name is only a label.
@@ -438,7 +436,6 @@ Public Class frmMakeup
 
         Dim strSQL As String
         Dim cnnConnect As Object
-        Dim cmdCommand As OleDbCommand
         Dim cmdCommand2 As New OleDbCommand
         Dim strCN As String
         Dim strXSQL As String
@@ -454,7 +451,6 @@ Public Class frmMakeup
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
         ' Deleting first means attaching the same path again replaces its description rather than
         ' adding a second row. Matching is on the exact path text.
-        cmdCommand = New OleDbCommand(strSQL, cnnConnect)
         cnnConnect.Open()
         cmdCommand2 = New OleDbCommand(strSQL, cnnConnect)
         cmdCommand2.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -463,7 +459,6 @@ Public Class frmMakeup
 
         'and now insert the new row
         strSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & mlCatID & ", ?, ?)"
-        cmdCommand = New OleDbCommand(strSQL, cnnConnect)
         cnnConnect.Open()
         cmdCommand2 = New OleDbCommand(strSQL, cnnConnect)
         cmdCommand2.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -515,7 +510,6 @@ SaveDocFailed:
 
         Dim strSQL As String
         Dim cnnConnect As Object
-        Dim cmdCommand As OleDbCommand
         Dim cmdCommand2 As New OleDbCommand
         Dim strCN As String
         Dim strXSQL As String
@@ -527,7 +521,6 @@ SaveDocFailed:
         ' The row to delete is found by the text in txtFilePath, so a path that was typed must
         ' match the stored one exactly.
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        cmdCommand = New OleDbCommand(strSQL, cnnConnect)
         cnnConnect.Open()
         cmdCommand2 = New OleDbCommand(strSQL, cnnConnect)
         cmdCommand2.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -643,7 +636,6 @@ SaveDocFailed:
         End If
         Dim strSQL As String
         Dim cnnConnect As Object
-        Dim cmdCommand As OleDbCommand
         Dim cmdCommand2 As New OleDbCommand
 
         cnnConnect = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & gsDBFile & ";" & "Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
@@ -709,7 +701,6 @@ SaveDocFailed:
 
         'first, delete all rows in the table
         strSQL = "DELETE * FROM Makeup"
-        cmdCommand = New OleDbCommand(strSQL, cnnConnect)
         cnnConnect.Open()
         Dim trnTransaction As OleDbTransaction = cnnConnect.BeginTransaction()
         Try
@@ -721,7 +712,6 @@ SaveDocFailed:
         strSQL = strSQL & "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
 
 
-        cmdCommand = New OleDbCommand(strSQL, cnnConnect)
         cmdCommand2 = New OleDbCommand(strSQL, cnnConnect, trnTransaction)
         ' The SupID stored is the combo box ValueMember, not the displayed supplier name.
         cmdCommand2.Parameters.AddWithValue("@SupID", cboSupplier.SelectedValue)
@@ -942,14 +932,12 @@ SaveDocFailed:
 
         Dim strSQL As String
         Dim cnnConnect As Object
-        Dim cmdCommand As OleDbCommand
         Dim cmdCommand2 As New OleDbCommand
 
         cnnConnect = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & gsDBFile & ";" & "Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
         'delete all rows in the table
         strSQL = "DELETE * FROM Makeup"
-        cmdCommand = New OleDbCommand(strSQL, cnnConnect)
         cnnConnect.Open()
         cmdCommand2 = New OleDbCommand(strSQL, cnnConnect)
         cmdCommand2.ExecuteNonQuery()

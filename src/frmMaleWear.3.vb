@@ -67,14 +67,12 @@ Partial Public Class frmMaleWear
         Dim cmd As New OleDbCommand
         Dim sSQL As String
         Dim oOLEDBCon
-        Dim oOLEDBCmd As OleDbCommand
         Dim sConStr As String
         sConStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         oOLEDBCon = New OleDbConnection(sConStr)
         ' With no WHERE clause this updates every row in MaleWear, which btnSave keeps to one. If
         ' btnSave has never run, the notes go into a new row.
         sSQL = "UPDATE MaleWear SET MaleWearNotes = ?"
-        oOLEDBCmd = New OleDbCommand(sSQL, oOLEDBCon)
         oOLEDBCon.Open()
         cmd = New OleDbCommand(sSQL, oOLEDBCon)
         cmd.Parameters.AddWithValue("?", txtNotes.Text)
@@ -164,7 +162,6 @@ Partial Public Class frmMaleWear
         Dim cmd As New OleDbCommand
         Dim sSQL As String
         Dim oOLEDBCon
-        Dim oOLEDBCmd As OleDbCommand
         Dim sConStr As String
 
         ' The checks run in this order: empty path, missing file, then empty description. Each
@@ -190,7 +187,6 @@ Partial Public Class frmMaleWear
         ' Deleting before inserting keeps at most one row per CatID and FilePath, so attaching the
         ' same path again replaces its description.
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        oOLEDBCmd = New OleDbCommand(sSQL, oOLEDBCon)
         oOLEDBCon.Open()
         cmd = New OleDbCommand(sSQL, oOLEDBCon)
         cmd.Parameters.AddWithValue("?", txtFilePath.Text)
@@ -198,7 +194,6 @@ Partial Public Class frmMaleWear
         oOLEDBCon.Close()
 
         sSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & mlCatID & ",?,?)"
-        oOLEDBCmd = New OleDbCommand(sSQL, oOLEDBCon)
         oOLEDBCon.Open()
         cmd = New OleDbCommand(sSQL, oOLEDBCon)
         cmd.Parameters.AddWithValue("?", txtFilePath.Text)
@@ -253,13 +248,11 @@ SaveDocFailed:
         Dim cmd As New OleDbCommand
         Dim sSQL As String
         Dim oOLEDBCon
-        Dim oOLEDBCmd As OleDbCommand
         Dim sConStr As String
         sConStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         oOLEDBCon = New OleDbConnection(sConStr)
         ' Only the database record is removed. The file on disk is not touched.
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        oOLEDBCmd = New OleDbCommand(sSQL, oOLEDBCon)
         oOLEDBCon.Open()
         cmd = New OleDbCommand(sSQL, oOLEDBCon)
         cmd.Parameters.AddWithValue("?", txtFilePath.Text)
@@ -382,7 +375,6 @@ SaveDocFailed:
         Dim cmd As New OleDbCommand
         Dim sSQL As String
         Dim oOLEDBCon
-        Dim oOLEDBCmd As OleDbCommand
         Dim sConStr As String
 
         Dim sPurDat As String
@@ -441,7 +433,6 @@ SaveDocFailed:
 
         'First delete everything from table
         sSQL = "DELETE * FROM MaleWear"
-        oOLEDBCmd = New OleDbCommand(sSQL, oOLEDBCon)
         oOLEDBCon.Open()
         Dim oOLEDBTrans As OleDbTransaction = oOLEDBCon.BeginTransaction()
         Try
@@ -452,7 +443,6 @@ SaveDocFailed:
         sSQL = "INSERT INTO MaleWear (SupID,GroomHB, GroomDes, BMHB, BMNum, BMDes, FotBHB, FotBNum, FotBDes, FotGHB, FotGNum, FotGDes, UsherHB, UsherNum, UsherDes, OtherHB, OtherNum, OtherDes, PurDat, HireBkCon, DelDat, RetDat, DelCol, DelWho, RetWho, DelInfo, MaleWearNotes, FitDat) "
         sSQL = sSQL & "VALUES (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
 
-        oOLEDBCmd = New OleDbCommand(sSQL, oOLEDBCon)
         cmd = New OleDbCommand(sSQL, oOLEDBCon, oOLEDBTrans)
         ' OLE DB binds "?" placeholders by position, not name, so this array must follow the
         ' column list above exactly: 28 columns, 28 placeholders and 28 values. Adding a field

@@ -97,7 +97,6 @@ Partial Public Class frmMaleWear
 
         Dim Query As String = "DELETE * FROM MaleWear"
 
-        Dim cmd As New System.Data.OleDb.OleDbCommand(Query, cnDB)
         cnDB.Open()
         Try
             myData = New System.Data.OleDb.OleDbCommand(Query, cnDB)

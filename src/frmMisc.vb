@@ -140,7 +140,6 @@ Public Class frmMisc
 
         'delete record
         sql = "DELETE * FROM Misc"
-        cmd = New OleDbCommand(sql, conn)
 
         'Open connection and add to table
         conn.Open()
@@ -153,7 +152,6 @@ Public Class frmMisc
         sql = "INSERT INTO Misc(MiscNotes) "
         sql = sql & "VALUES (?)"
         '
-        cmd = New OleDbCommand(sql, conn)
 
         ' Add to table
         cmd = New OleDbCommand(sql, conn, trans)

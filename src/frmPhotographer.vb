@@ -334,7 +334,6 @@ Public Class frmPhotographer
         Dim strSQL As String
         Dim oDC As New OleDbCommand
         Dim oCN As OleDbConnection
-        Dim oCM As OleDbCommand
 
         ' open connection
         strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + gsDBFile + ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
@@ -345,7 +344,6 @@ Public Class frmPhotographer
         strSQL = "UPDATE Photo SET PhotoNotes = ?"
 
         ' build SQL command
-        oCM = New OleDbCommand(strSQL, oCN)
         oCN.Open()
 
         ' execute command 
@@ -458,7 +456,6 @@ Public Class frmPhotographer
         Dim strSQL As String
         Dim oDC As New OleDbCommand
         Dim oCN As OleDbConnection
-        Dim oCM As OleDbCommand
         Dim strSQLSelect As String, strConnect As String
         Dim oDA As OleDbDataAdapter
         Dim tblNot As DataTable
@@ -493,7 +490,6 @@ Public Class frmPhotographer
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " + CStr(mlCatID) + " AND FilePath = ?"
 
         ' build SQL command
-        oCM = New OleDbCommand(strSQL, oCN)
         oCN.Open()
 
         ' execute command 
@@ -508,7 +504,6 @@ Public Class frmPhotographer
 
         ' put data in table
         ' build SQL command
-        oCM = New OleDbCommand(strSQL, oCN)
         oCN.Open()
 
         ' execute command 
@@ -555,7 +550,6 @@ Public Class frmPhotographer
         Dim strSQL As String
         Dim oDC As New OleDbCommand
         Dim oCN As OleDbConnection
-        Dim oCM As OleDbCommand
         Dim strSQLSelect As String, strConnect As String
         Dim oDA As OleDbDataAdapter
         Dim tblNot As DataTable
@@ -580,7 +574,6 @@ Public Class frmPhotographer
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " + CStr(mlCatID) + " AND FilePath = ?"
 
         ' build SQL command
-        oCM = New OleDbCommand(strSQL, oCN)
         oCN.Open()
 
         ' execute command 
@@ -725,7 +718,6 @@ Public Class frmPhotographer
         Dim strSQL As String
         Dim oDC As New OleDbCommand
         Dim oCN As OleDbConnection
-        Dim oCM As OleDbCommand
         Dim strConDat As String, strBkCon As String, strProfDat As String
         Dim strOrdDat As String, strDelDat As String, strProvBkDat As String
 
@@ -782,7 +774,6 @@ Public Class frmPhotographer
         strSQL = "DELETE * FROM Photo"
 
         ' build SQL command
-        oCM = New OleDbCommand(strSQL, oCN)
         oCN.Open()
         Dim oTR As OleDbTransaction = oCN.BeginTransaction()
         Try
@@ -796,7 +787,6 @@ Public Class frmPhotographer
         ' Jet OLE DB matches the ? markers by position, not by name, so the AddWithValue calls
         ' below must stay in the same order as this column list; the @ names are only labels.
         strSQL = strSQL + "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
-        oCM = New OleDbCommand(strSQL, oCN)
 
         ' execute command 
         oDC = New OleDbCommand(strSQL, oCN, oTR)
@@ -978,7 +968,6 @@ Public Class frmPhotographer
         Dim strSQL As String
         Dim oDC As New OleDbCommand
         Dim oCN As OleDbConnection
-        Dim oCM As OleDbCommand
 
         If MessageBox.Show("Are you sure you wish to delete this entry?" + vbCrLf + "This cannot be undone.", "PrireVel Wedding Planner", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
             Exit Sub
@@ -994,7 +983,6 @@ Public Class frmPhotographer
         strSQL = "DELETE * FROM Photo"
 
         ' build SQL command
-        oCM = New OleDbCommand(strSQL, oCN)
         oCN.Open()
 
         ' execute command 

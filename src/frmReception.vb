@@ -281,7 +281,6 @@ Public Class frmReception
 
         lConnection = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         lSQL = "UPDATE Reception SET RecNotes = ?"
-        Dim xCmd As New OleDb.OleDbCommand(lSQL, lConnection)
         lConnection.Open()
         lCmd = New OleDb.OleDbCommand(lSQL, lConnection)
         lCmd.Parameters.AddWithValue("@RecNotes", txtNotes.Text)
@@ -417,7 +416,6 @@ Public Class frmReception
         ' Removing any entry with the same path first means saving a path again replaces its
         ' description instead of adding a second row.
         lSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & 4 & " AND FilePath = ?"
-        Dim xCmd As New OleDb.OleDbCommand(lSQL, lConnection)
         lConnection.Open()
         lCmd = New OleDb.OleDbCommand(lSQL, lConnection)
         lCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -426,7 +424,6 @@ Public Class frmReception
 
         'Insert the new file...
         lSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & 4 & ",?,?)"
-        Dim yCmd As New OleDb.OleDbCommand(lSQL, lConnection)
         lConnection.Open()
         lCmd = New OleDb.OleDbCommand(lSQL, lConnection)
         lCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -494,7 +491,6 @@ SaveDocFailed:
 
         lConnection = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         lSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & 4 & " AND FilePath = ?"
-        Dim zCmd As New OleDb.OleDbCommand(lSQL, lConnection)
         lConnection.Open()
         lCmd = New OleDb.OleDbCommand(lSQL, lConnection)
         lCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -660,7 +656,6 @@ SaveDocFailed:
 
         'Need to delete the existing data first in this case otherwise corrupt data results!!
         lSQL = "DELETE * FROM Reception"
-        Dim yCmd As New OleDb.OleDbCommand(lSQL, lConnection)
         lConnection.Open()
         Dim lTrans As OleDb.OleDbTransaction = lConnection.BeginTransaction()
         Try
@@ -670,7 +665,6 @@ SaveDocFailed:
         'Performs a save...
         lSQL = "INSERT INTO Reception (SupID, RecLoc, RecTim, Ent, Decor, RecNotes, ConDat, ProvBkDat, BkCon) VALUES (?,?,?,?,?,?,?,?,?)"
 
-        Dim xCmd As New OleDb.OleDbCommand(lSQL, lConnection)
         lCmd = New OleDb.OleDbCommand(lSQL, lConnection, lTrans)
         lCmd.Parameters.AddWithValue("@SupID", Me.cboSupplier.SelectedValue)
         lCmd.Parameters.AddWithValue("@RecLoc", Me.txtLocation.Text)
@@ -805,7 +799,6 @@ SaveDocFailed:
 
         ' Deletes the whole table, which holds only the one reception entry.
         lSQL = "DELETE * FROM Reception"
-        Dim xCmd As New OleDb.OleDbCommand(lSQL, lConnection)
         lConnection.Open()
         lCmd = New OleDb.OleDbCommand(lSQL, lConnection)
         lCmd.ExecuteNonQuery()

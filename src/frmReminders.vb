@@ -293,7 +293,6 @@ Public Class frmReminders
             ' Jet through OLE DB binds the ? placeholders by position and ignores parameter names,
             ' so the AddWithValue calls must stay in the order Dat, Txt, Start.
             sSQL = "INSERT INTO Remind (Dat, Txt, Start) VALUES (?, ?, ?)"
-            Dim cmd As New OleDb.OleDbCommand(sSQL, con)
             con.Open()
             da = New OleDbCommand(sSQL, con)
             ' The date is sent as text formatted by the current culture, and it includes a time
@@ -322,7 +321,6 @@ Public Class frmReminders
             ' edit panel shows, so the selection still matches the reminder that was loaded.
             sSQL = "Update Remind SET Dat = ?, Txt = ?, Start = ? WHERE ID = " _
             & Convert.ToInt16(DataGridView1.CurrentRow.Cells(0).Value) & ";"
-            Dim cmd As New OleDb.OleDbCommand(sSQL, con)
             con.Open()
             da = New OleDbCommand(sSQL, con)
             da.Parameters.AddWithValue("@Dat", CStr(datReminder.Value))
@@ -383,7 +381,6 @@ Public Class frmReminders
         & "Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
         sSQL = "DELETE * FROM Remind WHERE ID = " & ReminderID
-        Dim cmd As New OleDb.OleDbCommand(sSQL, con)
         con.Open()
         da = New OleDbCommand(sSQL, con)
         da.ExecuteNonQuery()

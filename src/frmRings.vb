@@ -272,7 +272,6 @@ Public Class frmRings
         Dim cmd As New System.Data.OleDb.OleDbCommand
         Dim dbConn
         Dim strMsg As String
-        Dim objcmd As OleDb.OleDbCommand
 
         dbConn = New System.Data.OleDb.OleDbConnection _
             ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
@@ -281,7 +280,6 @@ Public Class frmRings
         ' There is no WHERE clause, so this writes the notes of every Rings row, which under the
         ' single-row rule is the one record. When Rings is empty, the notes go into a new row.
         strMsg = "UPDATE Rings SET RingNotes = ?"
-        objcmd = New OleDb.OleDbCommand(strMsg, dbConn)
         dbConn.Open()
         cmd = New OleDb.OleDbCommand(strMsg, dbConn)
         cmd.Parameters.AddWithValue("@RingNotes", txtNotes.Text)
@@ -390,7 +388,6 @@ Public Class frmRings
         Dim cmd As New System.Data.OleDb.OleDbCommand
         Dim dbConn
         Dim strMsg As String
-        Dim objcmd2 As OleDb.OleDbCommand
 
 
         'check saved ok
@@ -429,7 +426,6 @@ Public Class frmRings
 
         ' The row with the same CatID and path is deleted before the insert, which keeps one row
         ' per file for this page. Attaching a path again replaces its description.
-        objcmd2 = New OleDb.OleDbCommand(strMsg, dbConn)
         dbConn.Open()
         cmd = New OleDb.OleDbCommand(strMsg, dbConn)
         cmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -442,7 +438,6 @@ Public Class frmRings
 
         ' Only the path and description are stored. The file itself stays where it is, and View
         ' opens it from that path.
-        objcmd2 = New OleDb.OleDbCommand(strMsg, dbConn)
         dbConn.Open()
         cmd = New OleDb.OleDbCommand(strMsg, dbConn)
         cmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -493,7 +488,6 @@ SaveDocFailed:
         Dim cmd As New System.Data.OleDb.OleDbCommand
         Dim dbConn
         Dim strMsg As String
-        Dim objcmd2 As OleDb.OleDbCommand
 
 
         'check
@@ -518,7 +512,6 @@ SaveDocFailed:
                 " AND FilePath = ?"
 
             ' Only the database row is removed; the file on disk is left in place.
-            objcmd2 = New OleDb.OleDbCommand(strMsg, dbConn)
             dbConn.Open()
             cmd = New OleDb.OleDbCommand(strMsg, dbConn)
             cmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -659,7 +652,6 @@ SaveDocFailed:
         Dim cmd As New System.Data.OleDb.OleDbCommand
         Dim dbConn
         Dim strMsg, mBkCon, mDelDat As String
-        Dim objcmd As OleDb.OleDbCommand
 
         dbConn = New System.Data.OleDb.OleDbConnection _
             ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
@@ -684,7 +676,6 @@ SaveDocFailed:
         ' Rings holds at most one row. Every save clears the table and inserts the screen's values
         ' as a fresh row, and DisplayData reads back only the first row.
         strMsg = "DELETE * FROM Rings"
-        objcmd = New OleDb.OleDbCommand(strMsg, dbConn)
         dbConn.Open()
         Dim dbTrans As OleDb.OleDbTransaction = dbConn.BeginTransaction()
         Try
@@ -697,7 +688,6 @@ SaveDocFailed:
 
         strMsg = strMsg & "VALUES (?,?,?,?,?,?,?,?,?,?,?)"
 
-        objcmd = New OleDb.OleDbCommand(strMsg, dbConn)
         cmd = New OleDb.OleDbCommand(strMsg, dbConn, dbTrans)
         cmd.Parameters.AddWithValue("@SupID", cboSupplier.SelectedValue)
         cmd.Parameters.AddWithValue("@BRingSiz", txtBRingSize.Text)
@@ -842,7 +832,6 @@ SaveDocFailed:
         Dim cmd As New System.Data.OleDb.OleDbCommand
         Dim dbConn
         Dim strMsg As String
-        Dim objcmd As OleDb.OleDbCommand
 
         'double-check
         If MessageBox.Show("Are you sure you wish to delete this entry?" & vbNewLine & _
@@ -856,7 +845,6 @@ SaveDocFailed:
             gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
         strMsg = "DELETE * FROM Rings"
-        objcmd = New OleDb.OleDbCommand(strMsg, dbConn)
         dbConn.Open()
         cmd = New OleDb.OleDbCommand(strMsg, dbConn)
         cmd.ExecuteNonQuery()

@@ -269,14 +269,12 @@ Public Class frmStag
         Dim objCommand As New OleDbCommand
         Dim objConnection
         Dim strSQL As String
-        Dim objCBCommand As OleDbCommand
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
              gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         ' There is no WHERE clause, so this updates every Stag row. When no row exists yet,
         ' the notes go into a new row.
         strSQL = "UPDATE Stag SET " & _
                 "PartyNotes = ?"
-        objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
         objCommand = New OleDbCommand(strSQL, objConnection)
         objCommand.Parameters.AddWithValue("@PartyNotes", txtNotes.Text)
@@ -383,7 +381,6 @@ Public Class frmStag
         Dim objCommand As New OleDbCommand
         Dim objConnection
         Dim strSQL As String
-        Dim objCBCommand As OleDbCommand
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
              gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         ' From here on, a failing database step jumps to the message at the end of this routine.
@@ -391,7 +388,6 @@ Public Class frmStag
         ' Deleting first means attaching the same path again replaces its description instead of
         ' adding a duplicate row.
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
         objCommand = New OleDbCommand(strSQL, objConnection)
         objCommand.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -400,7 +396,6 @@ Public Class frmStag
         strSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & _
                     mlCatID & ",?,?)"
 
-        objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
         objCommand = New OleDbCommand(strSQL, objConnection)
         objCommand.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -451,11 +446,9 @@ SaveDocFailed:
         Dim objCommand As New OleDbCommand
         Dim objConnection
         Dim strSQL As String
-        Dim objCBCommand As OleDbCommand
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
              gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
         objCommand = New OleDbCommand(strSQL, objConnection)
         objCommand.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -583,7 +576,6 @@ SaveDocFailed:
         Dim objCommand As New OleDbCommand
         Dim objConnection
         Dim strSQL As String
-        Dim objCBCommand As OleDbCommand
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
              gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         Dim strBkDat As String
@@ -608,7 +600,6 @@ SaveDocFailed:
         ' Saving replaces the whole table, which keeps the one-row rule. The delete and insert run
         ' in one transaction, so if the insert fails the old row is kept.
         strSQL = "DELETE * FROM Stag"
-        objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
         Dim objTrans As OleDbTransaction = objConnection.BeginTransaction()
         Try
@@ -622,7 +613,6 @@ SaveDocFailed:
         strSQL = strSQL & "VALUES (" & _
             cboSupplier.SelectedValue & ",?,?,?,?,?,?,?,?)"
 
-        objCBCommand = New OleDbCommand(strSQL, objConnection)
         objCommand = New OleDbCommand(strSQL, objConnection, objTrans)
         objCommand.Parameters.AddWithValue("@Chosen", txtChosen.Text)
         objCommand.Parameters.AddWithValue("@Dest", txtDest.Text)
@@ -751,7 +741,6 @@ SaveDocFailed:
         Dim objCommand As New OleDbCommand
         Dim objConnection
         Dim strSQL As String
-        Dim objCBCommand As OleDbCommand
 
 
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
@@ -760,7 +749,6 @@ SaveDocFailed:
         ' rule.
         strSQL = "DELETE * FROM Stag"
 
-        objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
         objCommand = New OleDbCommand(strSQL, objConnection)
         objCommand.ExecuteNonQuery()

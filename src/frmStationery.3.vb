@@ -187,7 +187,6 @@ Partial Public Class frmStationery
         ' The row with the same CatID and path is deleted before the insert. Attaching the same
         ' file again therefore replaces its description instead of adding a second row.
         strSQLFile = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        myCmdFile2 = New OleDbCommand(strSQLFile, myConnFile)
         myConnFile.Open()
         myCmdFile = New OleDbCommand(strSQLFile, myConnFile)
         myCmdFile.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -438,7 +437,6 @@ Partial Public Class frmStationery
         ' btnSaveNotes can update it with no WHERE clause. The delete and the insert run in
         ' one transaction, so if the insert fails the table keeps its previous row.
         strSQL = "DELETE * FROM Stationery"
-        myCmd2 = New OleDbCommand(strSQL, myConn)
         myConn.Open()
         Try
         Dim myTrans As OleDbTransaction = myConn.BeginTransaction()

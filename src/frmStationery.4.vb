@@ -41,7 +41,6 @@ Partial Public Class frmStationery
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        Dim cmdSQL As OleDbCommand
         Dim cmd As New OleDbCommand
         Dim strSQL As String
         Dim objCon As Object
@@ -58,8 +57,6 @@ Partial Public Class frmStationery
         ' There is no WHERE clause, so this removes every row in Stationery, not just the record
         ' on screen.
         strSQL = "DELETE * FROM Stationery"
-
-        cmdSQL = New OleDbCommand(strSQL, objCon)
 
         'delete all rows
         objCon.Open()

@@ -93,7 +93,6 @@ Partial Public Class frmSuppliers
             Dim myAccessCommandString As String = "INSERT INTO Suppliers (SupNam, SupAdd, SupPcd, SupTel, SupFax, SupMail, SupWeb, SupCon, SupAddCon, CatID) " & _
                             "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
 
-            Dim myAccessCommand1 As New OleDbCommand(myAccessCommandString, myOleDBCon)
             myOleDBCon.Open()
             Try
             myAccessCommand = New OleDbCommand(myAccessCommandString, myOleDBCon)
@@ -128,7 +127,6 @@ Partial Public Class frmSuppliers
             Dim myAccessCommandString As String = "Update Suppliers SET SupNam = ?, SupAdd = ?, SupPcd = ?" & _
             ", SupTel = ?, SupFax = ?, SupMail = ?, SupWeb = ?" & _
             ", SupCon = ?, SupAddCon = ?, CatID = ? WHERE SupID = " & Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value) & ";"
-            Dim myAccessCommand1 As New OleDbCommand(myAccessCommandString, myOleDBCon)
             myOleDBCon.Open()
             myAccessCommand = New OleDbCommand(myAccessCommandString, myOleDBCon)
             myAccessCommand.Parameters.AddWithValue("SupNam", txtSupNam.Text)
@@ -208,7 +206,6 @@ Partial Public Class frmSuppliers
         Dim myAccessCommand As New OleDbCommand
         Dim myOleDBCon As Object = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
         Dim myAccessCommandString As String = "Update Suppliers SET SupNotes = ? WHERE SupID = " & Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value)
-        Dim myAccessCommand1 As New OleDbCommand(myAccessCommandString, myOleDBCon)
         myOleDBCon.Open()
         Try
         myAccessCommand = New OleDbCommand(myAccessCommandString, myOleDBCon)

@@ -258,7 +258,6 @@ Partial Public Class frmSuppliers
         End If
 
         Dim myConnection As Object
-        Dim myCommand As OleDbCommand
         Dim mySQLCmd As String
         Dim EmptyCmd As OleDbCommand
 
@@ -268,7 +267,6 @@ Partial Public Class frmSuppliers
 
         ' Jet accepts the "DELETE *" form. Only the Suppliers row is removed here.
         mySQLCmd = "DELETE * FROM Suppliers WHERE SupID = " & lSupID
-        myCommand = New OleDbCommand(mySQLCmd, myConnection)
 
         myConnection.Open()
 
@@ -292,14 +290,12 @@ Partial Public Class frmSuppliers
 
         Dim EmptyCmd As OleDbCommand
         Dim mySQLCmd As String
-        Dim myCommand As OleDbCommand
         Dim myConnection As Object
         EmptyCmd = New OleDbCommand
         myConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
         ' OleDb binds "?" placeholders by position and ignores the parameter name. The notes value
         ' must stay the first and only parameter added to this command.
         mySQLCmd = "Update Suppliers SET SupNotes = ? WHERE SupID = " & Convert.ToInt64(Me.DataGridView1.CurrentRow.Cells(11).Value)
-        myCommand = New OleDbCommand(mySQLCmd, myConnection)
         myConnection.Open()
         EmptyCmd = New OleDbCommand(mySQLCmd, myConnection)
         EmptyCmd.Parameters.AddWithValue("@SupNotes", Me.txtNotes.Text)

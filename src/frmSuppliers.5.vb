@@ -7,7 +7,6 @@ Partial Public Class frmSuppliers
 
     Private Sub btnSaveDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveDoc.Click
         Dim strSQL As String
-        Dim cmdSQL As OleDbCommand
         Dim cmdMyCommand As New OleDbCommand
         Dim conAccessConnection As Object
 
@@ -31,7 +30,6 @@ Partial Public Class frmSuppliers
 
         'firstly delete any existing record with the same file path
         strSQL = "DELETE * FROM SupFiles WHERE SupID = " & Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value) & " AND FilePath = ?"
-        cmdSQL = New OleDbCommand(strSQL, conAccessConnection)
         conAccessConnection.Open()
         Try
             cmdMyCommand = New OleDbCommand(strSQL, conAccessConnection)
@@ -44,7 +42,6 @@ Partial Public Class frmSuppliers
         End Try
 
         strSQL = "INSERT INTO SupFiles (SupID, FilePath, DocDes) VALUES (" & Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value) & ",?,?)"
-        cmdSQL = New OleDbCommand(strSQL, conAccessConnection)
         conAccessConnection.Open()
         Try
             cmdMyCommand = New OleDbCommand(strSQL, conAccessConnection)
@@ -91,7 +88,6 @@ Partial Public Class frmSuppliers
 
     Private Sub btnDeleteDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteDoc.Click
         Dim strSQL As String
-        Dim cmdSQL As OleDbCommand
         Dim cmdMyCommand As New OleDbCommand
         Dim conAccessConnection As Object
 
@@ -108,7 +104,6 @@ Partial Public Class frmSuppliers
 
         'delete the record with the selected file path
         strSQL = "DELETE * FROM SupFiles WHERE SupID = " & Convert.ToInt64(DataGridView1.CurrentRow.Cells(11).Value) & " AND FilePath = ?"
-        cmdSQL = New OleDbCommand(strSQL, conAccessConnection)
         conAccessConnection.Open()
         Try
             cmdMyCommand = New OleDbCommand(strSQL, conAccessConnection)

@@ -278,14 +278,12 @@ Public Class frmToDoScreen
         Dim objCommand As New OleDbCommand
         Dim objConnection
         Dim strSQL As String
-        Dim objCBCommand As OleDbCommand
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
              gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         ' There is no WHERE clause, so this updates every row of the table. When no row exists yet,
         ' the notes go into a new row.
         strSQL = "UPDATE " & msTable & " SET " & _
                 msTable & "Notes = ?"
-        objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
         objCommand = New OleDbCommand(strSQL, objConnection)
         objCommand.Parameters.AddWithValue("@Notes", txtNotes.Text)
@@ -392,7 +390,6 @@ Public Class frmToDoScreen
         Dim objCommand As New OleDbCommand
         Dim objConnection
         Dim strSQL As String
-        Dim objCBCommand As OleDbCommand
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
              gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         ' From here on, a failing database step jumps to the message at the end of this routine.
@@ -400,7 +397,6 @@ Public Class frmToDoScreen
         ' Deleting first means attaching the same path again replaces its description instead of
         ' adding a duplicate row.
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
         objCommand = New OleDbCommand(strSQL, objConnection)
         objCommand.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -409,7 +405,6 @@ Public Class frmToDoScreen
         strSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & _
                     mlCatID & ",?,?)"
 
-        objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
         objCommand = New OleDbCommand(strSQL, objConnection)
         objCommand.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -460,11 +455,9 @@ SaveDocFailed:
         Dim objCommand As New OleDbCommand
         Dim objConnection
         Dim strSQL As String
-        Dim objCBCommand As OleDbCommand
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
              gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
         objCommand = New OleDbCommand(strSQL, objConnection)
         objCommand.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -588,7 +581,6 @@ SaveDocFailed:
         Dim objCommand As New OleDbCommand
         Dim objConnection
         Dim strSQL As String
-        Dim objCBCommand As OleDbCommand
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
              gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
         Dim strConDat As String
@@ -613,7 +605,6 @@ SaveDocFailed:
         ' Saving replaces the whole table, which keeps the one-row rule. The delete and insert run
         ' in one transaction, so a failed insert leaves the old row.
         strSQL = "DELETE * FROM " & msTable
-        objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
         Dim objTransaction As OleDbTransaction = objConnection.BeginTransaction()
         Try
@@ -627,7 +618,6 @@ SaveDocFailed:
         strSQL = strSQL & "VALUES (" & _
             cboSupplier.SelectedValue & ",?,?,?,?)"
 
-        objCBCommand = New OleDbCommand(strSQL, objConnection)
         objCommand = New OleDbCommand(strSQL, objConnection, objTransaction)
         objCommand.Parameters.AddWithValue("@Notes", txtNotes.Text)
         objCommand.Parameters.AddWithValue("@ConDat", strConDat)
@@ -752,7 +742,6 @@ SaveDocFailed:
         Dim objCommand As New OleDbCommand
         Dim objConnection
         Dim strSQL As String
-        Dim objCBCommand As OleDbCommand
 
 
         objConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
@@ -761,7 +750,6 @@ SaveDocFailed:
         ' rule.
         strSQL = "DELETE * FROM " & msTable
 
-        objCBCommand = New OleDbCommand(strSQL, objConnection)
         objConnection.Open()
         objCommand = New OleDbCommand(strSQL, objConnection)
         objCommand.ExecuteNonQuery()

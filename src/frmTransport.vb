@@ -340,7 +340,6 @@ Public Class frmTransport
         gsSQLStr = "UPDATE Transport SET TransportNotes = ?"
 
         'Define SQL command
-        gOLEDBCmd = New OleDbCommand(gsSQLStr, gOLEDBConn)
 
         'Open database connection
         gOLEDBConn.Open()
@@ -499,7 +498,6 @@ Public Class frmTransport
                     sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
                     ' Any row with the same path in this category is removed first. Saving a path
                     ' again replaces its description instead of listing it twice.
-                    gOLEDBCmd = New OleDbCommand(sSQL, gOLEDBConn)
                     gOLEDBConn.Open()
                     gOLEDBCmd = New OleDbCommand(sSQL, gOLEDBConn)
                     gOLEDBCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -510,7 +508,6 @@ Public Class frmTransport
                     sSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & mlCatID & ", ?, ?)"
 
                     'Initialise an OLEDB command using the connection object
-                    gOLEDBCmd = New OleDbCommand(sSQL, gOLEDBConn)
 
                     ' Open the database connection, execute the insert, then close the database connection.
                     gOLEDBConn.Open()
@@ -590,7 +587,6 @@ SaveDocFailed:
 
         'Delete the record of this file
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        gOLEDBCmd = New OleDbCommand(sSQL, gOLEDBConn)
         gOLEDBConn.Open()
         gOLEDBCmd = New OleDbCommand(sSQL, gOLEDBConn)
         gOLEDBCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -743,7 +739,6 @@ SaveDocFailed:
         gsSQLStr = "DELETE * FROM Transport"
 
         'Define SQL command
-        gOLEDBCmd = New OleDbCommand(gsSQLStr, gOLEDBConn)
 
         'Open database connection
         gOLEDBConn.Open()
@@ -764,7 +759,6 @@ SaveDocFailed:
         gsSQLStr = gsSQLStr & " VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
 
         'Define SQL command
-        gOLEDBCmd = New OleDbCommand(gsSQLStr, gOLEDBConn)
 
         'Initialise a database command object
         gOLEDBCmd = New OleDbCommand(gsSQLStr, gOLEDBConn, gOLEDBTrans)
@@ -933,7 +927,6 @@ SaveDocFailed:
         gsSQLStr = "DELETE * FROM Transport"
 
         'Define SQL command
-        gOLEDBCmd = New OleDbCommand(gsSQLStr, gOLEDBConn)
 
         'Open database connection
         gOLEDBConn.Open()

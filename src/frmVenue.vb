@@ -310,7 +310,6 @@ Public Class frmVenue
     End Sub
 
     Private Sub btnSaveNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveNotes.Click
-        Dim objCmd As OleDbCommand
         Dim objOleCmd As OleDbCommand = New OleDbCommand
         Dim strConnString As String
         Dim strOleQry As String
@@ -322,7 +321,6 @@ Public Class frmVenue
         ' There is no WHERE clause, so every Venue row is updated. If no Venue row exists yet,
         ' the notes go into a new row with no supplier.
         strOleQry = "UPDATE Venue SET VenueNotes = ?"
-        objCmd = New OleDbCommand(strOleQry, strOleConn)
         strOleConn.Open()
         objOleCmd = New OleDbCommand(strOleQry, strOleConn)
         objOleCmd.Parameters.Add("@VenueNotes", OleDbType.LongVarWChar).Value = txtNotes.Text
@@ -451,7 +449,6 @@ Public Class frmVenue
             Exit Sub
         End If
 
-        Dim objCmd As OleDbCommand
         Dim objOleCmd As OleDbCommand = New OleDbCommand
         Dim strConnString As String
         Dim strQry As String
@@ -470,7 +467,6 @@ Public Class frmVenue
         On Error GoTo SaveDocFailed
         'delete any existing entry
         strQry = "DELETE * FROM ToDoFiles WHERE CatID = " & 1 & " AND FilePath = ?"
-        objCmd = New OleDbCommand(strQry, strOleConn)
         strOleConn.Open()
         objOleCmd = New OleDbCommand(strQry, strOleConn)
         objOleCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -480,7 +476,6 @@ Public Class frmVenue
         'now save new one
         strQry = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" _
         & 1 & ",?,?)"
-        objCmd = New OleDbCommand(strQry, strOleConn)
         strOleConn.Open()
         objOleCmd = New OleDbCommand(strQry, strOleConn)
         objOleCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -529,7 +524,6 @@ SaveDocFailed:
             Exit Sub
         End If
 
-        Dim objCmd As OleDbCommand
         Dim objOleCmd As OleDbCommand = New OleDbCommand
         Dim strConnString As String
         Dim strQry As String
@@ -543,7 +537,6 @@ SaveDocFailed:
 
         'delete any existing entry
         strQry = "DELETE * FROM ToDoFiles WHERE CatID = " & 1 & " AND FilePath = ?"
-        objCmd = New OleDbCommand(strQry, strOleConn)
         strOleConn.Open()
         objOleCmd = New OleDbCommand(strQry, strOleConn)
         objOleCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -683,7 +676,6 @@ SaveDocFailed:
             cboSupplier.Focus()
             Exit Sub
         End If
-        Dim objCmd As OleDbCommand
         Dim objOleCmd As OleDbCommand = New OleDbCommand
         Dim strConnString As String
         Dim strOleQry As String
@@ -739,7 +731,6 @@ SaveDocFailed:
 
         'first delete existing record as only ever one
         strOleQry = "DELETE * FROM Venue"
-        objCmd = New OleDbCommand(strOleQry, strOleConn)
         strOleConn.Open()
         Dim objOleTrans As OleDbTransaction = strOleConn.BeginTransaction()
         Try
@@ -754,8 +745,6 @@ SaveDocFailed:
                    & cboSupplier.SelectedValue _
                    & ",?,?,?,?,?,?,?,?,?,?" _
                    & ")"
-
-        objCmd = New OleDbCommand(strOleQry, strOleConn)
 
         objOleCmd = New OleDbCommand(strOleQry, strOleConn, objOleTrans)
         ' OLE DB binds ? placeholders by position, not by name. These ten values must stay in the
@@ -908,7 +897,6 @@ SaveDocFailed:
             Exit Sub
         End If
 
-        Dim objCmd As OleDbCommand
         Dim objOleCmd As OleDbCommand = New OleDbCommand
         Dim strConnString As String
         Dim strOleQry As String
@@ -919,7 +907,6 @@ SaveDocFailed:
 
         'first delete existing record as only ever one
         strOleQry = "DELETE * FROM Venue"
-        objCmd = New OleDbCommand(strOleQry, strOleConn)
         strOleConn.Open()
         objOleCmd = New OleDbCommand(strOleQry, strOleConn)
         objOleCmd.ExecuteNonQuery()

@@ -311,13 +311,11 @@ Public Class frmVideographer
         Dim myCommand As OleDbCommand = New OleDbCommand()
         Dim myCon As Object
         Dim sSQL As String
-        Dim myAccessCommand As OleDbCommand
 
         myCon = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & _
                                            "Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DATABASE_PASSWORD;")
 
         sSQL = "UPDATE Video SET PhotoNotes = ?"
-        myAccessCommand = New OleDbCommand(sSQL, myCon)
         myCon.Open()
 
         myCommand = New OleDbCommand(sSQL, myCon)
@@ -426,7 +424,6 @@ Public Class frmVideographer
         Dim dsData As DataTable
         Dim myCommand As OleDbCommand = New OleDbCommand()
         Dim myCon As Object
-        Dim myAccessCommand As OleDbCommand
 
         If txtFilePath.Text = "" Then
             MessageBox.Show("Please select a file to attach.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -450,7 +447,6 @@ Public Class frmVideographer
         ' replaces its description. Only the path is a parameter; mlCatID is a number joined into
         ' the text.
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        myAccessCommand = New OleDbCommand(sSQL, myCon)
         myCon.Open()
 
         myCommand = New OleDbCommand(sSQL, myCon)
@@ -460,7 +456,6 @@ Public Class frmVideographer
 
         'Next, add the new record
         sSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & mlCatID & ",?,?)"
-        myAccessCommand = New OleDbCommand(sSQL, myCon)
         myCon.Open()
 
         myCommand = New OleDbCommand(sSQL, myCon)
@@ -506,7 +501,6 @@ SaveDocFailed:
         Dim dsData As DataTable
         Dim myCommand As OleDbCommand = New OleDbCommand()
         Dim myCon As Object
-        Dim myAccessCommand As OleDbCommand
 
         If txtFilePath.Text = "" Then
             MessageBox.Show("Please select a file to delete.", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -522,7 +516,6 @@ SaveDocFailed:
 
         'Delete the record
         sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        myAccessCommand = New OleDbCommand(sSQL, myCon)
         myCon.Open()
 
         myCommand = New OleDbCommand(sSQL, myCon)
@@ -658,7 +651,6 @@ SaveDocFailed:
         Dim myCommand As OleDbCommand = New OleDbCommand()
         Dim myCon As Object
         Dim sSQL As String
-        Dim myAccessCommand As OleDbCommand
         Dim sDelDat, sOrdDat, sBkCon, sProvBkDat, sConDat As String
 
         myCon = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & _
@@ -717,7 +709,6 @@ SaveDocFailed:
 
         'Then simply delete any existing record
         sSQL = "DELETE * FROM Video"
-        myAccessCommand = New OleDbCommand(sSQL, myCon)
         myCon.Open()
         Dim myTrans As OleDbTransaction = myCon.BeginTransaction()
         Try
@@ -728,7 +719,6 @@ SaveDocFailed:
         'Then add the new record
         sSQL = "INSERT INTO Video (SupID, Package, PhotoTime, PhotoNotes, ConDat, ProvBkDat, BkCon, OrdDat, DelDat, DelCol, DelWho, DelInfo) "
         sSQL = sSQL & "VALUES (?,?,?,?,?,?,?,?,?,?,?,?)"
-        myAccessCommand = New OleDbCommand(sSQL, myCon)
 
         myCommand = New OleDbCommand(sSQL, myCon, myTrans)
         ' OleDb binds "?" parameters by position, so the order of these calls must match the
@@ -912,7 +902,6 @@ SaveDocFailed:
         Dim myCommand As OleDbCommand = New OleDbCommand()
         Dim myCon As Object
         Dim sSQL As String
-        Dim myAccessCommand As OleDbCommand
 
         If MessageBox.Show("Are you sure you wish to delete this entry?" & vbNewLine & _
                            "This cannot be undone.", "PrireVel Wedding Planner", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
@@ -923,7 +912,6 @@ SaveDocFailed:
                                            "Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DATABASE_PASSWORD;")
 
         sSQL = "DELETE * FROM Video"
-        myAccessCommand = New OleDbCommand(sSQL, myCon)
         myCon.Open()
 
         myCommand = New OleDbCommand(sSQL, myCon)

@@ -290,7 +290,6 @@ Public Class frmWeddingMusic
         ' There is no WHERE clause, so every Music row gets the notes. With no Music row the
         ' notes go into a new row with no supplier.
         SQL = "UPDATE Music SET MusicNotes = ?"
-        SQL_Insert = New OleDb.OleDbCommand(SQL, Cnw)
 
         Cnw.Open()
 
@@ -456,7 +455,6 @@ Public Class frmWeddingMusic
         ' Deleting first keeps one row per path within this category. Saving the same file again
         ' replaces its description instead of adding a duplicate.
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        SQL_Insert = New OleDb.OleDbCommand(strSQL, Cnw)
 
         Cnw.Open()
 
@@ -467,7 +465,6 @@ Public Class frmWeddingMusic
 
         strSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & _
                   mlCatID & ",?,?)"
-        SQL_Insert = New OleDb.OleDbCommand(strSQL, Cnw)
 
         Cnw.Open()
 
@@ -547,7 +544,6 @@ SaveDocFailed:
 
         ' Only the database row is removed. The file on disk is left alone.
         strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        SQL_Insert = New OleDb.OleDbCommand(strSQL, Cnw)
 
         Cnw.Open()
 
@@ -738,7 +734,6 @@ SaveDocFailed:
         ' The delete and the insert below run in one transaction, so if the insert fails the old
         ' row is left in place.
         SQL = "DELETE * FROM Music"
-        SQL_Insert = New OleDb.OleDbCommand(SQL, Cnw)
 
         Cnw.Open()
         Dim SQL_Trans As OleDb.OleDbTransaction = Cnw.BeginTransaction()
@@ -751,7 +746,6 @@ SaveDocFailed:
               & "(SupID, CerMusic, CerMusicNam, WBMusic, WBMusicNam, RecMusic, " _
               & "RecMusicNam, MusicNotes, ConDat, ProvBkDat, BkCon) "
         SQL = SQL & "VALUES (?,?,?,?,?,?,?,?,?,?,?)"
-        SQL_Insert = New OleDb.OleDbCommand(SQL, Cnw)
 
         ' Parameters must be added in the same order as the column list above, because they are
         ' matched by position.
@@ -915,7 +909,6 @@ SaveDocFailed:
 
         ' Removes the whole music entry, since the table holds at most one row.
         SQL = "DELETE * FROM Music"
-        SQL_Insert = New OleDb.OleDbCommand(SQL, Cnw)
 
         Cnw.Open()
 
