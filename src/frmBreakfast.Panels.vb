@@ -177,7 +177,7 @@ Partial Public Class frmBreakfast
         Dim intCategoryID As Long
         Dim dat As DataTable
 
-        intCategoryID = 3
+        intCategoryID = mlCatID
         strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
                         gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         ' Only a numeric constant is joined into this SQL, never user text.
@@ -288,7 +288,7 @@ Partial Public Class frmBreakfast
 
         'Delete the file to make sure it is not repeated in the database
         sSql = "DELETE * FROM ToDoFiles WHERE " _
-         & "CatID = " & 3 & _
+         & "CatID = " & mlCatID & _
          " AND FilePath = ?"
 
         cnAdoCon.Open()
@@ -299,7 +299,7 @@ Partial Public Class frmBreakfast
 
         'Write the document to the database, with information about it
         sSql = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" _
-               & 3 & ",?,?)"
+               & mlCatID & ",?,?)"
 
 
         cnAdoCon.Open()
@@ -318,7 +318,7 @@ Partial Public Class frmBreakfast
         ' The old columns are cleared before rebinding so the index-based header setup below
         ' applies to the newly generated columns.
         grdDocs.Columns.Clear()
-        intCategoryID = 3
+        intCategoryID = mlCatID
         strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
                         gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         strSQL = "Select * from ToDoFiles WHERE CatID = " & intCategoryID
@@ -376,7 +376,7 @@ SaveDocFailed:
 
         'Delete the file from the database
         sSql = "DELETE * FROM ToDoFiles WHERE " _
-         & "CatID = " & 3 & _
+         & "CatID = " & mlCatID & _
          " AND FilePath = ?"
 
         cnAdoCon.Open()
@@ -389,7 +389,7 @@ SaveDocFailed:
         grdDocs.Columns.Clear()
         strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
                         gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
-        strSQL = "Select * from ToDoFiles WHERE CatID = " & 3
+        strSQL = "Select * from ToDoFiles WHERE CatID = " & mlCatID
 
         adp = New OleDb.OleDbDataAdapter(strSQL, strConnection)
         dat = New DataTable

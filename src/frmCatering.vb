@@ -306,7 +306,7 @@ Public Class frmCatering
     Private Sub btnAttFil_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAttFil.Click
         Dim strConn As String
         Dim strSQL As String
-        Dim lCatID As Long = 5
+        Dim lCatID As Long = mlCatID
         strConn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;"
         strSQL = "Select * from ToDoFiles WHERE CatID = " & lCatID
 
@@ -387,7 +387,7 @@ Public Class frmCatering
         On Error GoTo SaveDocFailed
         ' Deleting any row with the same CatID and path first keeps one row per file, with the new
         ' description replacing the old one.
-        sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & 5 & " AND FilePath = ?"
+        sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
         sConn.Open()
         cmdSQL = New OleDbCommand(sSQL, sConn)
         cmdSQL.Parameters.AddWithValue("?", txtFilePath.Text)
@@ -395,7 +395,7 @@ Public Class frmCatering
         sConn.Close()
 
         'Now save file Description
-        sSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & 5 & ", ?, ?)"
+        sSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & mlCatID & ", ?, ?)"
         sConn.Open()
         cmdSQL = New OleDbCommand(sSQL, sConn)
         cmdSQL.Parameters.AddWithValue("?", txtFilePath.Text)
@@ -409,7 +409,7 @@ Public Class frmCatering
         'Update display of grid
         Dim strConn As String
         Dim strSQL As String
-        Dim lCatID As Long = 5
+        Dim lCatID As Long = mlCatID
         ' Old columns are cleared before rebinding, so the index-based column settings below apply
         ' to the fresh columns.
         grdDocs.Columns.Clear()
@@ -455,7 +455,7 @@ SaveDocFailed:
 
         ' Matches on the exact path text, so the path must be the one stored, as filled in by a
         ' grid click.
-        sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & 5 & " AND FilePath = ?"
+        sSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
         sConn.Open()
         cmdSQL = New OleDbCommand(sSQL, sConn)
         cmdSQL.Parameters.AddWithValue("?", txtFilePath.Text)
@@ -467,7 +467,7 @@ SaveDocFailed:
         Dim strSQL As String
         grdDocs.Columns.Clear()
         strConn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;"
-        strSQL = "Select * from ToDoFiles WHERE CatID = " & 5
+        strSQL = "Select * from ToDoFiles WHERE CatID = " & mlCatID
 
         Dim da As New OleDbDataAdapter(strSQL, strConn)
         Dim dt As New DataTable

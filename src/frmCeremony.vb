@@ -331,9 +331,7 @@ Public Class frmCeremony
         Dim daFiles As OleDb.OleDbDataAdapter
         Dim dtFiles As DataTable
 
-        ' The same category 2 as mlCatID, written out again here and in the save and delete
-        ' queries. All of them must change together.
-        Dim lCatID As Long = 2 ' ceremony
+        Dim lCatID As Long = mlCatID ' ceremony
         strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         strSQL = "Select * from ToDoFiles WHERE CatID = " & lCatID
         daFiles = New OleDb.OleDbDataAdapter(strSQL, strConnection)
@@ -431,7 +429,7 @@ Public Class frmCeremony
 
         ' Removing any row with the same category and path first means saving a path again
         ' replaces its description instead of adding a duplicate row.
-        strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & 2 & " AND FilePath = ?"
+        strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
 
         dbConnection.Open()
         dbCommand = New OleDb.OleDbCommand(strSQL, dbConnection)
@@ -440,7 +438,7 @@ Public Class frmCeremony
         dbConnection.Close()
 
         'Save New Record
-        strSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & 2 & ",?,?)"
+        strSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & mlCatID & ",?,?)"
 
         dbConnection.Open()
         dbCommand = New OleDb.OleDbCommand(strSQL, dbConnection)
@@ -455,7 +453,7 @@ Public Class frmCeremony
         'Display details
 
         grdDocs.Columns.Clear()
-        Dim lCatID As Long = 2 ' ceremony
+        Dim lCatID As Long = mlCatID ' ceremony
         strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         strSQL = "Select * from ToDoFiles WHERE CatID = " & lCatID
         daDETAILS = New OleDb.OleDbDataAdapter(strSQL, strConnection)
@@ -503,7 +501,7 @@ SaveDocFailed:
         End If
         strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         dbConnection = New OleDb.OleDbConnection(strConnection)
-        strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & 2 & " AND FilePath = ?"
+        strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
 
         dbConnection.Open()
         dbCommand = New OleDb.OleDbCommand(strSQL, dbConnection)
@@ -513,7 +511,7 @@ SaveDocFailed:
 
         'Display details
         grdDocs.Columns.Clear()
-        Dim lCatID As Long = 2 ' ceremony
+        Dim lCatID As Long = mlCatID ' ceremony
         strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         strSQL = "Select * from ToDoFiles WHERE CatID = " & lCatID
         daDETAILS = New OleDb.OleDbDataAdapter(strSQL, strConnection)

@@ -444,7 +444,7 @@ Partial Public Class frmHoneymoon
         On Error GoTo SaveDocFailed
         ' Any row with the same path is deleted before the insert, so attaching the same file
         ' again replaces its description instead of adding a second entry.
-        DBSQLAlter = "DELETE * FROM ToDoFiles WHERE CatID = " & 6 & " AND FilePath = ?"
+        DBSQLAlter = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
 
         DbConTon.Open()
         DBCon = New OleDbCommand(DBSQLAlter, DbConTon)
@@ -453,7 +453,7 @@ Partial Public Class frmHoneymoon
         DBCon.Parameters.AddWithValue("?", txtFilePath.Text)
         DBCon.ExecuteNonQuery()
         DbConTon.Close()
-        DBSQLAlter = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & 6 _
+        DBSQLAlter = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & mlCatID _
                      & ",?,?)"
         DbConTon.Open()
         DBCon = New OleDbCommand(DBSQLAlter, DbConTon)
@@ -470,7 +470,7 @@ Partial Public Class frmHoneymoon
         Dim DBConStr, DBSQL As String
         Dim DBCom As OleDbDataAdapter
         Dim DBData As DataTable
-        catid = 6
+        catid = mlCatID
         DBConStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         DBSQL = "Select * from ToDoFiles WHERE CatID = " & catid
         DBCom = New OleDbDataAdapter(DBSQL, DBConStr)
@@ -510,7 +510,7 @@ SaveDocFailed:
         DbConTon = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
         ' Only the list entry is removed; the file itself on disk is left untouched.
-        DBSQLAlter = "DELETE * FROM ToDoFiles WHERE CatID = " & 6 & " AND FilePath = ?"
+        DBSQLAlter = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
 
         DbConTon.Open()
         DBCon = New OleDbCommand(DBSQLAlter, DbConTon)

@@ -320,7 +320,7 @@ Public Class frmReception
         Dim da As OleDb.OleDbDataAdapter
 
         ' Category 4 is the one this screen uses for attachments. See mlCatID.
-        Dim lCatID As Long = 4 'Reception
+        Dim lCatID As Long = mlCatID 'Reception
 
         conString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;"
         ' With SELECT *, the grid setup below depends on the table's column order. Index 2 must be
@@ -415,7 +415,7 @@ Public Class frmReception
 
         ' Removing any entry with the same path first means saving a path again replaces its
         ' description instead of adding a second row.
-        lSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & 4 & " AND FilePath = ?"
+        lSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
         lConnection.Open()
         lCmd = New OleDb.OleDbCommand(lSQL, lConnection)
         lCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -423,7 +423,7 @@ Public Class frmReception
         lConnection.Close()
 
         'Insert the new file...
-        lSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & 4 & ",?,?)"
+        lSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & mlCatID & ",?,?)"
         lConnection.Open()
         lCmd = New OleDb.OleDbCommand(lSQL, lConnection)
         lCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -440,7 +440,7 @@ Public Class frmReception
         Me.grdDocs.Columns.Clear()
 
         'Populate the datagrid...
-        lCatID = 4
+        lCatID = mlCatID
         lConString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;"
         strSQL = "Select * from ToDoFiles WHERE CatID = " & lCatID
 
@@ -490,7 +490,7 @@ SaveDocFailed:
         Dim dt As DataTable
 
         lConnection = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;")
-        lSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & 4 & " AND FilePath = ?"
+        lSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
         lConnection.Open()
         lCmd = New OleDb.OleDbCommand(lSQL, lConnection)
         lCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -501,7 +501,7 @@ SaveDocFailed:
 
         'Populate the datagrid...
         lConString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;"
-        strSQL = "Select * from ToDoFiles WHERE CatID = " & 4
+        strSQL = "Select * from ToDoFiles WHERE CatID = " & mlCatID
 
         da = New OleDb.OleDbDataAdapter(strSQL, lConString)
         dt = New DataTable

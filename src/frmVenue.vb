@@ -366,7 +366,7 @@ Public Class frmVenue
         Dim rsDocs As DataTable
         Dim CatID As Long
 
-        CatID = 1
+        CatID = mlCatID
 
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         strOleQry = "Select * from ToDoFiles WHERE CatID = " & CatID
@@ -457,7 +457,7 @@ Public Class frmVenue
         Dim rsDocs As DataTable
         Dim CatID As Long
 
-        CatID = 1
+        CatID = mlCatID
 
         Dim strOleConn As OleDbConnection = New OleDbConnection
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
@@ -466,7 +466,7 @@ Public Class frmVenue
         ' From here on, a failing database step jumps to the message at the end of this routine.
         On Error GoTo SaveDocFailed
         'delete any existing entry
-        strQry = "DELETE * FROM ToDoFiles WHERE CatID = " & 1 & " AND FilePath = ?"
+        strQry = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
         strOleConn.Open()
         objOleCmd = New OleDbCommand(strQry, strOleConn)
         objOleCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -475,7 +475,7 @@ Public Class frmVenue
 
         'now save new one
         strQry = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" _
-        & 1 & ",?,?)"
+        & mlCatID & ",?,?)"
         strOleConn.Open()
         objOleCmd = New OleDbCommand(strQry, strOleConn)
         objOleCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -488,7 +488,7 @@ Public Class frmVenue
 
         'now display all docs again
         grdDocs.Columns.Clear()
-        CatID = 1
+        CatID = mlCatID
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         strOleQry = "Select * from ToDoFiles WHERE CatID = " & CatID
         objOleDataAdapter = New OleDbDataAdapter(strOleQry, strConnString)
@@ -536,7 +536,7 @@ SaveDocFailed:
         strOleConn = New OleDbConnection(strConnString)
 
         'delete any existing entry
-        strQry = "DELETE * FROM ToDoFiles WHERE CatID = " & 1 & " AND FilePath = ?"
+        strQry = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
         strOleConn.Open()
         objOleCmd = New OleDbCommand(strQry, strOleConn)
         objOleCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
@@ -546,7 +546,7 @@ SaveDocFailed:
         'now need to display all docs again
         grdDocs.Columns.Clear()
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
-        strOleQry = "Select * from ToDoFiles WHERE CatID = " & 1
+        strOleQry = "Select * from ToDoFiles WHERE CatID = " & mlCatID
         objOleDataAdapter = New OleDbDataAdapter(strOleQry, strConnString)
         rsDocs = New DataTable
         objOleDataAdapter.Fill(rsDocs)
