@@ -863,10 +863,10 @@ SaveDocFailed:
         Dim ConPub As Object
         Dim sSQLstring As String
         Dim sDelFLAG As String
-        Dim sO As String
-        Dim sC As String
-        Dim sA As String
-        Dim sX As String
+        Dim sConDat As String
+        Dim sOrdDat As String
+        Dim sAvailDat As String
+        Dim sDelDat As String
 
         ' Create the command
         CmdIns = New OleDb.OleDbCommand
@@ -884,24 +884,24 @@ SaveDocFailed:
 
         If chkConDat.Checked = True Then
             ' Only the date's short form is kept, without its time of day.
-            sO = datConDat.Value.ToShortDateString()
+            sConDat = datConDat.Value.ToShortDateString()
         Else
-            sO = ""
+            sConDat = ""
         End If
         If chkOrdDat.Checked = True Then
-            sC = datOrdDat.Value.ToShortDateString()
+            sOrdDat = datOrdDat.Value.ToShortDateString()
         Else
-            sC = ""
+            sOrdDat = ""
         End If
         If chkAvailDat.Checked = True Then
-            sA = datAvailDat.Value.ToShortDateString()
+            sAvailDat = datAvailDat.Value.ToShortDateString()
         Else
-            sA = ""
+            sAvailDat = ""
         End If
         If chkDelDat.Checked = True Then
-            sX = datDelDat.Value.ToShortDateString()
+            sDelDat = datDelDat.Value.ToShortDateString()
         Else
-            sX = ""
+            sDelDat = ""
         End If
 
         ' Delete existing
@@ -925,10 +925,10 @@ SaveDocFailed:
         CmdIns.Parameters.AddWithValue("@ListComp", "")
         CmdIns.Parameters.AddWithValue("@MonVou", sDelFLAG)
         CmdIns.Parameters.AddWithValue("@VouComp", "")
-        CmdIns.Parameters.AddWithValue("@ConDat", sO)
-        CmdIns.Parameters.AddWithValue("@OrdDat", sC)
-        CmdIns.Parameters.AddWithValue("@AvailDat", sA)
-        CmdIns.Parameters.AddWithValue("@DelDat", sX)
+        CmdIns.Parameters.AddWithValue("@ConDat", sConDat)
+        CmdIns.Parameters.AddWithValue("@OrdDat", sOrdDat)
+        CmdIns.Parameters.AddWithValue("@AvailDat", sAvailDat)
+        CmdIns.Parameters.AddWithValue("@DelDat", sDelDat)
         CmdIns.Parameters.AddWithValue("@GiftListNotes", txtNotes.Text)
         CmdIns.Parameters.AddWithValue("@ListRef", txtListRef.Text)
         CmdIns.ExecuteNonQuery()
@@ -940,12 +940,12 @@ SaveDocFailed:
                MessageBoxButtons.OK, MessageBoxIcon.None)
 
         ' Update the countdown calendar
-        UpdateCountDownCalendar(sO, "AUTO", "GiftList.ConDat", "", 0)
+        UpdateCountDownCalendar(sConDat, "AUTO", "GiftList.ConDat", "", 0)
         ' Each date is passed with its table.column name. An unticked date passes an empty string,
         ' as btnDelete does for all four.
-        UpdateCountDownCalendar(sC, "AUTO", "GiftList.OrdDat", "", 0)
-        UpdateCountDownCalendar(sA, "AUTO", "GiftList.AvailDat", "", 0)
-        UpdateCountDownCalendar(sX, "AUTO", "GiftList.DelDat", "", 0)
+        UpdateCountDownCalendar(sOrdDat, "AUTO", "GiftList.OrdDat", "", 0)
+        UpdateCountDownCalendar(sAvailDat, "AUTO", "GiftList.AvailDat", "", 0)
+        UpdateCountDownCalendar(sDelDat, "AUTO", "GiftList.DelDat", "", 0)
 
         ' Set mode
         mMode = ""

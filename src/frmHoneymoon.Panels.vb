@@ -313,27 +313,27 @@ Partial Public Class frmHoneymoon
 
     Private Sub btnSaveNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveNotes.Click
         'save the text that the user has entered into the notes box
-        Dim DBCon As New OleDbCommand
-        Dim DbConTon As OleDbConnection
+        Dim DBCmd As New OleDbCommand
+        Dim DBConn As OleDbConnection
         Dim DBSQLAlter As String
 
-        DbConTon = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
+        DBConn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
         ' With no WHERE clause this writes the notes to every row in Honeymoon. That matches
         ' DisplayData, which reads only the first row, so the screen treats the table as holding
         ' one honeymoon.
         DBSQLAlter = "UPDATE Honeymoon SET HoneyNotes = ?"
 
-        DbConTon.Open()
-        DBCon = New OleDbCommand(DBSQLAlter, DbConTon)
+        DBConn.Open()
+        DBCmd = New OleDbCommand(DBSQLAlter, DBConn)
         ' Jet matches "?" parameters by position, not by name, so the order of the Add calls
         ' decides which value fills which placeholder. LongVarWChar lets the notes run longer than
         ' a short text field.
-        DBCon.Parameters.Add("?", OleDbType.LongVarWChar).Value = txtNotes.Text
-        If DBCon.ExecuteNonQuery() = 0 Then
-            DBCon.CommandText = "INSERT INTO Honeymoon (HoneyNotes) VALUES (?)"
-            DBCon.ExecuteNonQuery()
+        DBCmd.Parameters.Add("?", OleDbType.LongVarWChar).Value = txtNotes.Text
+        If DBCmd.ExecuteNonQuery() = 0 Then
+            DBCmd.CommandText = "INSERT INTO Honeymoon (HoneyNotes) VALUES (?)"
+            DBCmd.ExecuteNonQuery()
         End If
-        DbConTon.Close()
+        DBConn.Close()
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
     End Sub
 
@@ -436,31 +436,31 @@ Partial Public Class frmHoneymoon
         End If
         'set up database connections
         Dim catid As Long
-        Dim DBCon As New OleDbCommand
-        Dim DbConTon As OleDbConnection
+        Dim DBCmd As New OleDbCommand
+        Dim DBConn As OleDbConnection
         Dim DBSQLAlter As String
 
-        DbConTon = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
+        DBConn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
         On Error GoTo SaveDocFailed
         ' Any row with the same path is deleted before the insert, so attaching the same file
         ' again replaces its description instead of adding a second entry.
         DBSQLAlter = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
 
-        DbConTon.Open()
-        DBCon = New OleDbCommand(DBSQLAlter, DbConTon)
+        DBConn.Open()
+        DBCmd = New OleDbCommand(DBSQLAlter, DBConn)
         ' Only one placeholder here; in the insert below, the path must be added before the
         ' description to match the column list.
-        DBCon.Parameters.AddWithValue("?", txtFilePath.Text)
-        DBCon.ExecuteNonQuery()
-        DbConTon.Close()
+        DBCmd.Parameters.AddWithValue("?", txtFilePath.Text)
+        DBCmd.ExecuteNonQuery()
+        DBConn.Close()
         DBSQLAlter = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & mlCatID _
                      & ",?,?)"
-        DbConTon.Open()
-        DBCon = New OleDbCommand(DBSQLAlter, DbConTon)
-        DBCon.Parameters.AddWithValue("?", txtFilePath.Text)
-        DBCon.Parameters.AddWithValue("?", txtDocDes.Text)
-        DBCon.ExecuteNonQuery()
-        DbConTon.Close()
+        DBConn.Open()
+        DBCmd = New OleDbCommand(DBSQLAlter, DBConn)
+        DBCmd.Parameters.AddWithValue("?", txtFilePath.Text)
+        DBCmd.Parameters.AddWithValue("?", txtDocDes.Text)
+        DBCmd.ExecuteNonQuery()
+        DBConn.Close()
         On Error Resume Next
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -489,7 +489,7 @@ Partial Public Class frmHoneymoon
         End If
         Exit Sub
 SaveDocFailed:
-        DbConTon.Close()
+        DBConn.Close()
         MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
@@ -504,20 +504,20 @@ SaveDocFailed:
             Exit Sub
         End If
 
-        Dim DBCon As New OleDbCommand
-        Dim DbConTon As OleDbConnection
+        Dim DBCmd As New OleDbCommand
+        Dim DBConn As OleDbConnection
         Dim DBSQLAlter As String
-        DbConTon = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
+        DBConn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & TalleTroDecs.gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
         ' Only the list entry is removed; the file itself on disk is left untouched.
         DBSQLAlter = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
 
-        DbConTon.Open()
-        DBCon = New OleDbCommand(DBSQLAlter, DbConTon)
-        DBCon.Parameters.AddWithValue("?", txtFilePath.Text)
+        DBConn.Open()
+        DBCmd = New OleDbCommand(DBSQLAlter, DBConn)
+        DBCmd.Parameters.AddWithValue("?", txtFilePath.Text)
 
-        DBCon.ExecuteNonQuery()
-        DbConTon.Close()
+        DBCmd.ExecuteNonQuery()
+        DBConn.Close()
 
         grdDocs.Columns.Clear()
         Dim DBConStr, DBSQL As String

@@ -271,7 +271,7 @@ Public Class frmRings
     Private Sub btnSaveNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveNotes.Click
         Dim cmd As New System.Data.OleDb.OleDbCommand
         Dim dbConn
-        Dim strMsg As String
+        Dim strSQL As String
 
         dbConn = New System.Data.OleDb.OleDbConnection _
             ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
@@ -279,9 +279,9 @@ Public Class frmRings
 
         ' There is no WHERE clause, so this writes the notes of every Rings row, which under the
         ' single-row rule is the one record. When Rings is empty, the notes go into a new row.
-        strMsg = "UPDATE Rings SET RingNotes = ?"
+        strSQL = "UPDATE Rings SET RingNotes = ?"
         dbConn.Open()
-        cmd = New OleDb.OleDbCommand(strMsg, dbConn)
+        cmd = New OleDb.OleDbCommand(strSQL, dbConn)
         cmd.Parameters.AddWithValue("@RingNotes", txtNotes.Text)
         If cmd.ExecuteNonQuery() = 0 Then
             cmd.CommandText = "INSERT INTO Rings (RingNotes) VALUES (?)"
@@ -387,7 +387,7 @@ Public Class frmRings
         Dim dt As DataTable
         Dim cmd As New System.Data.OleDb.OleDbCommand
         Dim dbConn
-        Dim strMsg As String
+        Dim strSQL As String
 
 
         'check saved ok
@@ -421,25 +421,25 @@ Public Class frmRings
         ' From here on, a failing database step jumps to the message at the end of this routine.
         On Error GoTo SaveDocFailed
         'delete file details if exists
-        strMsg = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & _
+        strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & _
             " AND FilePath = ?"
 
         ' The row with the same CatID and path is deleted before the insert, which keeps one row
         ' per file for this page. Attaching a path again replaces its description.
         dbConn.Open()
-        cmd = New OleDb.OleDbCommand(strMsg, dbConn)
+        cmd = New OleDb.OleDbCommand(strSQL, dbConn)
         cmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
         cmd.ExecuteNonQuery()
         dbConn.Close()
 
 
         'add details
-        strMsg = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & mlCatID & ",?,?)"
+        strSQL = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" & mlCatID & ",?,?)"
 
         ' Only the path and description are stored. The file itself stays where it is, and View
         ' opens it from that path.
         dbConn.Open()
-        cmd = New OleDb.OleDbCommand(strMsg, dbConn)
+        cmd = New OleDb.OleDbCommand(strSQL, dbConn)
         cmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
         cmd.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
         cmd.ExecuteNonQuery()
@@ -487,7 +487,7 @@ SaveDocFailed:
         Dim dt As DataTable
         Dim cmd As New System.Data.OleDb.OleDbCommand
         Dim dbConn
-        Dim strMsg As String
+        Dim strSQL As String
 
 
         'check
@@ -508,12 +508,12 @@ SaveDocFailed:
             gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
         'delete file details if exists
-            strMsg = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & _
+            strSQL = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & _
                 " AND FilePath = ?"
 
             ' Only the database row is removed; the file on disk is left in place.
             dbConn.Open()
-            cmd = New OleDb.OleDbCommand(strMsg, dbConn)
+            cmd = New OleDb.OleDbCommand(strSQL, dbConn)
             cmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
             cmd.ExecuteNonQuery()
         dbConn.Close()
@@ -651,7 +651,7 @@ SaveDocFailed:
         End If
         Dim cmd As New System.Data.OleDb.OleDbCommand
         Dim dbConn
-        Dim strMsg, mBkCon, mDelDat As String
+        Dim strSQL, mBkCon, mDelDat As String
 
         dbConn = New System.Data.OleDb.OleDbConnection _
             ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
@@ -675,20 +675,20 @@ SaveDocFailed:
 
         ' Rings holds at most one row. Every save clears the table and inserts the screen's values
         ' as a fresh row, and DisplayData reads back only the first row.
-        strMsg = "DELETE * FROM Rings"
+        strSQL = "DELETE * FROM Rings"
         dbConn.Open()
         Dim dbTrans As OleDb.OleDbTransaction = dbConn.BeginTransaction()
         Try
-        cmd = New OleDb.OleDbCommand(strMsg, dbConn, dbTrans)
+        cmd = New OleDb.OleDbCommand(strSQL, dbConn, dbTrans)
         cmd.ExecuteNonQuery()
 
-        strMsg = "INSERT INTO Rings (SupID, BRingSiz, BRingTyp, GRingSiz, " & _
+        strSQL = "INSERT INTO Rings (SupID, BRingSiz, BRingTyp, GRingSiz, " & _
             "GRingTyp, BkCon, DelDat, DelCol, DelWho, DelInfo, " & _
             "RingNotes) "
 
-        strMsg = strMsg & "VALUES (?,?,?,?,?,?,?,?,?,?,?)"
+        strSQL = strSQL & "VALUES (?,?,?,?,?,?,?,?,?,?,?)"
 
-        cmd = New OleDb.OleDbCommand(strMsg, dbConn, dbTrans)
+        cmd = New OleDb.OleDbCommand(strSQL, dbConn, dbTrans)
         cmd.Parameters.AddWithValue("@SupID", cboSupplier.SelectedValue)
         cmd.Parameters.AddWithValue("@BRingSiz", txtBRingSize.Text)
         cmd.Parameters.AddWithValue("@BRingTyp", txtBRingTyp.Text)
@@ -831,7 +831,7 @@ SaveDocFailed:
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Dim cmd As New System.Data.OleDb.OleDbCommand
         Dim dbConn
-        Dim strMsg As String
+        Dim strSQL As String
 
         'double-check
         If MessageBox.Show("Are you sure you wish to delete this entry?" & vbNewLine & _
@@ -844,9 +844,9 @@ SaveDocFailed:
             ("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
             gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
 
-        strMsg = "DELETE * FROM Rings"
+        strSQL = "DELETE * FROM Rings"
         dbConn.Open()
-        cmd = New OleDb.OleDbCommand(strMsg, dbConn)
+        cmd = New OleDb.OleDbCommand(strSQL, dbConn)
         cmd.ExecuteNonQuery()
         dbConn.Close()
 

@@ -313,22 +313,22 @@ Public Class frmVenue
         Dim objOleCmd As OleDbCommand = New OleDbCommand
         Dim strConnString As String
         Dim strOleQry As String
-        Dim strOleConn As Object
+        Dim objOleConn As Object
 
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
-        strOleConn = New OleDbConnection(strConnString)
+        objOleConn = New OleDbConnection(strConnString)
 
         ' There is no WHERE clause, so every Venue row is updated. If no Venue row exists yet,
         ' the notes go into a new row with no supplier.
         strOleQry = "UPDATE Venue SET VenueNotes = ?"
-        strOleConn.Open()
-        objOleCmd = New OleDbCommand(strOleQry, strOleConn)
+        objOleConn.Open()
+        objOleCmd = New OleDbCommand(strOleQry, objOleConn)
         objOleCmd.Parameters.Add("@VenueNotes", OleDbType.LongVarWChar).Value = txtNotes.Text
         If objOleCmd.ExecuteNonQuery() = 0 Then
             objOleCmd.CommandText = "INSERT INTO Venue (VenueNotes) VALUES (?)"
             objOleCmd.ExecuteNonQuery()
         End If
-        strOleConn.Close()
+        objOleConn.Close()
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
 
@@ -459,29 +459,29 @@ Public Class frmVenue
 
         CatID = mlCatID
 
-        Dim strOleConn As OleDbConnection = New OleDbConnection
+        Dim objOleConn As OleDbConnection = New OleDbConnection
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
-        strOleConn = New OleDbConnection(strConnString)
+        objOleConn = New OleDbConnection(strConnString)
 
         ' From here on, a failing database step jumps to the message at the end of this routine.
         On Error GoTo SaveDocFailed
         'delete any existing entry
         strQry = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        strOleConn.Open()
-        objOleCmd = New OleDbCommand(strQry, strOleConn)
+        objOleConn.Open()
+        objOleCmd = New OleDbCommand(strQry, objOleConn)
         objOleCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
         objOleCmd.ExecuteNonQuery()
-        strOleConn.Close()
+        objOleConn.Close()
 
         'now save new one
         strQry = "INSERT INTO ToDoFiles (CatID, FilePath, DocDes) VALUES (" _
         & mlCatID & ",?,?)"
-        strOleConn.Open()
-        objOleCmd = New OleDbCommand(strQry, strOleConn)
+        objOleConn.Open()
+        objOleCmd = New OleDbCommand(strQry, objOleConn)
         objOleCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
         objOleCmd.Parameters.AddWithValue("@DocDes", txtDocDes.Text)
         objOleCmd.ExecuteNonQuery()
-        strOleConn.Close()
+        objOleConn.Close()
         On Error Resume Next
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
@@ -509,7 +509,7 @@ Public Class frmVenue
 
         Exit Sub
 SaveDocFailed:
-        strOleConn.Close()
+        objOleConn.Close()
         MessageBox.Show("The file could not be attached." & vbNewLine & Err.Description, "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
@@ -531,17 +531,17 @@ SaveDocFailed:
         Dim objOleDataAdapter As OleDbDataAdapter
         Dim rsDocs As DataTable
 
-        Dim strOleConn As Object
+        Dim objOleConn As Object
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
-        strOleConn = New OleDbConnection(strConnString)
+        objOleConn = New OleDbConnection(strConnString)
 
         'delete any existing entry
         strQry = "DELETE * FROM ToDoFiles WHERE CatID = " & mlCatID & " AND FilePath = ?"
-        strOleConn.Open()
-        objOleCmd = New OleDbCommand(strQry, strOleConn)
+        objOleConn.Open()
+        objOleCmd = New OleDbCommand(strQry, objOleConn)
         objOleCmd.Parameters.AddWithValue("@FilePath", txtFilePath.Text)
         objOleCmd.ExecuteNonQuery()
-        strOleConn.Close()
+        objOleConn.Close()
 
         'now need to display all docs again
         grdDocs.Columns.Clear()
@@ -679,7 +679,7 @@ SaveDocFailed:
         Dim objOleCmd As OleDbCommand = New OleDbCommand
         Dim strConnString As String
         Dim strOleQry As String
-        Dim strOleConn As Object
+        Dim objOleConn As Object
         Dim strBookConf As String
         Dim strProvBook As String
         Dim strConsul As String
@@ -688,7 +688,7 @@ SaveDocFailed:
         Dim strMarquee As String
 
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
-        strOleConn = New OleDbConnection(strConnString)
+        objOleConn = New OleDbConnection(strConnString)
 
         'OVERNIGHT
         If chkOver.Checked Then
@@ -731,10 +731,10 @@ SaveDocFailed:
 
         'first delete existing record as only ever one
         strOleQry = "DELETE * FROM Venue"
-        strOleConn.Open()
-        Dim objOleTrans As OleDbTransaction = strOleConn.BeginTransaction()
+        objOleConn.Open()
+        Dim objOleTrans As OleDbTransaction = objOleConn.BeginTransaction()
         Try
-        objOleCmd = New OleDbCommand(strOleQry, strOleConn, objOleTrans)
+        objOleCmd = New OleDbCommand(strOleQry, objOleConn, objOleTrans)
         objOleCmd.ExecuteNonQuery()
 
         'create qry and save
@@ -746,7 +746,7 @@ SaveDocFailed:
                    & ",?,?,?,?,?,?,?,?,?,?" _
                    & ")"
 
-        objOleCmd = New OleDbCommand(strOleQry, strOleConn, objOleTrans)
+        objOleCmd = New OleDbCommand(strOleQry, objOleConn, objOleTrans)
         ' OLE DB binds ? placeholders by position, not by name. These ten values must stay in the
         ' same order as the columns after SupID in the INSERT list. SupID is concatenated into the
         ' SQL text instead of bound.
@@ -765,7 +765,7 @@ SaveDocFailed:
         objOleCmd.ExecuteNonQuery()
         objOleTrans.Commit()
         Finally
-        strOleConn.Close()
+        objOleConn.Close()
         End Try
 
         MessageBox.Show("Data saved successfully", "PrireVel Wedding Planner", MessageBoxButtons.OK, MessageBoxIcon.None)
@@ -900,17 +900,17 @@ SaveDocFailed:
         Dim objOleCmd As OleDbCommand = New OleDbCommand
         Dim strConnString As String
         Dim strOleQry As String
-        Dim strOleConn As Object
+        Dim objOleConn As Object
 
         strConnString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
-        strOleConn = New OleDbConnection(strConnString)
+        objOleConn = New OleDbConnection(strConnString)
 
         'first delete existing record as only ever one
         strOleQry = "DELETE * FROM Venue"
-        strOleConn.Open()
-        objOleCmd = New OleDbCommand(strOleQry, strOleConn)
+        objOleConn.Open()
+        objOleCmd = New OleDbCommand(strOleQry, objOleConn)
         objOleCmd.ExecuteNonQuery()
-        strOleConn.Close()
+        objOleConn.Close()
 
         ' Deleting clears all three calendar entries by passing empty dates, matching a save with
         ' every date unticked.
