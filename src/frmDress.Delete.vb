@@ -18,10 +18,8 @@ Partial Public Class frmDress
         'Open connection to the database
         cnDatabase = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gsDBFile & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;")
         Dim strQuery As String
-        Dim commTemp As OleDbCommand
         ' With no WHERE clause, every row in Dress is removed, not just the one shown.
         strQuery = "DELETE * FROM Dress"
-        commTemp = New OleDbCommand(strQuery, cnDatabase)
         Try
             cnDatabase.Open()
             rsResults = New OleDbCommand(strQuery, cnDatabase)
@@ -30,7 +28,6 @@ Partial Public Class frmDress
             'Close the connection to the database.
             cnDatabase.Close()
             rsResults.Dispose()
-            commTemp.Dispose()
         End Try
         ' One call per dress date field; a new date field needs its own call here.
         Call UpdateCountDownCalendar("", "AUTO", "Dress.OrdDat", "", 0)
