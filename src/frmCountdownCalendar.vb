@@ -71,10 +71,10 @@ Public Class frmCountdownCalendar
             Dim sTo As String = datToDat.Value.ToShortDateString()
 
             If inclusive = "Y" Then
-                my_string = "SELECT * FROM(CountdownCalendar) WHERE (((CountdownCalendar.[CCDate]) Between format ('" & sFrom & "', 'dd/mm/yyyy') AND format ('" & sTo & "', 'dd/mm/yy')) AND ((CountdownCalendar.CCInclude)='Y'))  AND CCComFlg <> 'Y' ORDER BY CountdownCalendar.CCDate;"
+                my_string = "SELECT * FROM(CountdownCalendar) WHERE (((CountdownCalendar.[CCDate]) Between format ('" & sFrom & "', 'dd/mm/yyyy') AND format ('" & sTo & "', 'dd/mm/yyyy')) AND ((CountdownCalendar.CCInclude)='Y'))  AND CCComFlg <> 'Y' ORDER BY CountdownCalendar.CCDate;"
 
             Else
-                my_string = "SELECT * FROM(CountdownCalendar) WHERE (((CountdownCalendar.[CCDate]) Between format ('" & sFrom & "', 'dd/mm/yyyy') AND format ('" & sTo & "', 'dd/mm/yy')) AND ((CountdownCalendar.CCInclude)='Y')) ORDER BY CountdownCalendar.CCDate;"
+                my_string = "SELECT * FROM(CountdownCalendar) WHERE (((CountdownCalendar.[CCDate]) Between format ('" & sFrom & "', 'dd/mm/yyyy') AND format ('" & sTo & "', 'dd/mm/yyyy')) AND ((CountdownCalendar.CCInclude)='Y')) ORDER BY CountdownCalendar.CCDate;"
             End If
         Else
             ' CCComFlg <> 'Y' shows rows whose flag is "N" or any other value.

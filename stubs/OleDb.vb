@@ -2,9 +2,10 @@
 ' implemented" and there is no Jet engine here. It holds the members the program calls and hands
 ' the work to SQLite (Mono.Data.Sqlite): the Data Source of the connection string is a SQLite file.
 ' The program's Jet SQL is run as written: DELETE * FROM, FROM(Table), double-quoted literals and
-' format(text, 'dd/mm/yyyy') are turned into SQLite's forms, ? placeholders bind by position, and
-' values meant for a DATETIME column (parameters or quoted literals) are stored as sortable
-' 'yyyy-MM-dd HH:mm:ss' text, which Mono.Data.Sqlite reads back as a Date, as Jet does.
+' format(text, 'dd/mm/yyyy') (the date as its pattern writes it) are turned into SQLite's forms,
+' ? placeholders bind by position, and values meant for a DATETIME column (parameters or quoted
+' literals) are stored as sortable 'yyyy-MM-dd HH:mm:ss' text, which Mono.Data.Sqlite reads back
+' as a Date, as Jet does.
 Imports System.Data.Common
 Imports System.Globalization
 Imports System.Text.RegularExpressions
@@ -194,7 +195,7 @@ Namespace Global.System.Data.OleDb
                     toks.RemoveAt(i + 3)
                     toks.RemoveAt(i + 1)
                 ElseIf Eq(t, "format") AndAlso i + 5 < toks.Count AndAlso toks(i + 1) = "(" AndAlso toks(i + 5) = ")" AndAlso toks(i + 2).StartsWith("'") Then
-                    toks(i) = ToDateLiteral(toks(i + 2))
+                    toks(i) = ToDateLiteral(toks(i + 2), toks(i + 4))
                     toks.RemoveRange(i + 1, 5)
                 End If
             Next
@@ -307,10 +308,15 @@ Namespace Global.System.Data.OleDb
             Return value
         End Function
 
-        ''' <summary>A quoted date in the current culture's format as a quoted sortable date.</summary>
-        Private Function ToDateLiteral(ByVal literal As String) As String
+        ''' <summary>
+        ''' A quoted date in the current culture's format as a quoted sortable date; with a format()
+        ''' pattern, the date that pattern's text reads back as ('dd/mm/yy' keeps two year digits).
+        ''' </summary>
+        Private Function ToDateLiteral(ByVal literal As String, Optional ByVal pattern As String = Nothing) As String
             Dim text = literal.Substring(1, literal.Length - 2).Replace("''", "'")
             If Not IsDate(text) Then Return literal
+            If pattern IsNot Nothing Then text = CDate(text).ToString(pattern.Trim("'"c).Replace("m", "M"))
+            If Not IsDate(text) Then Return Quote(text)
             Return Quote(ToIso(CDate(text)))
         End Function
 

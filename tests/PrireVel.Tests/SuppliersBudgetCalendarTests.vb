@@ -242,6 +242,11 @@ Public Class SuppliersBudgetCalendarTests
                    UI.Click(f.btnPrintMonth)
                    Assert.Contains("calmonth.rpt", Preview())
                    Assert.Contains("{CountdownCalendar.CCDate} >= cdate(", Preview())
+                   ' A range into 2030 still ends in 2030, not 1930.
+                   UI.Query("UPDATE CountdownCalendar SET CCDate = '2030-01-10 00:00:00' WHERE CCAutoSource = 'Venue.ConDat'")
+                   f.datFromDat.Value = New Date(2029, 12, 1)
+                   f.datToDat.Value = New Date(2030, 1, 31)
+                   Assert.Equal("Venue consultation", Tasks(f))
                End Sub)
     End Sub
 
